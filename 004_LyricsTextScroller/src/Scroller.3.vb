@@ -1,0 +1,4 @@
+Partial Public Class Scroller
+	Inherits System.Windows.Forms.Form
+
+End Class
