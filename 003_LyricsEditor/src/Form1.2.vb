@@ -5,15 +5,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Shared line buffer for loading, indices 0 to 2000.
-    ''' </summary>
-    Dim lines() As String
-    Dim IniMainData As String
-    Dim Inidata1 As String
-    Dim Inidata2 As String
-    Dim Inidata3 As String
-    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
 
     ''' <summary>
     ''' Reads settings, picks the language, scales the layout and then opens a file passed on the

@@ -6,7 +6,6 @@ Imports WMPLib
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private PLayerIsPlaying As Boolean
 
     'Required by the Windows Form Designer
 
