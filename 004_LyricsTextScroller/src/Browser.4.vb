@@ -6,11 +6,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class Browser
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' A nonzero handle stops repainting of that window. Passing 0 turns repainting back on.
-    ''' Windows locks only one window at a time.
-    ''' </summary>
-    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
 
     Public Sub Hernoemen()
 

@@ -6,7 +6,6 @@ Imports System.Text
 Partial Public Class Browser
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
 
     ' こ Add New Folder
     Public Sub AddFolder()

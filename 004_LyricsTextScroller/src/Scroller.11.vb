@@ -6,7 +6,6 @@ Imports System.Management
 Partial Public Class Scroller
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
 
     Public Sub ShowPictures()
         Me.TopMost = False

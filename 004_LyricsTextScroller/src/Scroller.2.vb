@@ -12,11 +12,6 @@ Partial Public Class Scroller
 
 #Region "Variables"
 
-	''' <summary>
-	''' One Windows Media Player object is created with each form instance, before the constructor
-	''' body runs.
-	''' </summary>
-	Friend Overridable ReadOnly Property Player As New WMPLib.WindowsMediaPlayer
 
 	Private Pdown As Boolean = False
 	Private Tlines As Integer = 0 ' 1500

@@ -159,7 +159,7 @@ Partial Class Scroller
     ''' here. Replacing the object detaches the old player's events. Setting it to Nothing leaves no
     ''' events wired.
     ''' </summary>
-    Friend WithEvents Player As WMPLib.WindowsMediaPlayer
+    Friend WithEvents Player As New WMPLib.WindowsMediaPlayer
 
     Private UsedFont As String
     Friend IniFile As String
