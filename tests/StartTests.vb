@@ -1,32 +1,26 @@
 ' Each program's main form is created and loaded as the program starts it.
 Public Class StartTests
-    <Fact>
-    Public Sub ChordsPictureMakerStarts()
+    Private Shared Sub Starts(create As Func(Of Form))
         NewDataFolder()
-        Using form As New ChordsPictureMaker.Form1
+        Using form As Form = create()
             form.Show()
             Application.DoEvents()
             Assert.True(form.Visible)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChordsPictureMakerStarts()
+        Starts(Function() New ChordsPictureMaker.Form1)
     End Sub
 
     <Fact>
     Public Sub KeyboardTabsPictureMakerStarts()
-        NewDataFolder()
-        Using form As New KeyboardTabsPictureMaker.Form1
-            form.Show()
-            Application.DoEvents()
-            Assert.True(form.Visible)
-        End Using
+        Starts(Function() New KeyboardTabsPictureMaker.Form1)
     End Sub
 
     <Fact>
     Public Sub LyricsEditorStarts()
-        NewDataFolder()
-        Using form As New LyricsEditor.Form1
-            form.Show()
-            Application.DoEvents()
-            Assert.True(form.Visible)
-        End Using
+        Starts(Function() New LyricsEditor.Form1)
     End Sub
 End Class
