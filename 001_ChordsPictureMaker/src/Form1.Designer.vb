@@ -327,7 +327,7 @@ Partial Class Form1
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
         Me.AutoSize = True
-        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowOnly
         Me.ClientSize = New System.Drawing.Size(753, 418)
         Me.Controls.Add(Me.ComboBox1)
         Me.Controls.Add(Me.Label3)

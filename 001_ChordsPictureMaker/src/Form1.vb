@@ -185,8 +185,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Resets every string mark to the O image and hides the grid markers, at the unshifted X
-    ''' positions 6, 55, ... 251 (49 px apart). It also loads the six-string grid and leaves the
-    ''' Crossloaded/CirkelLoaded flags as they are. Callers with a fret number must call
+    ''' positions 6, 55, ... 251 (49 px apart). It also loads the six-string grid and sets the
+    ''' Crossloaded/CirkelLoaded flags to match the O images. Callers with a fret number must call
     ''' BeginInstelling afterwards to re-apply the margin.
     ''' </summary>
     Sub SetupBoxes()
@@ -236,6 +236,18 @@ Public Class Form1
         PictureBox12.Location = New Point(153, 83)
         PictureBox13.Location = New Point(202, 83)
         PictureBox14.Location = New Point(251, 83)
+        Crossloaded1 = False
+        Crossloaded2 = False
+        Crossloaded3 = False
+        Crossloaded4 = False
+        Crossloaded5 = False
+        Crossloaded6 = False
+        CirkelLoaded1 = True
+        CirkelLoaded2 = True
+        CirkelLoaded3 = True
+        CirkelLoaded4 = True
+        CirkelLoaded5 = True
+        CirkelLoaded6 = True
 
     End Sub
 
@@ -325,7 +337,9 @@ Public Class Form1
 
             ' DrawToBitmap paints child controls in reverse z-order, so the order is flipped here
             ' to get the grid under the markers in the image. It is put back after saving, on both
-            ' the success and the failure path.
+            ' the success and the failure path. Mono moves a shown control on screen with each such
+            ' change and can't put the grid back under the markers, so the grid is hidden meanwhile.
+            PictureBox1.Visible = False
             PictureBox1.BringToFront()
             Label2.SendToBack()
             PictureBox2.SendToBack()
@@ -334,18 +348,27 @@ Public Class Form1
             ' long names.
             Dim bmpScreenCapture As New Bitmap(Panel1.Width, Panel1.Height)
             Panel1.DrawToBitmap(bmpScreenCapture, Panel1.ClientRectangle)
+            ' Mono paints the panel only, so the grid and then the visible children are added in
+            ' that same reverse z-order, front first.
+            PictureBox1.DrawToBitmap(bmpScreenCapture, PictureBox1.Bounds)
+            For Each c As Control In Panel1.Controls
+                If c.Visible Then c.DrawToBitmap(bmpScreenCapture, c.Bounds)
+            Next
             Try
-                bmpScreenCapture.Save(dpath & FilensteyPad & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                Using fs As New FileStream(dpath & FilensteyPad & ".png", FileMode.Create)
+                    bmpScreenCapture.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+                End Using
             Catch ex As Exception
                 If ex.ToString > "" Then
                     PictureBox1.SendToBack()
-                    PictureBox2.SendToBack()
+                    PictureBox2.BringToFront()
                     TextBox1.SendToBack()
                     If GuitarMode = True Then
                         Label2.SendToBack()
                     Else
                         Label2.BringToFront()
                     End If
+                    PictureBox1.Visible = True
                     MsgBox(Mnu(7), MsgBoxStyle.Critical)
                     Exit Sub
                 End If
@@ -358,6 +381,7 @@ Public Class Form1
             Else
                 Label2.BringToFront()
             End If
+            PictureBox1.Visible = True
             ' Label3 shows Mnu(6). Clicks, typing and instrument changes hide it again.
             Label3.Visible = True
 
@@ -1073,8 +1097,8 @@ filled:
         End If
         If Val(TextBox2.Text) = 0 Then
             TextBox2.Text = ""
-            Label5.Text = ""
-            Label5.Visible = False
+            Label2.Text = ""
+            Label2.Visible = False
             Nrvoor = False
             Shift = 0
             TB1Check()

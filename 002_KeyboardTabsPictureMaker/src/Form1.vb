@@ -353,6 +353,7 @@ Partial Public Class Form1
             If TextBox1.Text = mnu(0) Or TextBox1.Text = "" Then 'nog geen naam gekozen
                 MsgBox(mnu(1))
                 TextBox1.Text = mnu(0)
+                TBbegin = False
                 TextBox1.Select()
                 Exit Sub
             End If
@@ -395,8 +396,15 @@ Partial Public Class Form1
             ' image.
             Dim myBitmap As New Bitmap(Panel1.Width, Panel1.Height)
             Panel1.DrawToBitmap(myBitmap, Panel1.ClientRectangle)
+            ' Mono paints the panel only, so its visible children are added in that same reverse
+            ' z-order, front first.
+            For Each c As Control In Panel1.Controls
+                If c.Visible Then c.DrawToBitmap(myBitmap, c.Bounds)
+            Next
             Try
-                myBitmap.Save(dirkeyb & filnm & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                Using fs As New FileStream(dirkeyb & filnm & ".png", FileMode.Create)
+                    myBitmap.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+                End Using
                 Application.DoEvents()
                 OpslaanLabel.AutoSize = True
                 OpslaanLabel.Text = mnu(4)
