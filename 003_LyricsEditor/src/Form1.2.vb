@@ -306,7 +306,7 @@ Partial Public Class Form1
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.Filter = mnu(48) & "|*.*"  '"Alle bestanden (*.*)|*.*"
             OpenFileDialog1.ShowDialog()
-            If UCase(Path.GetExtension(FileToOpen)) = ".EXE" Then
+            If UCase(Path.GetExtension(OpenFileDialog1.FileName)) = ".EXE" Then
                 MsgBox(mnu(46), MsgBoxStyle.OkOnly)
                 TextBox1.Text = ""
                 FileToOpen = ""
@@ -318,7 +318,7 @@ Partial Public Class Form1
             If OpenFileDialog1.FileName <> "" Then
 
                 If Not File.Exists(OpenFileDialog1.FileName) Then
-                    TextBox1.Text = Path.GetDirectoryName(FileToOpen) & "\" & Path.GetFileName(FileToOpen)
+                    TextBox1.Text = Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & Path.GetFileName(OpenFileDialog1.FileName)
                     MsgBox(mnu(46), MsgBoxStyle.OkOnly)
                     TextBox1.Text = ""
                     FileToOpen = ""

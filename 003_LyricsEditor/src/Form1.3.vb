@@ -175,7 +175,7 @@ Partial Public Class Form1
                 ' The target name becomes .lyr, so a later Save does not write over the source
                 ' file.
                 If UCase(Path.GetExtension(FileToOpen)) <> ".LYR" Then
-                    FileToOpen = Path.GetDirectoryName(FileToOpen) + "\" + Path.GetFileNameWithoutExtension(FileToOpen) + ".lyr"
+                    FileToOpen = Path.GetDirectoryName(FileToOpen) + Path.DirectorySeparatorChar + Path.GetFileNameWithoutExtension(FileToOpen) + ".lyr"
                     TextBox1.Text = (FileToOpen)
                 End If
 
@@ -219,13 +219,13 @@ Partial Public Class Form1
 
             ' The .lyr is cut here and added back once below, e.g. "song.lyr" gives "song.lyr" and
             ' "song.txt" gives "song.txt.lyr".
-            If UCase(Path.GetExtension(FileToOpen)) = ".LYR" Then FileToOpen = Path.GetDirectoryName(FileToOpen) + "\" + Path.GetFileNameWithoutExtension(FileToOpen)
+            If UCase(Path.GetExtension(FileToOpen)) = ".LYR" Then FileToOpen = Path.GetDirectoryName(FileToOpen) + Path.DirectorySeparatorChar + Path.GetFileNameWithoutExtension(FileToOpen)
 
             varTL = RichTextBox1.Lines.Length
 
 
             Dim sw As StreamWriter = New StreamWriter(FileToOpen + ".lyr", False, System.Text.Encoding.UTF8)
-            FileToOpen = SaveFileDialog1.FileName
+            FileToOpen = FileToOpen + ".lyr"
             Dim i As Integer
 
             For i = 0 To varTL - 2
@@ -560,9 +560,6 @@ NextCheck:
         WriteIniFile()
 
         Application.DoEvents()
-
-        ' A size change does not count as an edit.
-        TextIsChanged = False
 
 
 cancel:

@@ -25,8 +25,9 @@ Partial Public Class Form1
                     OpslaanAls()
                     If SaveCanceled = True Then Exit Sub
                     ' Runs this handler again from the top with whatever FileToOpen OpslaanAls
-                    ' leaves. When that call returns, this one carries on below.
+                    ' leaves. When that call returns, this one ends.
                     LeeslyricsToolStripMenuItem.PerformClick()
+                    Exit Sub
                 Case MsgBoxResult.No
                     Exit Sub
             End Select
@@ -432,9 +433,7 @@ Partial Public Class Form1
 #Region "Open in Browser"
 
     Private Sub OpenBrowser()
-        ' Windows file names ignore case, so this is the same executable checked elsewhere as
-        ' LyricsTextScroller.exe.
-        If System.IO.File.Exists(Application.StartupPath & "\lyricsTextScroller.exe") = False Then
+        If System.IO.File.Exists(Application.StartupPath & "\LyricsTextScroller.exe") = False Then
             MsgBox(mnu(32), MsgBoxStyle.OkOnly)
             Exit Sub
         End If
@@ -442,9 +441,9 @@ Partial Public Class Form1
         If System.IO.File.Exists(FileToOpen) Then
             ' The path is appended straight after "/BrowsFromEditor" with no separator. Without an
             ' existing file the scroller starts with no arguments.
-            Process.Start(Application.StartupPath & "\lyricsTextScroller.exe", "/BrowsFromEditor" & FileToOpen)
+            Process.Start(Application.StartupPath & "\LyricsTextScroller.exe", "/BrowsFromEditor" & FileToOpen)
         Else
-            Process.Start(Application.StartupPath & "\lyricsTextScroller.exe")
+            Process.Start(Application.StartupPath & "\LyricsTextScroller.exe")
         End If
     End Sub
 

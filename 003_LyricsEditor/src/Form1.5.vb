@@ -454,12 +454,12 @@ Partial Public Class Form1
         RichTextBox1.Text = ""
         For u = 0 To tlnmbr
             search = False
+            For elem = 0 To Len(EigenRegels(u)) - 1
+                If EigenRegels(u)(elem) <> " " Then
+                    search = True
+                End If
+            Next
             If tlnmbr > u Then
-                For elem = 0 To Len(EigenRegels(u)) - 1
-                    If EigenRegels(u)(elem) <> " " Then
-                        search = True
-                    End If
-                Next
 
                 ' And binds tighter than Or, so a line gets one leading space when it has a
                 ' non-space character and a five-space run, or holds a "°", or does not start with

@@ -118,7 +118,7 @@ Partial Public Class Form1
             End Try
         End If
     End Sub
-    Private Sub Player_PlayStateChange(ByVal NewState As Integer)
+    Private Sub Player_PlayStateChange(ByVal NewState As Integer) Handles Player.PlayStateChange
         ' Stopping resets Mp3Open, so the next play reads the duration again.
         If Player.playState = WMPPlayState.wmppsStopped Then
             PLayerIsPlaying = False
@@ -129,6 +129,7 @@ Partial Public Class Form1
             Start.Image = My.Resources.Start_lang
         Else
             PLayerIsPlaying = True
+            Timer1.Enabled = True
         End If
     End Sub
 
@@ -145,7 +146,7 @@ Partial Public Class Form1
         Dim SR As StreamReader
         Mp3FileFound = False
         If File.Exists(usermap & "\AudioFiles.dat") Then
-            SR = New StreamReader(usermap & "\Audiofiles.dat", System.Text.Encoding.UTF8)
+            SR = New StreamReader(usermap & "\AudioFiles.dat", System.Text.Encoding.UTF8)
             While SR.Peek <> -1
                 TextLine = SR.ReadLine
                 TextLine = TextLine.Replace("<DrumBeatFile>", "")
@@ -197,7 +198,6 @@ Partial Public Class Form1
                 ' A rate of 1 matches TrackBar1 value 5 under the formula (value + 5) / 10.
                 Player.settings.rate = 1
                 Timer1.Enabled = True
-                Panel1.Visible = True
                 TrackBar1.Value = 5
                 TrackBar2.LargeChange = CInt(Fix(TrackBar2.Maximum / 10))
                 TrackBar2.Value = 0
@@ -209,7 +209,7 @@ Partial Public Class Form1
                 With RichTextBox1
                     ' Makes room for the player panel. The 33 must match the height given back in
                     ' both close handlers.
-                    .Height = .Height - 33
+                    If Not Panel1.Visible Then .Height = .Height - 33
                 End With
                 Panel1.Visible = True
                 PlayerPosition = 0
@@ -359,6 +359,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub SluitMp3ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SluitMp3ToolStripMenuItem.Click
         Player.close()
+        If Not Panel1.Visible Then Exit Sub
         Panel1.Visible = False
         TextBox1.Location = New Point(TextBox1.Location.X, MenuStrip1.Height)
         TextBox2.Location = New Point(TextBox2.Location.X, MenuStrip1.Height)
@@ -374,6 +375,7 @@ Partial Public Class Form1
 
     Private Sub SluitMp3SpelerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SluitMp3SpelerToolStripMenuItem.Click
         Player.close()
+        If Not Panel1.Visible Then Exit Sub
         Panel1.Visible = False
         TextBox1.Location = New Point(TextBox1.Location.X, MenuStrip1.Height)
         TextBox2.Location = New Point(TextBox2.Location.X, MenuStrip1.Height)
@@ -492,7 +494,7 @@ Partial Public Class Form1
     ''' blank. A blank first line is dropped.
     ''' </summary>
     Public Sub Onderlijnen()
-        If RichTextBox1.Lines.Length = 0 Then Exit Sub
+        If RichTextBox1.Lines.Length = 0 Or RichTextBox1.Text.Trim(" "c) = "" Then Exit Sub
         ' Every path after this must reach LockWindowUpdate(0), or the window stays unpainted.
         LockWindowUpdate(Handle)
         Dim TitleDown(RichTextBox1.Lines.Length - 1) As String
