@@ -1,4 +1,4 @@
-Imports System.Text, System.Globalization
+﻿Imports System.Text, System.Globalization
 Imports System.Runtime.InteropServices
 Imports System.IO
 
@@ -325,6 +325,10 @@ Partial Public Class Scroller
     ''' </summary>
     Private Sub StopToolStripMenuItem1_Click(ByVal sender As System.Object,
                                              ByVal e As System.EventArgs) Handles StopToolStripMenuItem1.Click
+        ResetLyric()
+    End Sub
+
+    Private Sub ResetLyric()
         PPaused = False
         ShowConnectedwarning = True
         If FileToOpen <> "" Then KupPressed = True

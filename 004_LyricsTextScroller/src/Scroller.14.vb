@@ -307,7 +307,7 @@ Partial Public Class Scroller
     Private Sub RichTextBox1_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RichTextBox1.SelectionChanged
         ' Once a lyric is read, any selection change puts the caret back at the start unless
         ' BlockSelchange is set.
-        If BlockSelchange = False And LyrRead = True Then RichTextBox1.SelectionStart = 0
+        If BlockSelchange = False And LyrRead = True AndAlso RichTextBox1.SelectionStart <> 0 Then RichTextBox1.SelectionStart = 0
     End Sub
 
     Private Sub MouseWheelTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MouseWheelTimer.Tick

@@ -35,7 +35,7 @@ Partial Public Class Scroller
         Dim thr As ProcessThread = p.Threads(0)
         ' Mask 1 allows only processor 0. It applies to the first entry of the process thread
         ' list, which is set after the process mask has been narrowed.
-        thr.ProcessorAffinity = 1
+        If thr IsNot Nothing Then thr.ProcessorAffinity = 1
       
         MenuClicked = True
         ToolStripMenuItem1.Visible = False   'source code
@@ -815,7 +815,7 @@ Partial Public Class Scroller
         ' FM scales FontMaat by how tall the reference font measured at 745 is compared with the
         ' chosen font, so every font gets about the same line height. If the chosen font is 10%
         ' taller than the reference, FM is about 0.91 × FontMaat × Fontverh.
-        FM = Convert.ToSingle(FontPixels) / (Label1.Font.GetHeight) * FontMaat * Fontverh
+        FM = System.Convert.ToSingle(FontPixels) / (Label1.Font.GetHeight) * FontMaat * Fontverh
         Select Case UsedFont
             Case "LyricsText 1"
                 FM *= 0.9

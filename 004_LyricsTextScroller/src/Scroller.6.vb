@@ -67,8 +67,8 @@ Partial Public Class Scroller
 
         ' This is the number of display lines needed. For example, 70 characters with
         ' NumberOfChars = 30 gives Ceiling(2.33) = 3. CByte throws when the result exceeds 255.
-        aantalregels = CByte(Math.Ceiling(CDouble(Len(Regels)) / CDouble(NumberOfChars)))
-        aantalakkoorden = CByte(Math.Ceiling(CDouble(Len(Chords)) / CDouble(NumberOfChars)))
+        aantalregels = CByte(Math.Ceiling(CDbl(Len(Regels)) / CDbl(NumberOfChars)))
+        aantalakkoorden = CByte(Math.Ceiling(CDbl(Len(Chords)) / CDbl(NumberOfChars)))
 
         ' Lines that fit on one display line are left unchanged, and n is not advanced.
         If (aantalregels >= 2) Or (aantalakkoorden >= 2) Then

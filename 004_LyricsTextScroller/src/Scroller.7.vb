@@ -63,7 +63,7 @@ Partial Public Class Scroller
         Dim LineLenght, CountFirstLineTop, LineOnlyWithSpaceTop, FirstChords, TelChAllInSecond As Integer
         Dim TelChCorrectChordsInSecond, bytepos As Byte
         Dim ReadChords, MaatInfoFound, BeatInfoFound, LyricsLine, FirstlineAndOtherLine, Lyrline As Boolean
-        Dim TempFile, Temptext, BackupLine, BeatInfo As String
+        Dim TempFile, Temptext, BackupLine, BeatInfo, Chbckup As String
         Dim TheLine, TheLineType As Byte
         Dim TypeFound As Boolean
 
