@@ -814,12 +814,12 @@ Partial Public Class Browser
                 Exit Sub
             End If
             For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
-                If process.ProcessName.Equals("lyricsEditor.exe") Then
+                If process.ProcessName.Equals("LyricsEditor") Then
                     process.Kill()
                 End If
             Next process
-            If System.IO.File.Exists(Application.StartupPath & "\lyricsEditor.exe") Then
-                System.Diagnostics.Process.Start(Application.StartupPath & "\lyricsEditor.exe", FileToOpen)
+            If System.IO.File.Exists(Application.StartupPath & "\LyricsEditor.exe") Then
+                System.Diagnostics.Process.Start(Application.StartupPath & "\LyricsEditor.exe", FileToOpen)
             Else
                 MsgBox("LyricsEditor.exe " & Mnu(23))
             End If

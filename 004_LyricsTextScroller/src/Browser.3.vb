@@ -200,9 +200,10 @@ Partial Public Class Browser
                 ' copy is deleted first.
                 If File.Exists(FavorFolder & "\" & Bestandsinhoud) Then File.Delete(FavorFolder & "\" & Bestandsinhoud)
                 File.Copy(LastDir & "\" & Bestandsinhoud, FavorFolder & "\" & Bestandsinhoud)
+                FileToCopy = LastDir & "\" & Bestandsinhoud
+                FiletoCopyTo = FavorFolder & "\" & Bestandsinhoud
+                AudioKoppelingKopieren()
             End If
-            ' The name is cleared for each item, so a skipped item leaves no name behind.
-            Bestandsinhoud = ""
         Next
         Dim Bestaat As Boolean = False
         For Count = 0 To ComboBox1.Items.Count - 1
@@ -224,9 +225,6 @@ Partial Public Class Browser
         Next
         myFileStream2.Close()
         ListBox1.Focus()
-        FileToCopy = LastDir & "\" & Bestandsinhoud
-        FiletoCopyTo = FavorFolder & "\" & Bestandsinhoud
-        AudioKoppelingKopieren()
     End Sub
 
     Private Sub HelpToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem.Click

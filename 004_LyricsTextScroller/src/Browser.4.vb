@@ -291,7 +291,7 @@ Partial Public Class Browser
             ' Maps.ini is rewritten with every remaining folder, one per line.
             Dim VernieuwenLijst As New System.IO.StreamWriter(UserPath & "\Maps.ini", False, System.Text.Encoding.UTF8)
             For X As Int32 = 0 To ComboBox1.Items.Count - 1
-                VernieuwenLijst.WriteLine(ComboBox1.Items(X))
+                VernieuwenLijst.WriteLine(If(ComboBox1.Items(X).ToString = FavorDir, FavorFolder, ComboBox1.Items(X).ToString))
             Next
             VernieuwenLijst.Close()
             ' After a removal the first remaining folder is selected. With none left, the remove
@@ -407,6 +407,8 @@ Partial Public Class Browser
                     AudioKoppelingKopieren()
                 End If
             Next
+        Else
+            Exit Sub
         End If
         Dim Directory1 As New IO.FileInfo(dlg.FileName.ToString)
         Dim Directory2 As IO.DirectoryInfo = Directory1.Directory
@@ -424,7 +426,7 @@ Partial Public Class Browser
         If OldSaveFolderFound = False Then ComboBox1.Items.Add(Directory2.ToString)
         Dim VernieuwenLijst As New System.IO.StreamWriter(UserPath & "\Maps.ini", False, System.Text.Encoding.UTF8)
         For X As Byte = 0 To CByte(ComboBox1.Items.Count - 1)
-            VernieuwenLijst.WriteLine(ComboBox1.Items(X).ToString)
+            VernieuwenLijst.WriteLine(If(ComboBox1.Items(X).ToString = FavorDir, FavorFolder, ComboBox1.Items(X).ToString))
         Next
         VernieuwenLijst.Close()
         ' The list is refreshed only when the copy went into the folder being shown.

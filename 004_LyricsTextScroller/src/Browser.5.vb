@@ -157,6 +157,7 @@ Partial Public Class Browser
                                 ' cleared it, and True here means the file is copied over it.
                                 If ReplaceAll Or NeedtoSkip Or ReplaceTwoFiles Or Not File.Exists(FiletoCopyTo) Then
                                     FileCopy(FileToCopy, FiletoCopyTo)
+                                    If CutFiles Then File.Delete(myObj)
                                     FileToCopy = myObj
                                     AudioKoppelingKopieren()
                                     Plakstatus(NRofFiles) = True
@@ -369,7 +370,7 @@ fileexists:
         toevoegenaanfavorieten()
     End Sub
 
-    Private Sub OpslaanAlsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpslaanAlsToolStripMenuItem.Click
+    Private Sub OpslaanAlsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpslaanAlsToolStripMenuItem.Click, KopierenNaarAndereMapToolStripMenuItem.Click
         kopierennaaranderemap()
     End Sub
 
@@ -400,8 +401,8 @@ fileexists:
         LastSelected = False
         IniMainData = "<SelectLastFile>"
         Inidata1 = "Off"
-        Inidata2 = ""
-        Inidata3 = ""
+        Inidata2 = ListBox1.SelectedItem
+        Inidata3 = ListBox1.TopIndex
         WriteIniFile()
         AanToolStripMenuItem.BackColor = SystemColors.Control
         UitToolStripMenuItem.BackColor = Color.Aqua

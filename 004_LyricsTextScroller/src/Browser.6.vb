@@ -50,7 +50,7 @@ Partial Public Class Browser
             If ListBox1.Items.Count = 0 Then SaveFirstFavorFolder = True
             Using sw As New StreamWriter(UserPath & "\Maps.ini", False, Encoding.UTF8)
                 For X = 0 To ComboBox1.Items.Count - 1
-                    sw.WriteLine(ComboBox1.Items(X).ToString)
+                    sw.WriteLine(If(ComboBox1.Items(X).ToString = FavorDir, FavorFolder, ComboBox1.Items(X).ToString))
                 Next
             End Using
             ' The ini record is the section tag, the selected combo index, the folder or "*", and
@@ -437,7 +437,7 @@ Partial Public Class Browser
         ' Save Lyric folders
         sw = New StreamWriter(UserPath & "\Maps.ini", False, Encoding.UTF8)
         For I = 0 To ComboBox1.Items.Count - 1
-            sw.WriteLine(ComboBox1.Items(I).ToString)
+            sw.WriteLine(If(ComboBox1.Items(I).ToString = FavorDir, FavorFolder, ComboBox1.Items(I).ToString))
         Next
         sw.Close()
         ' FileToCopy still holds the last source path, so this second refresh runs only when files
