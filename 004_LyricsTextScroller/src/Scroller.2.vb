@@ -112,7 +112,8 @@ Partial Public Class Scroller
 	''' LoadedMetronoom and Tellen each have nine slots, indices 0 to 8.
 	''' </summary>
 	Friend LoadedMetronoom(8) As Byte
-	Friend MetronoomBeatsWaarde As Byte = 0
+	' 100 BPM, as MetronoomBeats.Interval 600; Dialog2 needs 25 to 250.
+	Friend MetronoomBeatsWaarde As Byte = 100
 	Private AudioRemove As Boolean = False
 	Private PLayerRB As Boolean = False
 	Private ColorOkay As Boolean = False
