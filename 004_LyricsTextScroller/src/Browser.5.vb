@@ -102,7 +102,7 @@ Partial Public Class Browser
         Dim Status As Byte = 0
         Dim NeedtoSkip As Boolean = False
         Dim ReplaceTwoFiles As Boolean = False
-        Dim ReplaceAll As Boolean = False
+        Dim SkipAll As Boolean = False
         If dataObj.GetDataPresent(DataFormats.FileDrop) Then
             'Waarde van status = 0 --> niets, 6 --> OK, 7 --> Cancel
             'want zo werkt een messagebox met yes/no 
@@ -121,10 +121,10 @@ Partial Public Class Browser
                             Try
                                 If File.Exists(FiletoCopyTo) Then
                                     NeedtoSkip = True
-                                    ' Once ReplaceAll or ReplaceTwoFiles is set, later conflicts
-                                    ' are not prompted and the existing target is copied over
-                                    ' below.
-                                    If Not ReplaceTwoFiles And Not ReplaceAll Then
+                                    ' Once SkipAll or ReplaceTwoFiles is set, later conflicts
+                                    ' are not prompted and the existing target is skipped or
+                                    ' copied over below.
+                                    If Not ReplaceTwoFiles And Not SkipAll Then
                                         Dialog11.Label1.Text = Mnu(31)
                                         Dialog11.TextBox1.Text = FiletoCopyTo
                                         Dialog11.OK_Button.Text = Mnu(58)
@@ -133,15 +133,15 @@ Partial Public Class Browser
                                         Dialog11.None_Button.Text = Mnu(59)
                                         Dialog11.Cancel_Button.Text = Mnu(61)
                                         Dialog11.ShowDialog()
-                                        ' No and Cancel end the whole paste. Ignore and Retry
-                                        ' overwrite from here on. Abort leaves this one file
-                                        ' untouched.
+                                        ' No and Cancel end the whole paste. Ignore skips and
+                                        ' Retry overwrites from here on. Abort leaves this one
+                                        ' file untouched.
                                         Select Case Dialog11.DialogResult
                                             Case = DialogResult.No
                                                 Dialog11.Dispose()
                                                 Exit Sub
                                             Case = DialogResult.Ignore
-                                                ReplaceAll = True
+                                                SkipAll = True
                                             Case = DialogResult.Retry
                                                 ReplaceTwoFiles = True
                                             Case = DialogResult.Abort
@@ -154,8 +154,9 @@ Partial Public Class Browser
                                     End If
                                 End If
                                 ' For an existing target, NeedtoSkip stays True unless Abort
-                                ' cleared it, and True here means the file is copied over it.
-                                If ReplaceAll Or NeedtoSkip Or ReplaceTwoFiles Or Not File.Exists(FiletoCopyTo) Then
+                                ' cleared it or SkipAll is set, and True here means the file is
+                                ' copied over it.
+                                If (NeedtoSkip And Not SkipAll) Or ReplaceTwoFiles Or Not File.Exists(FiletoCopyTo) Then
                                     FileCopy(FileToCopy, FiletoCopyTo)
                                     If CutFiles Then File.Delete(myObj)
                                     FileToCopy = myObj
