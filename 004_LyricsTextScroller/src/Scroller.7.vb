@@ -357,7 +357,7 @@ Partial Public Class Scroller
                 If TextOnly Then Regel = "     "
                 LyricsLine = True
                 FirstChords = FirstChords + 1
-                If FirstlineAndOtherLine And LyricsLine And Not TextOnly Then ErrorMessage() : Exit Sub
+                If FirstlineAndOtherLine And LyricsLine And Not TextOnly Then Lezer.Close() : ErrorMessage() : Exit Sub
                 Temptext = Regel & " " 'add one space to include last chord
                 For y As Integer = 0 To Len(Temptext) - 1
                     If y < Len(Temptext) - 1 And (Temptext(y) <> " " And Temptext(y) <> "°" And Temptext(y) <> "-" And Temptext(y) <> "/" And Temptext(y) <> "!") Then
