@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Reflection.Emit
 Imports LyricsEditor
 
 ' The LyricsEditor's jobs through its real Form1, its menu items and the WMPLib stand-in; its
@@ -7,8 +6,6 @@ Imports LyricsEditor
 ' to the host, so the command line and the hand-off to the scroller run apart (RunApart).
 Public Class LyricsEditorTests
     Private Shared ReadOnly Yellow As Color = Color.FromArgb(255, 255, 0)
-    Private Shared Seen As New List(Of String)
-    Private Shared Answering As Timer
 
     <Fact>
     Public Sub StartReadsIniAndLanguageFileAndCloseWritesIni()
@@ -380,34 +377,6 @@ Public Class LyricsEditorTests
         Loop
     End Sub
 
-    ''' <summary>Answers the coming modal dialogs in turn, each with "Button" or "Button|entry" (the
-    ''' file name of a file dialog, the text of an InputBox); Seen gets each message box's text. A
-    ''' dialog left over for a second is closed, so a broken job fails its test instead of hanging.</summary>
-    Private Shared Sub Answer(ParamArray answers() As String)
-        Answering?.Dispose()
-        Seen.Clear()
-        Dim queue As New Queue(Of String)(answers)
-        Dim idle = 0
-        Answering = New Timer With {.Interval = 50}
-        AddHandler Answering.Tick,
-            Sub()
-                Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                If dialog Is Nothing Then Return
-                If queue.Count = 0 Then
-                    idle += 1
-                    If idle > 20 Then dialog.Close()
-                    Return
-                End If
-                Dim parts = queue.Dequeue().Split("|"c)
-                Dim button = dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = parts(0))
-                Dim message = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                If message IsNot Nothing Then Seen.Add(CStr(message.GetValue(dialog)))
-                If parts.Length > 1 Then dialog.Controls.Cast(Of Control)().First(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox AndAlso c.Top = button.Top).Text = parts(1)
-                button.PerformClick()
-            End Sub
-        Answering.Start()
-    End Sub
-
     ''' <summary>Writes a silent 1 kHz 8-bit mono WAV file of the given length.</summary>
     Private Shared Function Wav(file As String, seconds As Integer) As String
         Using w As New BinaryWriter(IO.File.Create(file))
@@ -427,26 +396,10 @@ Public Class LyricsEditorTests
     ''' writes the arguments of each start as a line of scroller.txt in the data folder.</summary>
     Private Shared Sub RunApart(scenario As String, ParamArray args() As String)
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "editor-" & Guid.NewGuid().ToString("N"))).FullName
-        Dim boot = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("Boot"), AssemblyBuilderAccess.Save, folder)
-        Dim bootType = boot.DefineDynamicModule("Boot", "Boot.exe").DefineType("Boot")
-        Dim main = bootType.DefineMethod("Main", MethodAttributes.Public Or MethodAttributes.Static, Nothing, Type.EmptyTypes)
-        Dim il = main.GetILGenerator()
-        il.Emit(OpCodes.Call, GetType(LyricsEditorTests).GetMethod(scenario))
-        il.Emit(OpCodes.Ret)
-        bootType.CreateType()
-        boot.SetEntryPoint(main, PEFileKinds.WindowApplication)
-        boot.Save("Boot.exe")
         Dim scroller = Path.Combine(folder, "LyricsTextScroller.exe")
         File.WriteAllText(scroller, "#!/bin/sh" & vbLf & "echo ""$*"" >> ""$XDG_DATA_HOME/scroller.txt""" & vbLf)
         Process.Start("chmod", "+x " & scroller).WaitForExit()
-        Dim start As New ProcessStartInfo("mono", Join({Path.Combine(folder, "Boot.exe")}.Concat(args).ToArray())) With {.UseShellExecute = False, .RedirectStandardError = True}
-        start.EnvironmentVariables("MONO_PATH") = Path.GetDirectoryName(GetType(LyricsEditorTests).Assembly.Location)
-        Using run = Process.Start(start)
-            Dim errors = run.StandardError.ReadToEndAsync()
-            If Not run.WaitForExit(60000) Then run.Kill()
-            run.WaitForExit()
-            Directory.Delete(folder, True)
-            Assert.True(run.ExitCode = 0, errors.Result)
-        End Using
+        RunScenario(folder, GetType(LyricsEditorTests).GetMethod(scenario), args)
+        Directory.Delete(folder, True)
     End Sub
 End Class

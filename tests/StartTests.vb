@@ -23,4 +23,17 @@ Public Class StartTests
     Public Sub LyricsEditorStarts()
         Starts(Function() New LyricsEditor.Form1)
     End Sub
+
+    ''' <summary>From the programs' folder, as its start checks look there.</summary>
+    <Fact>
+    Public Sub LyricsTextScrollerStartsItsBrowser()
+        NewDataFolder()
+        RunScenario(ProgramsFolder(), GetType(StartTests).GetMethod(NameOf(BrowserStarts)))
+    End Sub
+
+    Public Shared Sub BrowserStarts()
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+        Answer()
+        Starts(Function() Assert.IsType(Of LyricsTextScroller.Browser)(StartLyricsTextScroller()))
+    End Sub
 End Class
