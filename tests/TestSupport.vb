@@ -57,6 +57,15 @@ Public Module TestSupport
         Answering.Start()
     End Sub
 
+    ''' <summary>Waits, answering the form's events, until condition holds or 10 seconds pass.</summary>
+    Public Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until condition() OrElse Date.Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     ''' <summary>Runs scenario, a Public Shared Sub of a test class, in a process of its own started
     ''' from folder (its Application.StartupPath) with args as its command line (Command()).</summary>
     Public Sub RunScenario(folder As String, scenario As MethodInfo, ParamArray args() As String)
@@ -102,14 +111,11 @@ Public Module TestSupport
     End Function
 
     ''' <summary>Writes a lyric into a new temporary folder; without lines a song that opens and
-    ''' scrolls (chord lines over lyric lines after a title and a tempo).</summary>
+    ''' scrolls (30 chord lines over lyric lines after a title and a tempo).</summary>
     Public Function WriteLyric(name As String, ParamArray lines() As String) As String
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "lyrics-" & Guid.NewGuid().ToString("N"))).FullName
-        If lines.Length = 0 Then lines = {"My song", "Tempo:120", "", "Am        F         C         G",
-            "Here comes the first line of this song we sing", "Am        F         C         G",
-            "And here is the second line of the same song", "C         G         Am        F",
-            "Then a third line that goes on a little more", "C         G         Am        F",
-            "And a last line so the song has an ending"}
+        If lines.Length = 0 Then lines = {"My song", "Tempo:120", ""}.Concat(Enumerable.Range(1, 30).SelectMany(
+            Function(i) {"Am        F         C         G", "Here comes line " & i & " of the song that we all sing"})).ToArray()
         File.WriteAllLines(Path.Combine(folder, name), lines)
         Return Path.Combine(folder, name)
     End Function
