@@ -79,28 +79,40 @@ Partial Public Class Scroller
             Cursor.Show()
         End If
     End Sub
-    Private Sub BestandToolStripMenuItem_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
+    Private Sub BestandToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BestandToolStripMenuItem.Click
         SetMouseVisible()
+        MenuClicked = True
+        VerbergCursor = Mvisible
     End Sub
 
-    Private Sub InstellingenToolStripMenuItem_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
+    Private Sub InstellingenToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InstellingenToolStripMenuItem.Click
         SetMouseVisible()
+        MenuClicked = True
+        VerbergCursor = Mvisible
     End Sub
 
-    Private Sub KeyChanToolStripMenuItem_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
+    Private Sub KeyChanToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KeyChanToolStripMenuItem.Click
         SetMouseVisible()
+        MenuClicked = True
+        VerbergCursor = Mvisible
     End Sub
 
-    Private Sub MetronoomToolStripMenuItem1_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
+    Private Sub MetronoomToolStripMenuItem1_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MetronoomToolStripMenuItem1.Click
         SetMouseVisible()
+        MenuClicked = True
+        VerbergCursor = Mvisible
     End Sub
 
-    Private Sub VertraagdeStartToolStripMenuItem_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
+    Private Sub VertraagdeStartToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VertraagdeStartToolStripMenuItem.Click
         SetMouseVisible()
+        MenuClicked = True
+        VerbergCursor = Mvisible
     End Sub
 
-    Private Sub TempoToolStripMenuItem_MouseMove(ByVal Button As Integer, ByVal Shift As Integer, ByVal X As Single, ByVal Y As Single)
+    Private Sub TempoToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TempoToolStripMenuItem.Click
         SetMouseVisible()
+        MenuClicked = True
+        VerbergCursor = Mvisible
     End Sub
     Private Sub TempoAandidingToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TempoAandidingToolStripMenuItem1.Click
         ' Runs the other menu item's Click handling so both entries act the same.

@@ -426,16 +426,18 @@ Partial Public Class Scroller
             ' added later are not seen until then.
             If FilesLoaded = False Then
                 For i As Integer = 1 To Len(LastOpenFile)
-                    If Mid(LastOpenFile, i, 1) = "\" Then LastSlash = i
+                    If Mid(LastOpenFile, i, 1) = "\" Or Mid(LastOpenFile, i, 1) = IO.Path.DirectorySeparatorChar Then LastSlash = i
                 Next
 
-                ' Keeps the trailing backslash so names can be appended to LyricsMap. A path
-                ' without a backslash gives an empty string.
+                ' Keeps the trailing backslash (or the platform's separator) so names can be
+                ' appended to LyricsMap. A path without either gives an empty string.
                 LyricsMap = Strings.Left(LastOpenFile, LastSlash)
 
                 Dim path As New IO.DirectoryInfo(LyricsMap)
                 Dim filearray() As IO.FileInfo = Nothing
                 filearray = path.GetFiles("*.lyr")
+                ' Mono lists a folder unsorted; the walk goes by name, as the Browser lists it.
+                Array.Sort(filearray, Function(a, b) String.Compare(a.Name, b.Name, True))
                 Dim file As IO.FileInfo
 
                 NumberOfLyr = 0
@@ -447,11 +449,11 @@ Partial Public Class Scroller
                 ReDim PreviousFile(NumberOfLyr - 1)
                 ReDim filelist(NumberOfLyr - 1)
                 ReDim NotSelectedUsedFiles(NumberOfLyr - 1)
-                filelist(NumberOfLyr - 1) = file.ToString
+                filelist(NumberOfLyr - 1) = file.Name
                 NumberOfLyr = 0
 
                 For Each file In filearray
-                    filelist(NumberOfLyr) = file.ToString
+                    filelist(NumberOfLyr) = file.Name
                     If UCase(System.IO.Path.GetFileName(LastOpenFile)) = UCase(filelist(NumberOfLyr)) Then
                         SelectedNumber = NumberOfLyr
                     End If
