@@ -54,8 +54,10 @@ Public Class ScrollerKeysTests
         Assert.Equal(top - line, box.Top)
         Wheel(box, -120)
         Assert.Equal(top - 4 * line, box.Top)
+        ' Mono raises each notch on the form and then on the active box: one step.
         Pump(200)
         Wheel(scroller, 120)
+        Wheel(box, 120)
         Assert.Equal(top - 3 * line, box.Top)
         Wheel(box, 120)
         Assert.Equal(top, box.Top)

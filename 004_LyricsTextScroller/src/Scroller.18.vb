@@ -10,7 +10,7 @@ Partial Public Class Scroller
     ''' key are left to KeyPresstimer. Escape closes as the Browser's Escape does.
     ''' </summary>
     Private Sub Scroller_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        e.SuppressKeyPress = True
+        e.Handled = True
         If e.KeyCode = Keys.Escape Then
             Close27 = True
             CloseF1 = True
@@ -63,8 +63,11 @@ Partial Public Class Scroller
     ''' T7Ticks is still 0 is a fast wheel.
     ''' </summary>
     Private Sub Scroller_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel, RichTextBox1.MouseWheel
-        mwe = DirectCast(e, HandledMouseEventArgs)
-        mwe.Handled = True
+        ' Mono raises the form's wheel and then hands it on to the active box, which takes it.
+        If sender Is Me AndAlso ActiveControl Is RichTextBox1 Then Exit Sub
+        ' Mono passes plain MouseEventArgs, which have no Handled.
+        mwe = TryCast(e, HandledMouseEventArgs)
+        If mwe IsNot Nothing Then mwe.Handled = True
         MouseWheelIsDown = True
         MouseWheelTimer.Stop()
         MouseWheelTimer.Start()
