@@ -98,7 +98,7 @@ Public Class ScrollerKeysTests
             walked.Add(Path.GetFileName(scroller.FileToOpen))
         Next
         Assert.Equal({"A.lyr", "B.lyr", "C.lyr"}, walked.OrderBy(Function(name) name))
-        Assert.Contains("Here comes the first line", scroller.RichTextBox1.Text)
+        Assert.Contains("Here comes line 1 of", scroller.RichTextBox1.Text)
         scroller.SluitenToolStripMenuItem.PerformClick()
         Assert.Equal("", scroller.RichTextBox1.Text & scroller.FileToOpen)
         Assert.False(scroller.SluitenToolStripMenuItem.Enabled Or scroller.StartScrollerToolStripMenuItem.Enabled Or scroller.StopToolStripMenuItem1.Enabled)
