@@ -382,9 +382,12 @@ Public Class Dialog2
     End Sub
 
     Private Sub dialog2_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
+        ' OK and Cancel dispose the dialog before Closing comes; Mono then leaves Scroller disabled
+        ' and still clicks the disposed Cancel_Button, which .NET does not.
+        Scroller.Enabled = True
         ' If the metronome was off at open, closing the window acts exactly like Cancel.
         If Not MetronoomON Then
-            Cancel_Button.PerformClick()
+            If Not IsDisposed Then Cancel_Button.PerformClick()
             Exit Sub
         End If
         Scroller.MetronoomDialog = False
