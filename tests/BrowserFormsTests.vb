@@ -129,6 +129,26 @@ Public Class BrowserFormsTests
         Assert.True(search.IsDisposed)
     End Sub
 
+    ''' <summary>With a language file as the Browser's language, the search window takes its
+    ''' texts from the file's own section.</summary>
+    <Fact>
+    Public Sub SearchWindowTextsComeFromTheLanguageFile()
+        NewDataFolder()
+        Run(NameOf(SearchInFileLanguage))
+    End Sub
+
+    Public Shared Sub SearchInFileLanguage()
+        Dim songs = Folder("a")
+        Dim language = Path.Combine(songs, "Mine.lng")
+        File.WriteAllLines(language, {"<LYRICSBROWSER>"}.Concat(Enumerable.Range(0, 65).Select(Function(i) "B" & i)).Concat({"<ZOEKENVENSTER>"}).Concat(Enumerable.Range(0, 8).Select(Function(i) "Z" & i)))
+        File.WriteAllLines(Path.Combine(UserMap(), "Maps.ini"), {songs})
+        File.WriteAllLines(Path.Combine(UserMap(), "LyricsTextScroller.ini"), {"<Language>", language})
+        Start()
+        Dim search = LyricsTextScroller.My.MyProject.Forms.ZoekenVenster
+        Assert.Equal("Z0 : " & songs, search.Text)
+        Assert.Equal({"Z1", "Z2", "Z3", "Z4", "Z5", "Z6"}, {search.Label1.Text, search.RadioButton1.Text, search.RadioButton2.Text, search.Zoek_Button.Text, search.Open_Button.Text, search.Cancel_Button.Text})
+    End Sub
+
     Private Shared Sub Found(search As ZoekenVenster, word As String, names() As String)
         search.TextBox1.Text = word
         search.Zoek_Button.PerformClick()
