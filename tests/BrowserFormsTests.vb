@@ -21,6 +21,9 @@ Public Class BrowserFormsTests
         Assert.Equal({"The folder text field is empty!", "No drive letter is given!"}, Seen)
         Assert.True(Directory.Exists(Path.Combine(parent, "New")))
         Assert.Equal(Path.Combine(parent, "New"), browser.ComboBox1.SelectedItem)
+        ' The Browser keeps the dialog after OK, owning the refusals' message boxes; under Mono
+        ' their finalizers at exit would lay out its already finalized text boxes.
+        LyricsTextScroller.My.MyProject.Forms.Dialog10.Dispose()
         browser.AfsluitenToolStripMenuItem.PerformClick()
     End Sub
 
