@@ -256,7 +256,7 @@ Partial Public Class Scroller
                 IniData2 = ""
                 WriteIniFile()
             Case "Keyboard"
-                BouzoukiView = True
+                KeyboardView = True
                 IniMainData = "<KeyboardPicView>"
                 IniData1 = "On"
                 IniData2 = ""
@@ -344,7 +344,7 @@ Partial Public Class Scroller
                 IniData2 = ""
                 WriteIniFile()
             Case "Keyboard"
-                MandolaView = False
+                KeyboardView = False
                 IniMainData = "<KeyboardPicView>"
                 IniData1 = "Off"
                 IniData2 = ""
@@ -393,6 +393,7 @@ Partial Public Class Scroller
         ColorPG = ColorG
         ColorPB = ColorB
         ZelfdeAlsHoofdschermToolStripMenuItem.BackColor = Color.Aqua                   ' Zet ZelfdeAlsHoofdschermToolStripMenuItem aan.
+        PictBackColorSame = True
         AnderToolStripMenuItem.BackColor = Color.WhiteSmoke
         IniMainData = "<PictureBackColor>"
         ' Saved as "SameAsMain" instead of numbers, so the strip follows the main colour.

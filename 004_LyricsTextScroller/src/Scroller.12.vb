@@ -43,8 +43,8 @@ Partial Public Class Scroller
                     TestStop = True
                     ' The existing-file dialog is shown only while neither "all" choice has been
                     ' made.
-                    If (File.Exists(folderDlg.SelectedPath & "\" & Me.Text & "\" & dInfo(Cnt).ToString) And (OverWrite = False And CopyIt = False)) Then
-                        Dialog11.TextBox1.Text = dInfo(Cnt).ToString
+                    If (File.Exists(folderDlg.SelectedPath & "\" & Me.Text & "\" & dInfo(Cnt).Name) And (OverWrite = False And CopyIt = False)) Then
+                        Dialog11.TextBox1.Text = dInfo(Cnt).Name
                         Dialog11.OK_Button.Text = Mnu(156)
                         Dialog11.No_Button.Text = Mnu(157)
                         Dialog11.All_Button.Text = Mnu(158)
@@ -67,8 +67,8 @@ Partial Public Class Scroller
                     ' the target.
                     If CopyIt = False And (TestStop = True Or OverWrite = True) Then
                         ' PicTureMap is joined with no separator, so it must end with one. The
-                        ' ToString of each entry is appended to both folders as the file name.
-                        FileCopy(PicTureMap & dInfo(Cnt).ToString, folderDlg.SelectedPath & "\" & Me.Text & "\" & dInfo(Cnt).ToString)
+                        ' Name of each entry is appended to both folders as the file name.
+                        FileCopy(PicTureMap & dInfo(Cnt).Name, folderDlg.SelectedPath & "\" & Me.Text & "\" & dInfo(Cnt).Name)
                     End If
                 Catch ex As Exception
                     MsgBox(ex.Message)

@@ -525,9 +525,9 @@ Einde:
             Try
                 Copy = True
                 ' The question is only asked while neither Retry nor OverwriteAll is set.
-                If System.IO.File.Exists(CopyToFolder & fileInfoArray(intFilesLoop).ToString) And Not Retry And Not OverwriteAll Then
+                If System.IO.File.Exists(CopyToFolder & fileInfoArray(intFilesLoop).Name) And Not Retry And Not OverwriteAll Then
                     'Overwrite file?
-                    Dialog11.TextBox1.Text = CopyIntrumentName & "\" & fileInfoArray(intFilesLoop).ToString
+                    Dialog11.TextBox1.Text = CopyIntrumentName & "\" & fileInfoArray(intFilesLoop).Name
                     Dialog11.OK_Button.Text = Mnu(156)
                     Dialog11.No_Button.Text = Mnu(157)
                     Dialog11.All_Button.Text = Mnu(158)
@@ -569,7 +569,7 @@ Einde:
                 End If
                 'Copy Or OverWrite file?
                 If OverwriteAll = False And (Copy Or Retry) Then
-                    FileCopy(CopyFromFolder & "\" & fileInfoArray(intFilesLoop).ToString, CopyToFolder & fileInfoArray(intFilesLoop).ToString)
+                    FileCopy(CopyFromFolder & "\" & fileInfoArray(intFilesLoop).Name, CopyToFolder & fileInfoArray(intFilesLoop).Name)
                 End If
             Catch ex As Exception
                 'MsgBox Error
