@@ -123,11 +123,14 @@ Partial Public Class Scroller
                 Me.Controls.Remove(ChordPic(ChS))                     ' Verwijder conrol voor het geval ze al aangemaakt is.
                 If Chordnames(ChS) <> "" Then
                     PicNr = ChS
-                    ' Opened only to read the aspect ratio. It is disposed at once, so the file is
-                    ' not kept open.
-                    Dim TestBitmap As Bitmap = New Bitmap(PicTureMap & Chordnames(PicNr))  'Pak de pic formaat.
+                    ' Opened only to read the aspect ratio, through a stream as below (Mono's
+                    ' Bitmap(path) misses the backslash paths). Both are disposed at once, so the
+                    ' file is not kept open.
+                    Dim TestStream As New IO.FileStream(PicTureMap & Chordnames(PicNr), IO.FileMode.Open)
+                    Dim TestBitmap As Bitmap = New Bitmap(TestStream)  'Pak de pic formaat.
                     PicVerhouding = TestBitmap.Width / TestBitmap.Height
                     TestBitmap.Dispose()
+                    TestStream.Close()
                     ' The step to the next picture is the zoomed width plus a 2 px gap, rounded
                     ' up. For example, height 100 with a 4:3 image gives a 133 px box and a 136 px
                     ' step.
@@ -495,9 +498,10 @@ Partial Public Class Scroller
         omap.RestoreDirectory = True
         omap.Multiselect = True
         If omap.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim sourcep As String = PicTureMap
-            ' With the trailing separator, the first call strips only that separator and the
-            ' second gives the parent of the instrument folder.
+            Dim sourcep As String = PicTureMap.Replace("\", IO.Path.DirectorySeparatorChar)
+            ' With the trailing separator (the system's, the one GetDirectoryName knows), the first
+            ' call strips only that separator and the second gives the parent of the instrument
+            ' folder.
             sourcep = IO.Path.GetDirectoryName(sourcep)
             sourcep = IO.Path.GetDirectoryName(sourcep)
             ' Rejects any source folder that starts with that parent folder, matching letter case

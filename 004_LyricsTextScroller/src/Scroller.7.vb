@@ -944,9 +944,10 @@ ReadNextLine:
         Dim TextLen As Integer = RichTextBox1.TextLength
         Dim i2 As Integer = 0
         Dim LastPos As Integer = RichTextBox1.Text.LastIndexOf("!!")
-        ' Each pass selects the next "!!" from i2 onward and moves i2 one past its start.
+        ' Each pass selects the next "!!" from i2 onward (Mono's Find does not select what it finds)
+        ' and moves i2 one past its start.
         While i2 < LastPos
-            RichTextBox1.Find("!!", i2, TextLen, RichTextBoxFinds.None)
+            RichTextBox1.Select(RichTextBox1.Find("!!", i2, TextLen, RichTextBoxFinds.None), 2)
             RichTextBox1.SelectionBackColor = Color.FromArgb(ColorWarningR, ColorWarningG, ColorWarningB)
             RichTextBox1.SelectionColor = Color.FromArgb(ColorWarningTR, ColorWarningTG, ColorWarningTB)
             i2 = RichTextBox1.Text.IndexOf("!!", i2) + 1
@@ -955,7 +956,7 @@ ReadNextLine:
         i2 = 0
         LastPos = RichTextBox1.Text.LastIndexOf(MsgEnd)
         ' Only the first occurrence of MsgEnd is coloured.
-        RichTextBox1.Find(MsgEnd, i2, TextLen, RichTextBoxFinds.None)
+        RichTextBox1.Select(RichTextBox1.Find(MsgEnd, i2, TextLen, RichTextBoxFinds.None), MsgEnd.Length)
         RichTextBox1.SelectionBackColor = Color.FromArgb(ColorEndR, ColorEndG, ColorEndB)
         RichTextBox1.SelectionColor = Color.FromArgb(ColorEndTR, ColorEndTG, ColorEndTB)
 
