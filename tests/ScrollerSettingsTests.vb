@@ -150,6 +150,8 @@ Public Class ScrollerSettingsTests
         scroller.AfbeeldingenImporterenToolStripMenuItem.PerformClick()
         Assert.Equal("newer", File.ReadAllText(Path.Combine(pictures, "C.png")))
         Assert.Equal("added", File.ReadAllText(Path.Combine(pictures, "D.png")))
+        ' The pictures folder opens in the file manager (bin/explorer.exe).
+        scroller.OpgeslagenAfbeeldingenToolStripMenuItem.PerformClick()
         Restart(scroller)
     End Sub
 

@@ -78,7 +78,9 @@ Partial Public Class Scroller
                 End Try
             Next
             MsgBox(Mnu(90) & " " & folderDlg.SelectedPath & "\" & Me.Text)
-            Process.Start("explorer.exe", folderDlg.SelectedPath & "\" & Me.Text)
+            ' Mono's Process.Start reads a "\" in the arguments as an escape, so the folder goes
+            ' with the system's separator.
+            Process.Start("explorer.exe", IO.Path.Combine(folderDlg.SelectedPath, Me.Text))
             VerbergCursor = Mvisible
         End If
     End Sub
@@ -315,7 +317,7 @@ Partial Public Class Scroller
             End If
         End If
         SetMouseVisible()
-        Process.Start("explorer.exe", PicTureMap)
+        Process.Start("explorer.exe", PicTureMap.Replace("\", IO.Path.DirectorySeparatorChar))
         VerbergCursor = Mvisible
     End Sub
 

@@ -239,7 +239,7 @@ Partial Public Class Scroller
     ''' When it is closed, the pictures are read again.
     ''' </summary>
     Private Sub ChordPictureMakerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChordPictureMakerToolStripMenuItem.Click
-        Dim Maker As String = "\ChordsPictureMaker.exe"
+        Dim Maker As String = "ChordsPictureMaker.exe"
         Dim Switch As String = ""
         Select Case Instrument
             Case "Banjo_5-Str" : Switch = "/B5"
@@ -248,11 +248,13 @@ Partial Public Class Scroller
             Case "Ukulele" : Switch = "/U"
             Case "Bouzouki" : Switch = "/B"
             Case "Mandola" : Switch = "/MA"
-            Case "Keyboard" : Maker = "\KeyboardTabsPictureMaker.exe"
+            Case "Keyboard" : Maker = "KeyboardTabsPictureMaker.exe"
         End Select
         TopMost = False
         SetMouseVisible()
-        Process.Start(Application.StartupPath & Maker, Switch).WaitForExit()
+        ' Joined by Path.Combine: under Mono a "\" in its path leaves the started program without
+        ' its own folder (and the libraries there).
+        Process.Start(IO.Path.Combine(Application.StartupPath, Maker), Switch).WaitForExit()
         VerbergCursor = Mvisible
         If AlwaysVisible Then TopMost = True
         ReadPics = True
