@@ -125,6 +125,7 @@ Public Class ScrollerSettingsTests
         scroller.ChordPictureMakerToolStripMenuItem.PerformClick()
         Assert.True(scroller.Panel1.Visible)
         Assert.Single(scroller.Controls.OfType(Of PictureBox)().Where(Function(p) p.Image IsNot Nothing))
+        Restart(scroller)
     End Sub
 
     <Fact>
