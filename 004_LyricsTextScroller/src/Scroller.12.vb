@@ -1,4 +1,4 @@
-﻿Imports System.Text, System.Globalization
+Imports System.Text, System.Globalization
 Imports System.Runtime.InteropServices
 Imports System.IO
 

@@ -56,6 +56,9 @@ Partial Public Class Scroller
         oTrackBar.Maximum = 16
         AddHandler oTrackBar.Scroll, AddressOf TrackBar_Scroll
         Dim oHost As New ToolStripControlHost(oTrackBar)
+        ' Mono finalizes the host after the Scroller is gone, and its Dispose then lays out the
+        ' disposed menu bar and ends the program.
+        GC.SuppressFinalize(oHost)
         MenuStrip1.Items.Add(oHost)
 
         'drumslag plaatsen op de menubar
