@@ -34,7 +34,7 @@ Partial Public Class Form1
         End If
         If FileToOpen = "" And TextIsChanged = False Then
             ExitScroller()
-            Process.Start(Application.StartupPath & "\LyricsTextScroller.exe", "/S")
+            Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsTextScroller.exe"), "/S")
             ' CloseCommand makes Form1_FormClosing return before its save prompt, since the user
             ' has already answered here.
             CloseCommand = True
@@ -50,7 +50,7 @@ Partial Public Class Form1
                         ExitScroller()
                         ' The path is appended straight after "/FromEditor" with no space or
                         ' quotes, so the whole argument is the prefix followed by the path.
-                        Process.Start(Application.StartupPath & "\LyricsTextScroller.exe", "/FromEditor" & FileToOpen)
+                        Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsTextScroller.exe"), "/FromEditor" & FileToOpen)
                         CloseCommand = True
                         Me.Close()
                         Exit Sub
@@ -75,7 +75,7 @@ Partial Public Class Form1
                         TextBox1.Text = IO.Path.GetDirectoryName(FileToOpen) & "\" & System.IO.Path.GetFileName(FileToOpen)
                         If System.IO.File.Exists(Application.StartupPath & "\LyricsTextScroller.exe") = True Then
                             ExitScroller()
-                            Process.Start(Application.StartupPath & "\LyricsTextScroller.exe", "/FromEditor" & FileToOpen)
+                            Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsTextScroller.exe"), "/FromEditor" & FileToOpen)
                             CloseCommand = True
                             Me.Close()
                             Exit Sub
@@ -105,7 +105,7 @@ Partial Public Class Form1
                             OpslaanToolStripMenuItem.Visible = True
                             If System.IO.File.Exists(Application.StartupPath & "\LyricsTextScroller.exe") = True Then
                                 ExitScroller()
-                                Process.Start(Application.StartupPath & "\LyricsTextScroller.exe", "/FromEditor" & FileToOpen)
+                                Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsTextScroller.exe"), "/FromEditor" & FileToOpen)
                                 CloseCommand = True
                                 Me.Close()
                                 Exit Sub
@@ -116,7 +116,7 @@ Partial Public Class Form1
         Else
             If FileToOpen <> "" Then
                 ExitScroller()
-                Process.Start(Application.StartupPath & "\LyricsTextScroller.exe", "/FromEditor" & FileToOpen)
+                Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsTextScroller.exe"), "/FromEditor" & FileToOpen)
                 MyBase.Dispose()
             End If
         End If
@@ -441,9 +441,9 @@ Partial Public Class Form1
         If System.IO.File.Exists(FileToOpen) Then
             ' The path is appended straight after "/BrowsFromEditor" with no separator. Without an
             ' existing file the scroller starts with no arguments.
-            Process.Start(Application.StartupPath & "\LyricsTextScroller.exe", "/BrowsFromEditor" & FileToOpen)
+            Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsTextScroller.exe"), "/BrowsFromEditor" & FileToOpen)
         Else
-            Process.Start(Application.StartupPath & "\LyricsTextScroller.exe")
+            Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsTextScroller.exe"))
         End If
     End Sub
 
