@@ -749,7 +749,7 @@ Partial Public Class Browser
         Try
 
             ' Every running LyricsEditor process is ended, so only the one started below remains.
-            For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
+            For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("LyricsEditor")
 
                 If process.ProcessName.Equals("LyricsEditor") Then
                     process.Kill()
@@ -775,7 +775,7 @@ Partial Public Class Browser
                 WriteIniFile()
 
 
-                System.Diagnostics.Process.Start(Application.StartupPath & "\LyricsEditor.exe", FileToOpen)
+                System.Diagnostics.Process.Start(Application.StartupPath & "\LyricsEditor.exe", Path.GetFullPath(FileToOpen))
 
             Else
                 MsgBox("LyricsEditor.exe " & Mnu(23))
@@ -813,13 +813,13 @@ Partial Public Class Browser
 
                 Exit Sub
             End If
-            For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
+            For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("LyricsEditor")
                 If process.ProcessName.Equals("LyricsEditor") Then
                     process.Kill()
                 End If
             Next process
             If System.IO.File.Exists(Application.StartupPath & "\LyricsEditor.exe") Then
-                System.Diagnostics.Process.Start(Application.StartupPath & "\LyricsEditor.exe", FileToOpen)
+                System.Diagnostics.Process.Start(Application.StartupPath & "\LyricsEditor.exe", Path.GetFullPath(FileToOpen))
             Else
                 MsgBox("LyricsEditor.exe " & Mnu(23))
             End If
