@@ -775,7 +775,7 @@ Partial Public Class Browser
                 WriteIniFile()
 
 
-                System.Diagnostics.Process.Start(Application.StartupPath & "\LyricsEditor.exe", Path.GetFullPath(FileToOpen))
+                System.Diagnostics.Process.Start(Path.Combine(Application.StartupPath, "LyricsEditor.exe"), Path.GetFullPath(FileToOpen))
 
             Else
                 MsgBox("LyricsEditor.exe " & Mnu(23))
@@ -819,7 +819,7 @@ Partial Public Class Browser
                 End If
             Next process
             If System.IO.File.Exists(Application.StartupPath & "\LyricsEditor.exe") Then
-                System.Diagnostics.Process.Start(Application.StartupPath & "\LyricsEditor.exe", Path.GetFullPath(FileToOpen))
+                System.Diagnostics.Process.Start(Path.Combine(Application.StartupPath, "LyricsEditor.exe"), Path.GetFullPath(FileToOpen))
             Else
                 MsgBox("LyricsEditor.exe " & Mnu(23))
             End If

@@ -45,7 +45,7 @@ Partial Public Class Scroller
         End If
 
         If File.Exists((Application.StartupPath) & "\LyricsEditor.exe") = True Then
-            Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsEditor.exe"), FileToOpen)
+            Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsEditor.exe"), IO.Path.GetFullPath(FileToOpen))
 
             ' CloseF1 True marks this close as the editor hand-off; the browser item closes with
             ' it False.
