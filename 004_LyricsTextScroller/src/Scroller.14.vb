@@ -18,9 +18,10 @@ Partial Public Class Scroller
         WriteIniFile()
         If AudioRepeat.Enabled Then
             ' When a repeat is running, playback jumps back to BeginPoint and the countdown
-            ' restarts with the new pause, so the change takes effect at once.
+            ' restarts with the new pause (seconds, two 500 ms ticks each), so the change takes
+            ' effect at once.
             Player.controls.currentPosition = BeginPoint
-            RepeatTick = RepeatPause
+            RepeatTick = RepeatPause * 2
             AudioRepeat.Stop()
             AudioRepeat.Start()
         End If
@@ -109,6 +110,7 @@ Partial Public Class Scroller
             If InStr(RichTextBox1.Lines(Lnum), MsgEnd) > 0 Then
                 ScrollTimerEnabled = False
                 EndScrolling = True
+                If Not NoFadeOut And (PlayerOn Or DrumPlays) Then FadeDrumOut.Start()
                 Exit Sub
             End If
         Catch

@@ -18,6 +18,7 @@ Partial Public Class Scroller
         If Instrument = "Keyboard" Then PicHeight = Beeldhoogte * 0.8 * VerhV Else PicHeight = Beeldhoogte * VerhV
         StopRepeatingToolStripMenuItem.PerformClick() ' to avoid running clock when new file is opened
         Fadedout = False
+        If FadeDrumOut.Enabled Then FadeDrumOut.Stop() : Player.settings.volume = VolumeSetting * 6.25
         If FileToOpen = "" Then
             LockWindowUpdate(IntPtr.Zero) 'end window handle to get error of network drop in title when ajusting font down
             Exit Sub
@@ -43,6 +44,8 @@ Partial Public Class Scroller
         If Not MetronoomSetOn Then
             MetronoomMaatdelen = 0
             MetronoomBeats.Enabled = False
+        Else
+            LeesMetronoomData() ' a metronome that is on takes the lyric's own tempo and pattern
         End If
         LastOpenFile = FileToOpen
         If Not TitleTooLong Then TempFontMaat = FM

@@ -792,7 +792,7 @@ Partial Public Class Scroller
     ''' Hides the settings menu while playing when AdjustMenu is set, and shows it when stopped or
     ''' ended. PlayerOn is True only for playing or paused.
     ''' </summary>
-    Private Sub Player_PlayStateChange(ByVal NewState As Integer)
+    Private Sub Player_PlayStateChange(ByVal NewState As Integer) Handles Player.PlayStateChange
 
         If Player.playState = WMPLib.WMPPlayState.wmppsPlaying And AdjustMenu = True Then
             LockWindowUpdate(Me.Handle)
