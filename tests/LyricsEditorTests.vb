@@ -369,7 +369,7 @@ Public Class LyricsEditorTests
         GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
     End Sub
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+    Friend Shared Sub WaitFor(condition As Func(Of Boolean))
         Dim until = Date.Now.AddSeconds(10)
         Do Until condition() OrElse Date.Now > until
             Application.DoEvents()
@@ -378,7 +378,7 @@ Public Class LyricsEditorTests
     End Sub
 
     ''' <summary>Writes a silent 1 kHz 8-bit mono WAV file of the given length.</summary>
-    Private Shared Function Wav(file As String, seconds As Integer) As String
+    Friend Shared Function Wav(file As String, seconds As Integer) As String
         Using w As New BinaryWriter(IO.File.Create(file))
             w.Write("RIFF".ToCharArray())
             w.Write(36 + 1000 * seconds)

@@ -38,10 +38,10 @@ Partial Public Class Scroller
     ''' Metronoom.dat, in the style of AudioFiles.dat, holds two lines per lyric: the lyric's path,
     ''' then the tempo in BPM, a space and the nine slots of Tellen as digits, e.g.
     ''' "120 322200000" (3 first beat, 2 rest of the first group, 1 second group, 0 no beat).
-    ''' A lyric's earlier pair is replaced.
+    ''' A lyric's earlier pair is replaced; with DelMetronoomData it is only removed.
     ''' </summary>
     Friend Sub DialogInput()
-        MetronoomBeatsWaarde = Dialog2.BPMWaarde.Value
+        If Not DelMetronoomData Then MetronoomBeatsWaarde = Dialog2.BPMWaarde.Value
         Dim Beats As String = ""
         For i As Integer = 0 To 8
             LoadedMetronoom(i) = Tellen(i)
@@ -60,8 +60,7 @@ Partial Public Class Scroller
             End If
         Loop
         Reader.Close()
-        Writer.WriteLine(FileToOpen)
-        Writer.WriteLine(MetronoomBeatsWaarde & " " & Beats)
+        If Not DelMetronoomData Then Writer.WriteLine(FileToOpen) : Writer.WriteLine(MetronoomBeatsWaarde & " " & Beats)
         Writer.Close()
         File.Delete(MetronoomDataFile)
         File.Move(UserMap & "\Temp.$$$", MetronoomDataFile)

@@ -19,6 +19,26 @@ Partial Public Class Scroller
         OpenAudio()
     End Sub
 
+    Private Sub AfspeelsnelheidToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AfspeelsnelheidToolStripMenuItem.Click
+        'afspeelsnelheid van de audio, bewaard in de lyric als "Rate»:"
+        TopMost = False
+        Timer2.Stop()
+        SetMouseVisible()
+        Dialog4.ShowDialog()
+        VerbergCursor = Mvisible
+        If Dialog4.DialogResult = Windows.Forms.DialogResult.OK Then
+            If Not IsDrumBeat Then Player.settings.rate = PlaySpeed
+            SaveData = PlaySpeed
+            InvoerData = "Rate»:"
+            DataOpslaanInLyric()
+        End If
+        Dialog4.Dispose()
+        If AlwaysVisible Then
+            TopMost = True
+            Timer2.Start()
+        End If
+    End Sub
+
     Private Sub FadeOutSpeedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FadeOutSpeedToolStripMenuItem.Click
         'snelheid van het uitfaden aan het einde van de lyric, 0 = niet uitfaden
         TopMost = False
@@ -150,9 +170,10 @@ Partial Public Class Scroller
             Dim LyrLine As String = Reader.ReadLine
             Dim DataLine As String = Reader.ReadLine & ""
             If UCase(LyrLine) = UCase(FileToOpen) And InStr(DataLine, " ") > 0 Then
-                MetronoomBeatsWaarde = Val(DataLine)
+                Dim Data() As String = Split(DataLine, " ")
+                MetronoomBeatsWaarde = Val(Data(0))
                 For i As Integer = 0 To 8
-                    LoadedMetronoom(i) = Val(Mid(DataLine, InStr(DataLine, " ") + 1 + i, 1))
+                    LoadedMetronoom(i) = Val(Mid(Data(1), i + 1, 1))
                     Tellen(i) = LoadedMetronoom(i)
                 Next
                 MetronoomBeats.Interval = Fix(60000 / MetronoomBeatsWaarde)
