@@ -54,6 +54,27 @@ Public Class ScrollerAudioTests
     End Sub
 
     <Fact>
+    Public Sub EachLyricOpensItsOwnAudioAfterADrumLoop()
+        NewDataFolder()
+        Dim drum = WriteLyric("drum.lyr")
+        Dim song = WriteLyric("song.lyr")
+        Dim beat = LyricsEditorTests.Wav(Path.ChangeExtension(drum, ".wav"), 2)
+        Dim audio = LyricsEditorTests.Wav(Path.ChangeExtension(song, ".wav"), 30)
+        Directory.CreateDirectory(UserMap())
+        Dim drum2 = WriteLyric("drum2.lyr")
+        Dim beat2 = LyricsEditorTests.Wav(Path.ChangeExtension(drum2, ".wav"), 2)
+        File.WriteAllLines(Path.Combine(UserMap(), "AudioFiles.dat"), {drum, "<DrumBeatFile>" & beat, song, audio, drum2, "<DrumBeatFile>" & beat2})
+        Scroller = OpenInScroller(drum)
+        Assert.Equal(beat, Scroller.WavFile)
+        Scroller.FileToOpen = song
+        Scroller.OpenLyr()
+        Assert.Equal(audio, Scroller.Player.URL)
+        Scroller.FileToOpen = drum2
+        Scroller.OpenLyr()
+        Assert.Equal(beat2, Scroller.WavFile)
+    End Sub
+
+    <Fact>
     Public Sub AudioSpeedSetsTheRateAndWritesItIntoTheLyric()
         Dim lyric = OpenWithAudio()
         Answer("OK|80")
@@ -105,6 +126,7 @@ Public Class ScrollerAudioTests
         Scroller = OpenInScroller(first)
         SetMetronome(3, 120)
         Scroller.AndereToolStripMenuItem.PerformClick()
+        Assert.True(Scroller.Enabled)
         Scroller.FileToOpen = second
         Scroller.OpenLyr()
         SetMetronome(2, 90)

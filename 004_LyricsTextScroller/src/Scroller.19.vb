@@ -193,6 +193,8 @@ Partial Public Class Scroller
         If MetronoomBeatsWaarde > 250 Then MetronoomBeatsWaarde = 250
         SetMouseVisible()
         Dialog2.ShowDialog()
+        ' Dialog2 disposes itself in its OK and Cancel; Mono then leaves this form disabled.
+        Enabled = True
         VerbergCursor = Mvisible
         If AlwaysVisible Then
             TopMost = True

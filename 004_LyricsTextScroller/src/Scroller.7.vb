@@ -143,10 +143,12 @@ Partial Public Class Scroller
                     Dim Readline As String = MP3File2.ReadLine
                     If InStr(Readline, "<DrumBeatFile>") = 1 Then
                         Readline = Mid(Readline, 15, Readline.Length)
+                        If Readline <> WavFile Then DrumLoaded = False ' another lyric's loop is read anew
                         Mp3File = Readline
                         IsDrumBeat = True
                     Else
                         Mp3File = Readline
+                        IsDrumBeat = False
                     End If
                     If File.Exists(Mp3File) Then Mp3FileExist = True
                 End If
