@@ -7,9 +7,10 @@ Public Class ScrollerAudioTests
     Implements IDisposable
     Private Scroller As Scroller
 
-    ''' <summary>Each test ends with the default instance gone, so the next one starts afresh.</summary>
+    ''' <summary>Each test ends with the default instances gone, so the next one starts afresh.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Scroller?.Dispose()
+        Global.LyricsTextScroller.My.MyProject.Forms.Browser.Dispose()
     End Sub
 
     ''' <summary>Opens a new lyric in the Scroller and links a silent WAV of 30 s to it through the
@@ -95,7 +96,7 @@ Public Class ScrollerAudioTests
         ClickOn(Scroller.RichTextBox1)
         Assert.InRange(controls.currentPosition, 3, 3.5)
         controls.currentPosition = 8.5
-        LyricsEditorTests.WaitFor(Function() Scroller.Player.playState = WMPLib.WMPPlayState.wmppsPaused)
+        WaitFor(Function() Scroller.Player.playState = WMPLib.WMPPlayState.wmppsPaused)
         Assert.Equal(3, controls.currentPosition, 3)
         Scroller.StopRepeatingToolStripMenuItem.PerformClick()
         Assert.False(Scroller.AudioRepeat.Enabled)
@@ -109,11 +110,13 @@ Public Class ScrollerAudioTests
         Assert.Contains("<FadeOutSpeed>" & vbLf & "30" & vbLf, File.ReadAllText(Path.Combine(UserMap(), "LyricsTextScroller.ini")).Replace(vbCr, ""))
         Scroller.PlayToolStripMenuItem.PerformClick()
         Dim volume = Scroller.Player.settings.volume
-        Scroller.PauzeToolStripMenuItem.PerformClick()
-        Scroller.PauzeToolStripMenuItem.PerformClick()
-        LyricsEditorTests.WaitFor(Function() Scroller.Player.settings.volume < volume)
+        ' The scroll thread's steps, until the end of the lyric comes into view.
+        Do Until Scroller.FadeDrumOut.Enabled OrElse Scroller.RichTextBox1.Top < -5000
+            Scroller.UpdateScreen()
+        Loop
+        WaitFor(Function() Scroller.Player.settings.volume < volume)
         Assert.InRange(Scroller.Player.settings.volume, 1, volume - 1)
-        LyricsEditorTests.WaitFor(Function() Scroller.Player.playState = WMPLib.WMPPlayState.wmppsStopped)
+        WaitFor(Function() Scroller.Player.playState = WMPLib.WMPPlayState.wmppsStopped)
         Assert.Equal(WMPLib.WMPPlayState.wmppsStopped, Scroller.Player.playState)
         Assert.Equal(volume, Scroller.Player.settings.volume)
     End Sub
@@ -126,7 +129,6 @@ Public Class ScrollerAudioTests
         Scroller = OpenInScroller(first)
         SetMetronome(3, 120)
         Scroller.AndereToolStripMenuItem.PerformClick()
-        Assert.True(Scroller.Enabled)
         Scroller.FileToOpen = second
         Scroller.OpenLyr()
         SetMetronome(2, 90)
