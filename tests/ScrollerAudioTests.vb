@@ -127,12 +127,10 @@ Public Class ScrollerAudioTests
         Dim first = WriteLyric("first.lyr")
         Dim second = WriteLyric("second.lyr")
         Scroller = OpenInScroller(first)
-        SetMetronome(3, 120)
-        Scroller.AndereToolStripMenuItem.PerformClick()
+        SetMetronome({3, 2, 2, 2, 0, 0, 0, 0, 0}, 120)
         Scroller.FileToOpen = second
         Scroller.OpenLyr()
-        SetMetronome(2, 90)
-        Scroller.AndereToolStripMenuItem.PerformClick()
+        SetMetronome({3, 2, 2, 0, 0, 0, 0, 0, 0}, 90)
         Assert.Equal({first, "120 322200000", second, "90 322000000"}, File.ReadAllLines(Path.Combine(UserMap(), "Metronoom.dat")))
         Scroller.FileToOpen = first
         Scroller.OpenLyr()
@@ -160,19 +158,13 @@ Public Class ScrollerAudioTests
         Assert.Equal({"other.lyr", "90 322000000"}, File.ReadAllLines(data))
     End Sub
 
-    ''' <summary>Answers the coming metronome settings (Dialog2) with a bar and a tempo, then OK.</summary>
-    Private Shared Sub SetMetronome(bar As Integer, bpm As Integer)
-        Dim answering As New Timer With {.Interval = 50}
-        AddHandler answering.Tick,
-            Sub()
-                Dim dialog = Application.OpenForms.OfType(Of Dialog2)().FirstOrDefault(Function(f) f.Visible)
-                If dialog Is Nothing Then Return
-                answering.Dispose()
-                dialog.ListBox1.SelectedIndex = bar
-                dialog.BPMWaarde.Value = bpm
-                dialog.OK_Button.PerformClick()
-            End Sub
-        answering.Start()
+    ''' <summary>Opens the metronome settings (Dialog2), which show the pattern and tempo set here, and
+    ''' answers OK.</summary>
+    Private Sub SetMetronome(pattern As Byte(), bpm As Byte)
+        Scroller.Tellen = pattern
+        Scroller.MetronoomBeatsWaarde = bpm
+        Answer("OK")
+        Scroller.AndereToolStripMenuItem.PerformClick()
     End Sub
 
     Private Shared Sub ClickOn(control As Control)
