@@ -370,7 +370,7 @@ Public Class LyricsEditorTests
     End Sub
 
     ''' <summary>Writes a silent 1 kHz 8-bit mono WAV file of the given length.</summary>
-    Private Shared Function Wav(file As String, seconds As Integer) As String
+    Friend Shared Function Wav(file As String, seconds As Integer) As String
         Using w As New BinaryWriter(IO.File.Create(file))
             w.Write("RIFF".ToCharArray())
             w.Write(36 + 1000 * seconds)
