@@ -68,7 +68,14 @@ Partial Public Class Scroller
     End Sub
 
     Private Sub EditorToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EditorToolStripMenuItem.Click
-        Call StartEditor()
+        ' Under Mono a window closed inside a menu bar click leaves the program running without
+        ' a window, so the editor is started once the click is over.
+        Dim AfterClick As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler AfterClick.Tick, Sub()
+                                        AfterClick.Dispose()
+                                        Call StartEditor()
+                                    End Sub
+        AfterClick.Start()
     End Sub 'Start editor
 
 #End Region
