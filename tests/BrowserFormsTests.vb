@@ -10,11 +10,11 @@ Public Class BrowserFormsTests
     <Fact>
     Public Sub NewFolderThroughDialog10RefusesEmptyNameAndRootlessPathAndStaysAfterRestart()
         NewDataFolder()
-        Run(NameOf(MakeNewFolder), NameOf(NewFolderListed))
+        RunScenarios(GetType(BrowserFormsTests), NameOf(MakeNewFolder), NameOf(NewFolderListed))
     End Sub
 
     Public Shared Sub MakeNewFolder()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Dim parent = Directory.CreateDirectory(Songs()).FullName
         Reply(Sub(f) Fill(f, parent, ""), Nothing, Sub(f) Fill(f, "relative", "New"), Nothing, Sub(f) Fill(f, parent, "New"))
         browser.MaakNieweMapToolStripMenuItem.PerformClick()
@@ -28,7 +28,7 @@ Public Class BrowserFormsTests
     End Sub
 
     Public Shared Sub NewFolderListed()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Assert.Contains(Path.Combine(Songs(), "New"), browser.ComboBox1.Items.Cast(Of String)())
     End Sub
 
@@ -37,14 +37,14 @@ Public Class BrowserFormsTests
     <Fact>
     Public Sub CopyConflictsFollowDialog11()
         NewDataFolder()
-        Run(NameOf(CopyWithEachAnswer))
+        RunScenarios(GetType(BrowserFormsTests), NameOf(CopyWithEachAnswer))
     End Sub
 
     Public Shared Sub CopyWithEachAnswer()
         Dim source = Folder("a", "b", "c", "d")
         Dim target = Folder()
         File.WriteAllLines(Path.Combine(UserMap(), "Maps.ini"), {source, target})
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         browser.ComboBox1.SelectedItem = source
         ' The answers and what the target then holds of a, b, c, d ("" when not copied).
         For Each choice In {({"Yes", "Yes"}, "a b c d"), ({"No", "No"}, "old b old d"), ({"All"}, "a b c d"),
@@ -70,7 +70,7 @@ Public Class BrowserFormsTests
     <Fact>
     Public Sub PasteSkipAllKeepsTheExistingFiles()
         NewDataFolder()
-        Run(NameOf(PasteSkippingAll))
+        RunScenarios(GetType(BrowserFormsTests), NameOf(PasteSkippingAll))
     End Sub
 
     Public Shared Sub PasteSkippingAll()
@@ -79,7 +79,7 @@ Public Class BrowserFormsTests
         File.WriteAllText(Path.Combine(target, "a.lyr"), "old")
         File.WriteAllText(Path.Combine(target, "c.lyr"), "old")
         File.WriteAllLines(Path.Combine(UserMap(), "Maps.ini"), {source, target})
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         browser.ComboBox1.SelectedItem = source
         For i = 0 To 3
             browser.ListBox1.SetSelected(i, True)
@@ -97,7 +97,7 @@ Public Class BrowserFormsTests
     <Fact>
     Public Sub SearchFindsByNameAndByTextAndOpensTheLyric()
         NewDataFolder()
-        Run(NameOf(SearchAndOpen))
+        RunScenarios(GetType(BrowserFormsTests), NameOf(SearchAndOpen))
     End Sub
 
     Public Shared Sub SearchAndOpen()
@@ -105,7 +105,7 @@ Public Class BrowserFormsTests
         File.WriteAllLines(Path.Combine(songs, "Apple.lyr"), File.ReadAllLines(WriteLyric("x.lyr")).Concat({"Down by the river"}))
         File.WriteAllLines(Path.Combine(songs, "Banana moon.lyr"), File.ReadAllLines(WriteLyric("x.lyr")))
         File.WriteAllLines(Path.Combine(UserMap(), "Maps.ini"), {songs})
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         browser.ZoekenToolStripMenuItem.PerformClick()
         Dim search = LyricsTextScroller.My.MyProject.Forms.ZoekenVenster
         Assert.True(search.Visible)
@@ -137,7 +137,7 @@ Public Class BrowserFormsTests
     <Fact>
     Public Sub SearchWindowTextsComeFromTheLanguageFile()
         NewDataFolder()
-        Run(NameOf(SearchInFileLanguage))
+        RunScenarios(GetType(BrowserFormsTests), NameOf(SearchInFileLanguage))
     End Sub
 
     Public Shared Sub SearchInFileLanguage()
@@ -146,7 +146,7 @@ Public Class BrowserFormsTests
         File.WriteAllLines(language, {"<LYRICSBROWSER>"}.Concat(Enumerable.Range(0, 65).Select(Function(i) "B" & i)).Concat({"<ZOEKENVENSTER>"}).Concat(Enumerable.Range(0, 8).Select(Function(i) "Z" & i)))
         File.WriteAllLines(Path.Combine(UserMap(), "Maps.ini"), {songs})
         File.WriteAllLines(Path.Combine(UserMap(), "LyricsTextScroller.ini"), {"<Language>", language})
-        Start()
+        StartBrowser()
         Dim search = LyricsTextScroller.My.MyProject.Forms.ZoekenVenster
         Assert.Equal("Z0 : " & songs, search.Text)
         Assert.Equal({"Z1", "Z2", "Z3", "Z4", "Z5", "Z6"}, {search.Label1.Text, search.RadioButton1.Text, search.RadioButton2.Text, search.Zoek_Button.Text, search.Open_Button.Text, search.Cancel_Button.Text})
@@ -157,18 +157,6 @@ Public Class BrowserFormsTests
         search.Zoek_Button.PerformClick()
         Assert.Equal(names, search.ListBox1.Items.Cast(Of String)())
     End Sub
-
-    Private Shared Sub Run(ParamArray scenarios() As String)
-        For Each scenario In scenarios
-            RunScenario(ProgramsFolder(), GetType(BrowserFormsTests).GetMethod(scenario))
-        Next
-    End Sub
-
-    Private Shared Function Start() As Browser
-        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
-        Answer()
-        Return Assert.IsType(Of Browser)(StartLyricsTextScroller())
-    End Function
 
     ''' <summary>The parent folder of the new folder, the same in each scenario of a test.</summary>
     Private Shared Function Songs() As String

@@ -11,11 +11,11 @@ Public Class BrowserTests
     <Fact>
     Public Sub AddedFoldersListTheirLyricsStayAfterRestartAndRemoveRewritesMapsIni()
         NewDataFolder()
-        Run(NameOf(AddTwoFolders), NameOf(RemoveOneFolder))
+        RunScenarios(GetType(BrowserTests), NameOf(AddTwoFolders), NameOf(RemoveOneFolder))
     End Sub
 
     Public Shared Sub AddTwoFolders()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Dim first = Folder("b.lyr", "a.lyr", "c.txt", "d.lyrx")
         Dim second = Folder("x.lyr")
         Add(browser, first)
@@ -28,7 +28,7 @@ Public Class BrowserTests
 
     Public Shared Sub RemoveOneFolder()
         Dim maps = File.ReadAllLines(Path.Combine(UserMap(), "Maps.ini"))
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Assert.Equal(maps, browser.ComboBox1.Items.Cast(Of String)())
         Assert.Equal(maps(1), browser.ComboBox1.SelectedItem)
         Assert.Equal({Nbsp & "x"}, Items(browser))
@@ -42,11 +42,11 @@ Public Class BrowserTests
     <Fact>
     Public Sub LyricOpensInTheScrollerByDoubleClickEnterMenuAndContextMenu()
         NewDataFolder()
-        Run(NameOf(OpenInTheScroller))
+        RunScenarios(GetType(BrowserTests), NameOf(OpenInTheScroller))
     End Sub
 
     Public Shared Sub OpenInTheScroller()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Add(browser, Path.GetDirectoryName(WriteLyric("Song.lyr")))
         SelectRows(browser, 0)
         Dim scroller = Global.LyricsTextScroller.My.MyProject.Forms.Scroller
@@ -77,7 +77,7 @@ Public Class BrowserTests
     End Sub
 
     Public Shared Sub OpenInTheEditor()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Dim lyrics = Folder("a.lyr", "b.lyr")
         Add(browser, lyrics)
         SelectRows(browser, 1)
@@ -93,11 +93,11 @@ Public Class BrowserTests
     <Fact>
     Public Sub DeleteAndRenameChangeTheFilesAndRenameTakesTheAudioPair()
         NewDataFolder()
-        Run(NameOf(DeleteAndRename))
+        RunScenarios(GetType(BrowserTests), NameOf(DeleteAndRename))
     End Sub
 
     Public Shared Sub DeleteAndRename()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Dim lyrics = Folder("a.lyr", "b.lyr", "c.lyr", "d.lyr", "a.mp3")
         Add(browser, lyrics)
         Audio(lyrics & "\a.lyr", Path.Combine(lyrics, "a.mp3"))
@@ -126,11 +126,11 @@ Public Class BrowserTests
     <Fact>
     Public Sub CopyAndMoveToAListedFolderTakeTheAudioPairs()
         NewDataFolder()
-        Run(NameOf(CopyAndMove))
+        RunScenarios(GetType(BrowserTests), NameOf(CopyAndMove))
     End Sub
 
     Public Shared Sub CopyAndMove()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Dim source = Folder("a.lyr", "b.lyr", "c.lyr", "a.mp3")
         Dim copies = Folder("c.lyr")
         Dim moved = Folder()
@@ -155,11 +155,11 @@ Public Class BrowserTests
     <Fact>
     Public Sub ClipboardCopyAndCutOfSeveralFilesPasteIntoTheShownFolder()
         NewDataFolder()
-        Run(NameOf(CopyCutAndPaste))
+        RunScenarios(GetType(BrowserTests), NameOf(CopyCutAndPaste))
     End Sub
 
     Public Shared Sub CopyCutAndPaste()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Dim source = Folder("a.lyr", "b.lyr", "c.lyr", "d.lyr")
         Dim target = Folder()
         Add(browser, target)
@@ -184,14 +184,14 @@ Public Class BrowserTests
         Dim home = Environment.GetEnvironmentVariable("HOME")
         Environment.SetEnvironmentVariable("HOME", NewDataFolder())
         Try
-            Run(NameOf(AddToFavourites), NameOf(FavouritesAfterRestart))
+            RunScenarios(GetType(BrowserTests), NameOf(AddToFavourites), NameOf(FavouritesAfterRestart))
         Finally
             Environment.SetEnvironmentVariable("HOME", home)
         End Try
     End Sub
 
     Public Shared Sub AddToFavourites()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Dim source = Folder("a.lyr", "b.lyr", "c.lyr", "a.mp3", "b.wav")
         Add(browser, source)
         Audio(source & "\a.lyr", Path.Combine(source, "a.mp3"), source & "\b.lyr", Path.Combine(source, "b.wav"))
@@ -208,7 +208,7 @@ Public Class BrowserTests
     End Sub
 
     Public Shared Sub FavouritesAfterRestart()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         browser.ComboBox1.SelectedIndex = 1
         Assert.Equal("My" & Nbsp & "Favorites", browser.ComboBox1.SelectedItem)
         Assert.Equal({Nbsp & "a", Nbsp & "b"}, Items(browser))
@@ -218,11 +218,11 @@ Public Class BrowserTests
     <Fact>
     Public Sub SaveAsCopiesOrMovesToTheChosenFileAndListsItsFolderButNotWhenCancelled()
         NewDataFolder()
-        Run(NameOf(SaveAs))
+        RunScenarios(GetType(BrowserTests), NameOf(SaveAs))
     End Sub
 
     Public Shared Sub SaveAs()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Dim source = Folder("a.lyr", "b.lyr")
         Dim target = Folder()
         Add(browser, source)
@@ -245,11 +245,11 @@ Public Class BrowserTests
     <Fact>
     Public Sub SettingsAreWrittenAndReadBackAfterRestart()
         NewDataFolder()
-        Run(NameOf(ChangeSettings), NameOf(SettingsAfterRestart))
+        RunScenarios(GetType(BrowserTests), NameOf(ChangeSettings), NameOf(SettingsAfterRestart))
     End Sub
 
     Public Shared Sub ChangeSettings()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Add(browser, Folder("a.lyr", "b.lyr"))
         Answer("OK|0")
         browser.AantalKolommenToolStripMenuItem.PerformClick()
@@ -272,7 +272,7 @@ Public Class BrowserTests
     End Sub
 
     Public Shared Sub SettingsAfterRestart()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Assert.False(browser.ListBox1.MultiColumn)
         Assert.Equal({"LyricsText 2", "20", "True"}, {browser.ListBox1.Font.Name, CStr(browser.ListBox1.Font.Size), CStr(browser.ListBox1.Font.Bold)})
         Assert.Equal(Color.FromArgb(1, 2, 3).ToArgb(), browser.ListBox1.ForeColor.ToArgb())
@@ -290,11 +290,11 @@ Public Class BrowserTests
     <Fact>
     Public Sub ExitKeepsEachFoldersSelectionAndTheRestartSelectsTheLastFile()
         NewDataFolder()
-        Run(NameOf(SelectAndExit), NameOf(SelectedAfterRestart))
+        RunScenarios(GetType(BrowserTests), NameOf(SelectAndExit), NameOf(SelectedAfterRestart))
     End Sub
 
     Public Shared Sub SelectAndExit()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Add(browser, Folder("a.lyr", "b.lyr", "c.lyr"))
         Add(browser, Folder("x.lyr", "y.lyr"))
         SelectRows(browser, 1)
@@ -307,25 +307,12 @@ Public Class BrowserTests
     End Sub
 
     Public Shared Sub SelectedAfterRestart()
-        Dim browser = Start()
+        Dim browser = StartBrowser()
         Assert.Equal(Nbsp & "c", browser.ListBox1.SelectedItem)
         Raise(browser.ComboBox1, "OnClick", EventArgs.Empty)
         browser.ComboBox1.SelectedIndex = 1
         Assert.Equal(Nbsp & "y", browser.ListBox1.SelectedItem)
     End Sub
-
-    ''' <summary>Runs each scenario, a Public Shared Sub of this class, in turn as a start of the
-    ''' program of its own.</summary>
-    Private Shared Sub Run(ParamArray scenarios() As String)
-        Array.ForEach(scenarios, Sub(scenario) RunScenario(ProgramsFolder(), GetType(BrowserTests).GetMethod(scenario)))
-    End Sub
-
-    ''' <summary>The Browser as the program starts it, in the scenario's process.</summary>
-    Private Shared Function Start() As Browser
-        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
-        Answer()
-        Return Assert.IsType(Of Browser)(StartLyricsTextScroller())
-    End Function
 
     ''' <summary>Adds folder to the Browser's list as the user does (Folder, Add folder).</summary>
     Private Shared Sub Add(browser As Browser, folder As String)

@@ -70,7 +70,7 @@ Public Class ScrollerKeysTests
         Wheel(box, 120)
         Assert.Equal(2, CDbl(scroller.Player.controls.currentPosition), 1)
         Assert.Equal(top, box.Top)
-        Close(scroller)
+        CloseScroller(scroller)
     End Sub
 
     <Fact>
@@ -102,7 +102,7 @@ Public Class ScrollerKeysTests
         scroller.SluitenToolStripMenuItem.PerformClick()
         Assert.Equal("", scroller.RichTextBox1.Text & scroller.FileToOpen)
         Assert.False(scroller.SluitenToolStripMenuItem.Enabled Or scroller.StartScrollerToolStripMenuItem.Enabled Or scroller.StopToolStripMenuItem1.Enabled)
-        Close(scroller)
+        CloseScroller(scroller)
     End Sub
 
     Private Shared Sub Press(scroller As Scroller, key As Keys)
@@ -137,10 +137,4 @@ Public Class ScrollerKeysTests
         IO.File.WriteAllBytes(file, header.SelectMany(AddressOf BitConverter.GetBytes).Concat(New Byte(1000 * seconds - 1) {}).ToArray())
         Return file
     End Function
-
-    ''' <summary>Closes the Scroller as the user does, and the Browser it hands back to.</summary>
-    Private Shared Sub Close(scroller As Scroller)
-        scroller.Close()
-        LyricsTextScroller.My.MyProject.Forms.Browser.Dispose()
-    End Sub
 End Class

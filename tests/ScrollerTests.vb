@@ -55,7 +55,7 @@ Public Class ScrollerTests
         scroller.ControleKey()
         WaitFor(Function() scroller.RichTextBox1.Top < top - 10)
         Assert.True(scroller.RichTextBox1.Top < top - 10)
-        Close(scroller)
+        CloseScroller(scroller)
     End Sub
 
     <Fact>
@@ -66,7 +66,7 @@ Public Class ScrollerTests
         Dim scroller = OpenInScroller(bad)
         Assert.Equal({bad & vbNewLine & scroller.Mnu(35)}, Seen)
         Assert.Equal("", scroller.RichTextBox1.Text)
-        Close(scroller)
+        CloseScroller(scroller)
     End Sub
 
     <Fact>
@@ -89,12 +89,6 @@ Public Class ScrollerTests
         Dim ini = File.ReadAllLines(Path.Combine(UserMap(), "LyricsTextScroller.ini"))
         Assert.Equal(Path.GetDirectoryName(song), ini(Array.IndexOf(ini, "<LastMp3Folder>") + 1))
         Assert.Equal(Path.GetDirectoryName(song), ini(Array.IndexOf(ini, "<BeatFolder>") + 1))
-        Close(scroller)
-    End Sub
-
-    ''' <summary>Closes the Scroller as the user does, and the Browser it hands back to.</summary>
-    Private Shared Sub Close(scroller As Scroller)
-        scroller.Close()
-        Global.LyricsTextScroller.My.MyProject.Forms.Browser.Dispose()
+        CloseScroller(scroller)
     End Sub
 End Class

@@ -110,6 +110,25 @@ Public Module TestSupport
         Return form
     End Function
 
+    ''' <summary>Runs each scenario, a Public Shared Sub of testClass, in turn as a start of the
+    ''' program of its own from bin/.</summary>
+    Public Sub RunScenarios(testClass As Type, ParamArray scenarios() As String)
+        Array.ForEach(scenarios, Sub(scenario) RunScenario(ProgramsFolder(), testClass.GetMethod(scenario)))
+    End Sub
+
+    ''' <summary>The Browser as the program starts it, in a scenario's process.</summary>
+    Public Function StartBrowser() As LyricsTextScroller.Browser
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+        Answer()
+        Return Assert.IsType(Of LyricsTextScroller.Browser)(StartLyricsTextScroller())
+    End Function
+
+    ''' <summary>Closes the Scroller as the user does, and the Browser it hands back to.</summary>
+    Public Sub CloseScroller(scroller As LyricsTextScroller.Scroller)
+        scroller.Close()
+        LyricsTextScroller.My.MyProject.Forms.Browser.Dispose()
+    End Sub
+
     ''' <summary>Writes a lyric into a new temporary folder; without lines a song that opens and
     ''' scrolls (30 chord lines over lyric lines after a title and a tempo).</summary>
     Public Function WriteLyric(name As String, ParamArray lines() As String) As String
