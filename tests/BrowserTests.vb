@@ -20,6 +20,7 @@ Public Class BrowserTests
         Dim second = Folder("x.lyr")
         Add(browser, first)
         Assert.Equal({Nbsp & "a", Nbsp & "b"}, Items(browser))
+        Add(browser, first)
         Add(browser, second)
         Assert.Equal({Nbsp & "x"}, Items(browser))
         Assert.Equal({first, second}, File.ReadAllLines(Path.Combine(UserMap(), "Maps.ini")))
@@ -65,13 +66,13 @@ Public Class BrowserTests
     End Sub
 
     ''' <summary>From a programs' folder whose LyricsEditor.exe writes its command line to editor.txt
-    ''' and stays a while, as the editor does.</summary>
+    ''' and stays, as the editor does.</summary>
     <Fact>
     Public Sub LyricOpensInTheEditorOfTheProgramsFolder()
         Dim data = NewDataFolder()
         Dim programs = Directory.CreateDirectory(Path.Combine(data, "programs")).FullName
         File.Copy(Path.Combine(ProgramsFolder(), "Interop.WMPLib.dll"), Path.Combine(programs, "Interop.WMPLib.dll"))
-        File.WriteAllText(Path.Combine(programs, "LyricsEditor.exe"), "#!/bin/sh" & vbLf & "printf '%s\n' ""$*"" >> ""$XDG_DATA_HOME/editor.txt""; sleep 2" & vbLf)
+        File.WriteAllText(Path.Combine(programs, "LyricsEditor.exe"), "#!/bin/sh" & vbLf & "exec 2>/dev/null; printf '%s\n' ""$*"" >> ""$XDG_DATA_HOME/editor.txt""; sleep 10" & vbLf)
         Process.Start("chmod", "+x " & Path.Combine(programs, "LyricsEditor.exe")).WaitForExit()
         RunScenario(programs, GetType(BrowserTests).GetMethod(NameOf(OpenInTheEditor)))
     End Sub
@@ -86,6 +87,8 @@ Public Class BrowserTests
         WaitFor(Function() File.Exists(editor))
         browser.EditorToolStripMenuItem.PerformClick()
         WaitFor(Function() File.ReadAllLines(editor).Length = 2)
+        ' The second start has ended the first editor.
+        Assert.Equal(1, Running(Path.Combine(Application.StartupPath, "LyricsEditor.exe")))
         Assert.Equal({Path.Combine(lyrics, "b.lyr"), Path.Combine(lyrics, "b.lyr")}, File.ReadAllLines(editor))
         Assert.Equal({"<SelectedFolder>", "0", lyrics, "<SelectLastFile>", "On", Nbsp & "b", "0"}, Ini())
     End Sub
@@ -176,6 +179,11 @@ Public Class BrowserTests
         browser.BestandPlakkenToolStripMenuItem1.PerformClick()
         Assert.Equal({Nbsp & "a", Nbsp & "b", Nbsp & "c", Nbsp & "d"}, Items(browser))
         Assert.Equal({"a.lyr", "b.lyr"}, Directory.GetFiles(source).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
+        ' Ctrl+A, and the key press that follows it unless it is suppressed.
+        Dim ctrlA As New KeyEventArgs(Keys.Control Or Keys.A)
+        Raise(browser.ListBox1, "OnKeyDown", ctrlA)
+        If Not ctrlA.SuppressKeyPress Then Raise(browser.ListBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(1)))
+        Assert.Equal(4, browser.ListBox1.SelectedItems.Count)
     End Sub
 
     ''' <summary>The favourites folder lies in My Documents, which is HOME under Mono.</summary>
@@ -235,10 +243,13 @@ Public Class BrowserTests
         browser.KopierenNaarAndereMapToolStripMenuItem.PerformClick()
         Assert.Equal("a.lyr", File.ReadAllText(Path.Combine(target, "copy.lyr")))
         Assert.Equal({source, target}, File.ReadAllLines(Path.Combine(UserMap(), "Maps.ini")))
+        Assert.Equal(target, Ini().SkipWhile(Function(line) line <> "<LastSaveFolder>").ElementAt(1))
         SelectRows(browser, 1)
-        Answer("Save|" & Path.Combine(target, "moved.lyr"))
+        Dim other = Folder()
+        Answer("Save|" & Path.Combine(other, "moved.lyr"))
         Choose(browser.BestandVerplaatsenNaarToolStripMenuItem1, "Select a folder")
-        Assert.Equal("b.lyr", File.ReadAllText(Path.Combine(target, "moved.lyr")))
+        Assert.Equal("b.lyr", File.ReadAllText(Path.Combine(other, "moved.lyr")))
+        Assert.Equal(other, Ini().SkipWhile(Function(line) line <> "<LastSaveFolder>").ElementAt(1))
         Assert.Equal({Nbsp & "a"}, Items(browser))
     End Sub
 
@@ -259,6 +270,7 @@ Public Class BrowserTests
         Assert.False(browser.ListBox1.MultiColumn)
         Pick(New Font("LyricsText 2", 20, FontStyle.Bold))
         browser.LettertypeToolStripMenuItem.PerformClick()
+        Assert.Equal(browser.ListBox1.Font.Height, browser.ListBox1.ItemHeight)
         Pick(Color.FromArgb(1, 2, 3))
         browser.LettertypeKleur.PerformClick()
         Pick(Color.FromArgb(4, 5, 6))
@@ -266,6 +278,8 @@ Public Class BrowserTests
         Assert.Equal(Color.FromArgb(4, 5, 6), browser.BackColor)
         SelectRows(browser, 1)
         browser.UitToolStripMenuItem.PerformClick()
+        browser.DeutschToolStripMenuItem.PerformClick()
+        Assert.Equal({"Auf", "Aus"}, {browser.AanToolStripMenuItem.Text, browser.UitToolStripMenuItem.Text})
         browser.NederlandsToolStripMenuItem.PerformClick()
         Assert.Equal("Map", browser.MapToolStripMenuItem.Text)
         browser.AfsluitenToolStripMenuItem.PerformClick()
@@ -275,6 +289,7 @@ Public Class BrowserTests
         Dim browser = StartBrowser()
         Assert.False(browser.ListBox1.MultiColumn)
         Assert.Equal({"LyricsText 2", "20", "True"}, {browser.ListBox1.Font.Name, CStr(browser.ListBox1.Font.Size), CStr(browser.ListBox1.Font.Bold)})
+        Assert.Equal(browser.ListBox1.Font.Height, browser.ListBox1.ItemHeight)
         Assert.Equal(Color.FromArgb(1, 2, 3).ToArgb(), browser.ListBox1.ForeColor.ToArgb())
         Assert.Equal(Color.FromArgb(4, 5, 6).ToArgb(), browser.ListBox1.BackColor.ToArgb())
         Assert.Equal("Map", browser.MapToolStripMenuItem.Text)

@@ -63,6 +63,10 @@ Public Class LyricsEditorTests
         Answer("Open|" & Path.Combine(data, "song.rtf"))
         form.OpenenToolStripMenuItem.PerformClick()
         Assert.Equal({"Title", "C   G", "la", ""}, form.RichTextBox1.Lines)
+        form.RichTextBox1.Text = "Title" & vbLf & "C   G" & vbLf & "li"
+        form.OpslaanToolStripMenuItem.PerformClick()
+        Assert.Equal({"Title", "C   G", "li"}, File.ReadAllLines(Path.Combine(data, "song.lyr")))
+        Assert.StartsWith("{\rtf1\ansi", File.ReadAllText(Path.Combine(data, "song.rtf")))
         form.Dispose()
     End Sub
 
@@ -165,14 +169,14 @@ Public Class LyricsEditorTests
         box.Select(0, 0)
         form.WaarschuwingInvoerenToolStripMenuItem.PerformClick()
         Assert.Equal({"!!Title", "Am     F°", "la la" & ChrW(160)}, box.Lines)
-        box.Text = "one two"
+        box.Text = "oné two"
         box.Select(0, 4)
         form.KnippenToolStripMenuItem1.PerformClick()
         box.Select(3, 0)
         form.PlakkenToolStripMenuItem.PerformClick()
-        Assert.Equal("twoone ", box.Text)
+        Assert.Equal("twooné ", box.Text)
         form.OngedaanMakenToolStripMenuItem1.PerformClick()
-        Assert.NotEqual("twoone ", box.Text)
+        Assert.NotEqual("twooné ", box.Text)
         form.AllesSelecterenToolStripMenuItem.PerformClick()
         form.KopierenToolStripMenuItem1.PerformClick()
         Assert.Equal(box.Text, Clipboard.GetText())
@@ -326,6 +330,8 @@ Public Class LyricsEditorTests
         form.OpenenToolStripMenuItem.PerformClick()
         form.LeeslyricsToolStripMenuItem.PerformClick()
         Assert.True(form.IsDisposed)
+        ' The second TextScroller has ended the LyricsTextScroller of the first.
+        Assert.Equal(1, Running(Path.Combine(Application.StartupPath, "LyricsTextScroller.exe")))
         form = EditorWith(Path.Combine(data, "typed.lyr"))
         form.RichTextBox1.Text = "Words"
         Answer("Yes")
@@ -385,11 +391,11 @@ Public Class LyricsEditorTests
 
     ''' <summary>Runs scenario, a Public Shared Sub of this class, in a process of its own started
     ''' from a new folder with args as its command line. A stand-in LyricsTextScroller.exe there
-    ''' writes the arguments of each start as a line of scroller.txt in the data folder.</summary>
+    ''' writes the arguments of each start as a line of scroller.txt in the data folder and stays.</summary>
     Private Shared Sub RunApart(scenario As String, ParamArray args() As String)
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "editor-" & Guid.NewGuid().ToString("N"))).FullName
         Dim scroller = Path.Combine(folder, "LyricsTextScroller.exe")
-        File.WriteAllText(scroller, "#!/bin/sh" & vbLf & "echo ""$*"" >> ""$XDG_DATA_HOME/scroller.txt""" & vbLf)
+        File.WriteAllText(scroller, "#!/bin/sh" & vbLf & "exec 2>/dev/null; echo ""$*"" >> ""$XDG_DATA_HOME/scroller.txt""; sleep 10" & vbLf)
         Process.Start("chmod", "+x " & scroller).WaitForExit()
         RunScenario(folder, GetType(LyricsEditorTests).GetMethod(scenario), args)
         Directory.Delete(folder, True)

@@ -108,6 +108,8 @@ Public Class PictureMakerTests
                 Assert.True(HasInk(bmp, New Rectangle(0, 0, bmp.Width, 82)), "no name")
                 Assert.True(HasInk(bmp, New Rectangle(0, 112, 44, 80)), "no fret number")
             End Using
+            Type(form, "TextBox2", "7")
+            Assert.False(Find(form, "Label3").Visible)
         End Using
     End Sub
 
@@ -204,6 +206,8 @@ Public Class PictureMakerTests
                 Assert.Equal(Black, bmp.GetPixel(21, 80))
                 Assert.True(HasInk(bmp, New Rectangle(0, 0, bmp.Width, 48)), "no name")
             End Using
+            Type(form, "TextBox1", "7")
+            Assert.False(Find(form, "OpslaanLabel").Visible)
         End Using
     End Sub
 

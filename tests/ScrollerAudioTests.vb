@@ -75,13 +75,22 @@ Public Class ScrollerAudioTests
         Assert.Equal(beat2, Scroller.WavFile)
     End Sub
 
+    ''' <summary>Another lyric's audio without a rate plays at 1; reopened, the lyric plays at its own.</summary>
     <Fact>
-    Public Sub AudioSpeedSetsTheRateAndWritesItIntoTheLyric()
+    Public Sub AudioSpeedSetsTheRateAndWritesItIntoTheLyricForTheReopening()
         Dim lyric = OpenWithAudio()
         Answer("OK|80")
         Scroller.AfspeelsnelheidToolStripMenuItem.PerformClick()
         Assert.Equal(0.8, Scroller.Player.settings.rate, 3)
         Assert.Equal({"My song", "Rate»:0.8", "Tempo:120"}, File.ReadAllLines(lyric).Take(3))
+        Dim other = WriteLyric("other.lyr")
+        File.AppendAllLines(Path.Combine(UserMap(), "AudioFiles.dat"), {other, LyricsEditorTests.Wav(Path.ChangeExtension(other, ".wav"), 30)})
+        For Each opened In {(other, 1.0), (lyric, 0.8)}
+            Scroller.FileToOpen = opened.Item1
+            Scroller.OpenLyr()
+            Scroller.PlayToolStripMenuItem.PerformClick()
+            Assert.Equal(opened.Item2, Scroller.Player.settings.rate, 3)
+        Next
     End Sub
 
     <Fact>
@@ -100,6 +109,7 @@ Public Class ScrollerAudioTests
         Assert.Equal(3, controls.currentPosition, 3)
         Scroller.StopRepeatingToolStripMenuItem.PerformClick()
         Assert.False(Scroller.AudioRepeat.Enabled)
+        Assert.Equal(WMPLib.WMPPlayState.wmppsPlaying, Scroller.Player.playState)
     End Sub
 
     <Fact>

@@ -37,6 +37,37 @@ Public Class ScrollerKeysTests
         Assert.True(scroller.IsDisposed And browser.IsDisposed)
     End Sub
 
+    ''' <summary>Down held while scrolling, as Timer4 ticks for as long as it is held, then Up, as
+    ''' Timer1 ticks after it: the speed shown stays in its range and is the pace of the scroll.</summary>
+    <Fact>
+    Public Sub HeldDownStaysUnder251AndUpAfterItSlowsTheRunningScroll()
+        NewDataFolder()
+        RunScenarios(GetType(ScrollerKeysTests), NameOf(HoldDownThenUp))
+    End Sub
+
+    ''' <summary>The program's start measures the processor, which sets the scroll's pace.</summary>
+    Public Shared Sub HoldDownThenUp()
+        StartBrowser()
+        Dim scroller = OpenInScroller(WriteLyric("Song.lyr"))
+        scroller.ControleKey()
+        Press(scroller, Keys.Down)
+        For i = 1 To 150
+            Tick(scroller.Timer4)
+        Next
+        Release(scroller, Keys.Down)
+        Assert.InRange(CInt(scroller.TempoAandidingToolStripMenuItem1.Text), 240, 251)
+        Dim fast = Moved(scroller)
+        Press(scroller, Keys.Up)
+        Release(scroller, Keys.Up)
+        For i = 1 To 320
+            Tick(scroller.Timer1)
+        Next
+        Assert.InRange(CInt(scroller.TempoAandidingToolStripMenuItem1.Text), 24, 26)
+        Dim slow = Moved(scroller)
+        Assert.True(slow * 3 < fast, fast & " then " & slow & " pixels")
+        CloseScroller(scroller)
+    End Sub
+
     <Fact>
     Public Sub WheelMovesTheTextOrTheAudioWhileARepeatPointIsChosen()
         NewDataFolder()
@@ -121,6 +152,17 @@ Public Class ScrollerKeysTests
     Private Shared Sub Raise(control As Control, handler As String, e As EventArgs)
         GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
     End Sub
+
+    Private Shared Sub Tick(timer As Timer)
+        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The pixels the lyric scrolls up in two seconds.</summary>
+    Private Shared Function Moved(scroller As Scroller) As Integer
+        Dim top = scroller.RichTextBox1.Top
+        Pump(2000)
+        Return top - scroller.RichTextBox1.Top
+    End Function
 
     ''' <summary>Handles the form's messages for the given time, or until condition holds.</summary>
     Private Shared Sub Pump(milliseconds As Integer, Optional condition As Func(Of Boolean) = Nothing)

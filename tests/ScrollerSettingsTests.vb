@@ -30,6 +30,8 @@ Public Class ScrollerSettingsTests
         Assert.Equal(chosen(1).Item3, scroller.RichTextBox1.BackColor)
         Assert.Equal(chosen(3).Item3, TextColourAt(scroller, "!!"))
         Assert.Equal(chosen(5).Item3, TextColourAt(scroller, "Lyric"))
+        Assert.Equal(Color.FromArgb(0, 250, 250), TextColourAt(scroller, "Am"))
+        Assert.Equal(chosen(0).Item3, TextColourAt(scroller, "li li"))
         Assert.NotEqual(Color.Aqua, scroller.StandaardKleurToolStripMenuItem.BackColor)
         Restart(scroller)
     End Sub

@@ -90,6 +90,18 @@ Public Module TestSupport
         End Using
     End Sub
 
+    ''' <summary>How many processes run program, a file's path, by their command lines.</summary>
+    Public Function Running(program As String) As Integer
+        Return Directory.GetDirectories("/proc").Count(
+            Function(folder)
+                Try
+                    Return File.ReadAllText(Path.Combine(folder, "cmdline")).Split(ChrW(0)).Contains(program)
+                Catch
+                    Return False
+                End Try
+            End Function)
+    End Function
+
     ''' <summary>bin/, where the four programs, their stand-ins and the tests are built.</summary>
     Public Function ProgramsFolder() As String
         Return Path.GetDirectoryName(GetType(TestSupport).Assembly.Location)

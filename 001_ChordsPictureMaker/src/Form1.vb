@@ -1041,6 +1041,7 @@ filled:
             Exit Sub
 
         End If
+        Label3.Visible = False
         ' Backspace removes the character before the caret. AddBack stops the insert below.
         If TChar = Chr(8) Then
             TChar = ""

@@ -602,6 +602,7 @@ Partial Public Class Form1
         If TextBox1.Text.Length = sel And Asc(InputStr) = 0 Then Exit Sub
         ' Escape and Enter are ignored, so the multiline TextBox never gets a line break.
         If Asc(InputStr) = 27 Or Asc(InputStr) = 13 Then Exit Sub
+        OpslaanLabel.Visible = False
         Dim RecPostion As Boolean = False
         temptext = TextBox1.Text
         If Not TBbegin Then

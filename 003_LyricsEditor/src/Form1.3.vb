@@ -272,6 +272,8 @@ Partial Public Class Form1
     Private Sub OpslaanToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles OpslaanToolStripMenuItem.Click
         ' After New, FileToOpen is empty and Save does nothing until Save As sets a path.
         If FileToOpen <> "" Then
+            ' As on closing, a non-.lyr file is saved beside the original under a .lyr name.
+            If UCase(Path.GetExtension(FileToOpen)) <> ".LYR" Then FileToOpen = Path.GetDirectoryName(FileToOpen) & "\" & Path.GetFileNameWithoutExtension(FileToOpen) & ".lyr"
 
             Dim varTL As Integer
             Dim t As String
@@ -317,7 +319,7 @@ Partial Public Class Form1
 
         If Clipboard.ContainsText Then
 
-            Dim content As String = Clipboard.GetDataObject().GetData(DataFormats.Text)
+            Dim content As String = Clipboard.GetText()
             ' Tabs become three spaces, the same as when loading and checking.
             content = content.Replace(Chr(9), "   ")
             ' Only the trailing line breaks are removed, e.g. "a" & vbCrLf gives "a", but "a" &
@@ -704,13 +706,13 @@ cancel:
     End Sub
 
     ''' <summary>
-    ''' Ends every running process whose name is exactly LyricsTextScroller; any error, such as a
-    ''' process that has already exited, is ignored.
+    ''' Ends every running LyricsTextScroller; any error, such as a process that has already
+    ''' exited, is ignored.
     ''' </summary>
     Private Sub ExitScroller()
         Try
             For Each p As Process In Process.GetProcesses
-                If p.ProcessName.Equals("LyricsTextScroller") Then
+                If RunsProgram(p, "LyricsTextScroller") Then
                     p.Kill()
                 End If
             Next
@@ -718,4 +720,16 @@ cancel:
 
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Whether p runs the program Name: by its process name on Windows, and under Mono, where every
+    ''' program's process is named after mono, by the exe on its command line (/proc/id/cmdline).
+    ''' </summary>
+    Private Function RunsProgram(ByVal p As Process, ByVal Name As String) As Boolean
+        Try
+            Return p.ProcessName.Equals(Name) OrElse File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0)).Any(Function(a) Path.GetFileName(a) = Name & ".exe")
+        Catch
+            Return False
+        End Try
+    End Function
 End Class

@@ -341,6 +341,8 @@ Partial Public Class Browser
             If OpenedFromEditor Then FileToOpen = CMDLine
 
             'Bepaal het aantal regels.
+            ' The rows are as high as the font, as Windows draws them (Mono keeps the set height).
+            ListBox1.ItemHeight = ListBox1.Font.Height
             ItemsPerColumn = CByte(Math.Floor(ListBox1.ClientSize.Height / ListBox1.ItemHeight))
 
             If File.Exists(UserPath & "\SelectedFiles.dat") Then
@@ -601,6 +603,7 @@ Partial Public Class Browser
             File.Delete(UserPath & "\$$$.$$$")
 
             'Bepaal het aantal regels nu de fontmaat is veranderd.
+            ListBox1.ItemHeight = ListBox1.Font.Height
             ItemsPerColumn = CByte(Math.Floor(ListBox1.ClientSize.Height / ListBox1.ItemHeight))
             LockWindowUpdate(0)
 
@@ -749,9 +752,9 @@ Partial Public Class Browser
         Try
 
             ' Every running LyricsEditor process is ended, so only the one started below remains.
-            For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("LyricsEditor")
+            For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
 
-                If process.ProcessName.Equals("LyricsEditor") Then
+                If RunsProgram(process, "LyricsEditor") Then
                     process.Kill()
                 End If
             Next process
@@ -786,6 +789,18 @@ Partial Public Class Browser
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Whether p runs the program Name: by its process name on Windows, and under Mono, where every
+    ''' program's process is named after mono, by the exe on its command line (/proc/id/cmdline).
+    ''' </summary>
+    Private Function RunsProgram(ByVal p As Process, ByVal Name As String) As Boolean
+        Try
+            Return p.ProcessName.Equals(Name) OrElse File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0)).Any(Function(a) Path.GetFileName(a) = Name & ".exe")
+        Catch
+            Return False
+        End Try
+    End Function
+
     Private Sub ReaderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReaderToolStripMenuItem.Click
         Try
             If ListBox1.SelectedIndex > -1 Then
@@ -813,8 +828,8 @@ Partial Public Class Browser
 
                 Exit Sub
             End If
-            For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("LyricsEditor")
-                If process.ProcessName.Equals("LyricsEditor") Then
+            For Each process As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses
+                If RunsProgram(process, "LyricsEditor") Then
                     process.Kill()
                 End If
             Next process

@@ -493,8 +493,8 @@ Partial Public Class Browser
             Mnu(36) = "Diese Zeichen werden nicht in den Dateinamen erlaubt"
             Mnu(37) = "Edit-Datei"
             Mnu(38) = "Selektion behalten"
-            Mnu(39) = "Aus"
-            Mnu(40) = "Auf"
+            Mnu(39) = "Auf"
+            Mnu(40) = "Aus"
             Mnu(41) = "Kopieren Sie die Datei in"
             Mnu(42) = "Version"
             ' Help-Eng.chm, since German also gets the English help file.

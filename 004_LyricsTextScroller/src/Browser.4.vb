@@ -433,6 +433,7 @@ Partial Public Class Browser
         If Path.GetDirectoryName(FileToCopy) = Path.GetDirectoryName(dlg.FileName) Then Vernieuwen()
         ListBox1.Focus()
 
+        LastSavedFolder = Path.GetDirectoryName(dlg.FileName)
         IniMainData = "<LastSaveFolder>"
         Inidata1 = LastSavedFolder
         Inidata2 = ""

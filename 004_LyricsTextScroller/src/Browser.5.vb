@@ -283,6 +283,7 @@ fileexists:
                 FilePlakken()
             End If
             If e.Modifiers = Keys.Control And e.KeyCode = Keys.A Then
+                e.SuppressKeyPress = True
                 For i = 0 To ListBox1.Items.Count - 1
                     ListBox1.SetSelected(i, True)
                 Next

@@ -18,9 +18,10 @@ Partial Public Class Browser
         Dim FavorFolderFound As Boolean = False
         Dim SaveFirstFavorFolder As Boolean = False
         Dim X As Integer
+        SaveComBoBox = True
         For M = 0 To ComboBox1.Items.Count - 1
             ' The match ignores case. A folder already in the list clears SaveComBoBox so Maps.ini
-            ' is not rewritten; this method never sets it back to True.
+            ' is not rewritten.
             If UCase(ComboBox1.Items(M)) = UCase(LastDir) Then
                 SaveComBoBox = False
             End If
@@ -446,6 +447,7 @@ Partial Public Class Browser
             Vernieuwen()
         End If
         ListBox1.Focus()
+        LastSavedFolder = Path.GetDirectoryName(SaveFilenameDialog.FileName)
         IniMainData = "<LastSaveFolder>"
         Inidata1 = LastSavedFolder
         Inidata2 = ""

@@ -160,6 +160,7 @@ Partial Public Class Scroller
                 TempoAandidingToolStripMenuItem1.Text = SpeedInterval
             Else
                 TempInterval *= 1.008
+                ScrollTime *= 1.008 ' the scroll thread's pace follows TempInterval
                 SpeedInterval = IntervalVerhouding / (TempInterval / 10)
                 TempoAandidingToolStripMenuItem1.Text = SpeedInterval
             End If
@@ -168,10 +169,11 @@ Partial Public Class Scroller
 
     Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
         If SpeedCorOff = False And EndScrolling = False Then
-            ' Lowers TempInterval by 0.8% per tick while the ratio stays under 251. This runs in
-            ' the opposite direction to Timer1_Tick.
-            If IntervalVerhouding / (TempInterval * 0.992) < 251 Then
+            ' Lowers TempInterval by 0.8% per tick while the resulting speed stays under 251. This
+            ' runs in the opposite direction to Timer1_Tick.
+            If IntervalVerhouding / (TempInterval / 10 * 0.992) < 251 Then
                 TempInterval *= 0.992
+                ScrollTime *= 0.992
             End If
             ' Each tick grows the box by one pixel and raises it by one pixel, which moves the
             ' text up one line of pixels. The height limit stays just under Int32.MaxValue.

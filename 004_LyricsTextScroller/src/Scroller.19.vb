@@ -105,6 +105,8 @@ Partial Public Class Scroller
     Private Sub StopRepeatingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopRepeatingToolStripMenuItem.Click
         'herhalen stoppen, tempo menu terugzetten
         AudioRepeat.Stop()
+        ' A stop during the repeat pause plays on, as the pause's countdown would have.
+        If RepeatTick > 0 Then RepeatTick = 0 : Player.controls.play()
         AudioPosition.Stop()
         Repeating = False
         TakeBeginPoint = False

@@ -160,8 +160,9 @@ Partial Public Class Scroller
             CanPlay = True
             If IsDrumBeat Then AfspeelsnelheidToolStripMenuItem.Text = Mnu(130)
             If Not IsDrumBeat Then Player.URL = Mp3File 'load URL (mp3 or WMV) in the player
-            'Wav file reading
-            If IsDrumBeat And Not DrumLoaded Then
+            ' The lyric's "Rate»:" is read for its audio, and for a drum loop when it is loaded anew.
+            If Not (IsDrumBeat And DrumLoaded) Then
+                PlaySpeed = 1
                 Dim ReadWav As New StreamReader(FileToOpen)
                 Dim Wavcount As Byte = 0
                 Dim Wavline As String = ""
@@ -184,8 +185,7 @@ Partial Public Class Scroller
                 Try
                     ' Scales VolumeSetting to the player's 0 to 100 volume; 16 gives 100.
                     Player.settings.volume = VolumeSetting * 6.25
-                    WavFile = Mp3File
-                    DrumLoaded = True
+                    If IsDrumBeat Then WavFile = Mp3File : DrumLoaded = True
                     PlayToolStripMenuItem.DisplayStyle = ToolStripItemDisplayStyle.Image
                 Catch ex As Exception
                     SetMouseVisible()
@@ -815,6 +815,9 @@ ReadNextLine:
         TheLineType = 0
         RichTextBox1.ForeColor = Color.FromArgb(ColorTR, ColorTG, ColorTB)
         TypeFound = False
+        ' One Font object for all lines: under Mono every new Font set on the box recolours all
+        ' its text in ForeColor.
+        Dim LineFont As New Font(UsedFont, FM, RichTextBox1.Font.Style)
         For i As Integer = 1 To n ' NOT SHOW COLORED LINES NOR IN A COMMENT LINE
             ' A marker at the end of a line (*, *2, *3 or *4) picks the lyric colour and is
             ' removed before display.
@@ -875,7 +878,7 @@ ReadNextLine:
             'PLACE IN THE RICHTEXTBOX
             Select Case TheLine
                 Case 6 ' Comment lines to be printed white
-                    RichTextBox1.Font = New Font(UsedFont, FM, RichTextBox1.Font.Style)
+                    RichTextBox1.Font = LineFont
                     If i > 1 Then
                         If Len(Regels(i)) > 0 Then
                             RichTextBox1.AppendText(vbCrLf & Regels(i))
@@ -888,7 +891,7 @@ ReadNextLine:
                     ' Setting SelectionColor before AppendText colours the appended text, so each
                     ' colour must come before its append.
                     RichTextBox1.SelectionColor = Color.FromArgb(ColorTR, ColorTG, ColorTB)
-                    RichTextBox1.Font = New Font(UsedFont, FM, RichTextBox1.Font.Style)
+                    RichTextBox1.Font = LineFont
                     If i = 1 Then RichTextBox1.AppendText(Regels(i))
                     If i > 1 Then RichTextBox1.AppendText(vbCrLf & Regels(i))
 
@@ -898,7 +901,7 @@ ReadNextLine:
                         RichTextBox1.SelectionColor = Color.FromArgb(ColorAR, ColorAG, ColorAB)
                         RichTextBox1.AppendText(vbCrLf & Chords(i))
                     End If
-                    RichTextBox1.Font = New Font(UsedFont, FM, RichTextBox1.Font.Style)
+                    RichTextBox1.Font = LineFont
                     RichTextBox1.SelectionColor = Color.FromArgb(ColorCR3R, ColorCR3G, ColorCR3B)
                     If i = 1 Then RichTextBox1.AppendText(Regels(i))
                     If i > 1 Then RichTextBox1.AppendText(vbCrLf & Regels(i))
@@ -908,7 +911,7 @@ ReadNextLine:
                         RichTextBox1.SelectionColor = Color.FromArgb(ColorAR, ColorAG, ColorAB)
                         RichTextBox1.AppendText(vbCrLf & Chords(i))
                     End If
-                    RichTextBox1.Font = New Font(UsedFont, FM, RichTextBox1.Font.Style)
+                    RichTextBox1.Font = LineFont
                     RichTextBox1.SelectionColor = Color.FromArgb(ColorCR2R, ColorCR2G, ColorCR2B)
                     If i = 1 Then RichTextBox1.AppendText(Regels(i))
                     If i > 1 Then RichTextBox1.AppendText(vbCrLf & Regels(i))
@@ -918,13 +921,13 @@ ReadNextLine:
                         RichTextBox1.SelectionColor = Color.FromArgb(ColorAR, ColorAG, ColorAB)
                         RichTextBox1.AppendText(vbCrLf & Chords(i))
                     End If
-                    RichTextBox1.Font = New Font(UsedFont, FM, RichTextBox1.Font.Style)
+                    RichTextBox1.Font = LineFont
                     RichTextBox1.SelectionColor = Color.FromArgb(ColorCRR, ColorCRG, ColorCRB)
                     If i = 1 Then RichTextBox1.AppendText(Regels(i))
                     If i > 1 Then RichTextBox1.AppendText(vbCrLf & Regels(i))
 
                 Case 1 'only if lyric linetitles and empty lines are lyrics
-                    RichTextBox1.Font = New Font(UsedFont, FM, RichTextBox1.Font.Style)
+                    RichTextBox1.Font = LineFont
                     RichTextBox1.SelectionColor = Color.FromArgb(ColorAR, ColorAG, ColorAB)
                     If i = 1 Then RichTextBox1.AppendText(Chords(i)) 'first line
                     If i > 1 Then RichTextBox1.AppendText(vbCrLf & Chords(i))
