@@ -7,9 +7,10 @@ Public Class ScrollerAudioTests
     Implements IDisposable
     Private Scroller As Scroller
 
-    ''' <summary>Each test ends with the default instances gone, so the next one starts afresh.</summary>
+    ''' <summary>Each test ends with the Scroller closed as the user does, which closes its player,
+    ''' and the default instances gone, so the next one starts afresh.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Scroller?.Dispose()
+        If Scroller IsNot Nothing Then CloseScroller(Scroller)
         Global.LyricsTextScroller.My.MyProject.Forms.Browser.Dispose()
     End Sub
 
