@@ -515,7 +515,9 @@ Partial Public Class Browser
 
             LockWindowUpdate(Me.Handle)
             ListBox1.Font = FontDialog1.Font
-            ListBox1.Font = FontDialog1.Font
+            ListBox1.ItemHeight = ListBox1.Font.Height
+            ' A copy, as Mono's FontDialog disposes the font it holds when the next choice replaces it.
+            ListBox1.Font = New Font(FontDialog1.Font, FontDialog1.Font.Style)
 
             If File.Exists(UserPath & "\$$$.$$$") Then
                 File.Delete(UserPath & "\$$$.$$$")
@@ -603,7 +605,6 @@ Partial Public Class Browser
             File.Delete(UserPath & "\$$$.$$$")
 
             'Bepaal het aantal regels nu de fontmaat is veranderd.
-            ListBox1.ItemHeight = ListBox1.Font.Height
             ItemsPerColumn = CByte(Math.Floor(ListBox1.ClientSize.Height / ListBox1.ItemHeight))
             LockWindowUpdate(0)
 
