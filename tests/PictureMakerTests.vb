@@ -90,7 +90,8 @@ Public Class PictureMakerTests
         NewDataFolder()
         Using form As Form = Shown(New ChordsPictureMaker.Form1)
             Type(form, "TextBox2", "5")
-            Type(form, "TextBox1", "am/g")
+            ' Ctrl+A and Ctrl+V reach the box as control characters, which never enter the name.
+            Type(form, "TextBox1", ChrW(1) & "am/g" & ChrW(22))
             Assert.Equal("Am/G", Find(form, "TextBox1").Text)
             Click(form, "PictureBox14")
             ClickGrid(form, 70, 350)
@@ -141,12 +142,16 @@ Public Class PictureMakerTests
     Public Sub FretNumberZeroTakesTheNumberAway()
         NewDataFolder()
         Using form As Form = Shown(New ChordsPictureMaker.Form1)
+            Dim width As Integer = Find(form, "Panel1").Width
             Type(form, "TextBox2", "10")
             Assert.True(Find(form, "Label2").Visible)
             CType(Find(form, "TextBox2"), TextBox).SelectionStart = 1
             Type(form, "TextBox2", vbBack)
             Assert.Equal("", Find(form, "TextBox2").Text)
             Assert.False(Find(form, "Label2").Visible)
+            ' The margin of the number goes with it.
+            Assert.Equal(width, Find(form, "Panel1").Width)
+            Assert.Equal(0, Find(form, "PictureBox1").Left)
         End Using
     End Sub
 

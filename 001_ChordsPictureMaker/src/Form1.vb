@@ -372,6 +372,8 @@ Public Class Form1
                     MsgBox(Mnu(7), MsgBoxStyle.Critical)
                     Exit Sub
                 End If
+            Finally
+                bmpScreenCapture.Dispose()
             End Try
             PictureBox1.SendToBack()
             PictureBox2.BringToFront()
@@ -564,7 +566,7 @@ Public Class Form1
                 CirkelLoaded5 = False
                 PictureBox6.Location = New Point(PictureBox13.Location.X, 134)
             End If
-            If p.Y > 177 And p.Y < 277 Then
+            If p.Y > 177 And p.Y < 227 Then
                 Crossloaded5 = True
                 CirkelLoaded5 = False
                 PictureBox6.Visible = True
@@ -967,9 +969,14 @@ filled:
 
 
         ' MaxLength does not limit text set in code. Instead, any key other than Backspace, Left
-        ' or Right on a two-character box clears it first, and the number starts over.
+        ' or Right on a two-character box clears it first, with the number and its margin, and the
+        ' number starts over.
         If TextBox2.TextLength > 1 And e.KeyCode <> Keys.Back And e.KeyCode <> Keys.Left And e.KeyCode <> Keys.Right Then
             TextBox2.Text = ""
+            TBNul()
+            Nrvoor = False
+            Shift = 0
+            TB1Check()
         End If
 
         ' Delete never reaches KeyPress, so it is handled here by hand. It removes the character
@@ -1100,6 +1107,7 @@ filled:
             TextBox2.Text = ""
             Label2.Text = ""
             Label2.Visible = False
+            TBNul()
             Nrvoor = False
             Shift = 0
             TB1Check()
@@ -1300,8 +1308,9 @@ filled:
     Private Sub KeyInput()
         sel = TextBox1.SelectionStart
         If TextBox1.Text.Length = sel And Asc(InputStr) = 0 Then Exit Sub
-        ' Esc and Enter never enter the name, even though the box is multiline.
-        If Asc(InputStr) = 27 Or Asc(InputStr) = 13 Then Exit Sub
+        ' Esc, Enter and the other control characters (Ctrl+A, Ctrl+V, ...) never enter the name,
+        ' even though the box is multiline. Backspace is applied below.
+        If Char.IsControl(InputStr) And InputStr <> Chr(8) Then Exit Sub
         Dim AddBack As Boolean = False
         temptext = TextBox1.Text
 
