@@ -434,6 +434,8 @@ Partial Public Class Form1
                     MsgBox(mnu(5), MsgBoxStyle.Critical)
                     Exit Sub
                 End If
+            Finally
+                myBitmap.Dispose()
             End Try
             TextBox1.SendToBack()
             HN1.BringToFront()
@@ -600,8 +602,9 @@ Partial Public Class Form1
     Private Sub KeyInput()
         sel = TextBox1.SelectionStart
         If TextBox1.Text.Length = sel And Asc(InputStr) = 0 Then Exit Sub
-        ' Escape and Enter are ignored, so the multiline TextBox never gets a line break.
-        If Asc(InputStr) = 27 Or Asc(InputStr) = 13 Then Exit Sub
+        ' Escape, Enter and the other control characters (Ctrl+A, Ctrl+V, ...) are ignored, so the
+        ' multiline TextBox never gets a line break. Backspace is applied below.
+        If Char.IsControl(InputStr) And InputStr <> vbBack Then Exit Sub
         OpslaanLabel.Visible = False
         Dim RecPostion As Boolean = False
         temptext = TextBox1.Text
