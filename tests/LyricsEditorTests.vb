@@ -190,6 +190,20 @@ Public Class LyricsEditorTests
     End Sub
 
     <Fact>
+    Public Sub MarkAndMarginTakeTheCaretsLineAtItsStart()
+        NewDataFolder()
+        Dim form = Editor()
+        Dim box = form.RichTextBox1
+        box.Text = Join({"Title", "la la", "li li"}, vbLf)
+        box.Select(box.GetFirstCharIndexFromLine(1), 0)
+        form.TweedeKleurMarkeertekenInvoerenToolStripMenuItem.PerformClick()
+        box.Select(box.GetFirstCharIndexFromLine(2), 0)
+        form.MargeAanSelectieToolStripMenuItem.PerformClick()
+        Assert.Equal({"Title", "la la*2", " li li"}, box.Lines)
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub MarginRefusesFourSpacesAndIndentsTheLastChordLine()
         NewDataFolder()
         Dim form = Editor()
@@ -302,6 +316,23 @@ Public Class LyricsEditorTests
         Assert.Equal(height, form.RichTextBox1.Height)
         Assert.Equal(0, CInt(player.playState))
         Assert.Equal({"<LastOpenLyrDir>", data}, File.ReadAllLines(Path.Combine(UserMap(), "LyricsTextScroller.ini")))
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AudioSliderWaitsForTheMediaLength()
+        Dim data = NewDataFolder()
+        Dim form = Editor()
+        Dim player As Object = form.GetType().GetProperty("Player", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+        Dim tick = GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Answer("Open|" & Wav(Path.Combine(data, "song.wav"), 40))
+        form.OpenMp3ToolStripMenuItem.PerformClick()
+        ' A tick while the media still opens, its duration 0 as the player then reports it.
+        player.currentMedia.duration = 0
+        tick.Invoke(form.Timer1, {EventArgs.Empty})
+        player.currentMedia.duration = 40
+        tick.Invoke(form.Timer1, {EventArgs.Empty})
+        Assert.Equal(40, form.TrackBar2.Maximum)
         form.Dispose()
     End Sub
 

@@ -562,9 +562,9 @@ Partial Public Class Form1
         If RichTextBox1.Text.Length > 0 Then
             Dim einde As Integer
             Dim start As Integer
-            ' The last line of the range is the one holding the last selected character. The first
-            ' line of the range is the caret's line.
-            einde = RichTextBox1.GetLineFromCharIndex(RichTextBox1.SelectionStart + RichTextBox1.SelectionLength - 1)
+            ' The last line of the range is the one holding the last selected character, or the
+            ' caret's line when nothing is selected. The first line of the range is the caret's line.
+            einde = RichTextBox1.GetLineFromCharIndex(RichTextBox1.SelectionStart + Math.Max(RichTextBox1.SelectionLength - 1, 0))
             start = RichTextBox1.GetLineFromCharIndex(RichTextBox1.GetFirstCharIndexOfCurrentLine())
             ' The selection is cleared so the first Paste cannot overwrite the selected text.
             RichTextBox1.SelectionLength = 0

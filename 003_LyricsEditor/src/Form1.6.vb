@@ -17,9 +17,8 @@ Partial Public Class Form1
         If RichTextBox1.Text.Length > 0 Then
             Sel = RichTextBox1.SelectionStart
             Sel2 = RichTextBox1.SelectionLength
-            ' With an empty selection this looks at the character before the caret. If the caret
-            ' is at the start of a line, ls is the line above, and no line gets changed.
-            Dim ls As Integer = RichTextBox1.GetLineFromCharIndex(RichTextBox1.SelectionStart + RichTextBox1.SelectionLength - 1)
+            ' With an empty selection ls is the caret's line.
+            Dim ls As Integer = RichTextBox1.GetLineFromCharIndex(RichTextBox1.SelectionStart + Math.Max(RichTextBox1.SelectionLength - 1, 0))
             Dim lst As Integer = RichTextBox1.GetLineFromCharIndex(RichTextBox1.GetFirstCharIndexOfCurrentLine())
             For i As Integer = 0 To RichTextBox1.Lines.Length - 1
                 ' If any line in range starts with four spaces, has no run of five spaces and has
@@ -104,14 +103,14 @@ Partial Public Class Form1
         ' The slider range is set once per opened file, in whole seconds, with one tenth of the
         ' length as the large step.
         If Player.openState <> WMPOpenState.wmposUndefined Then
-            ' An exception is ignored. Mp3Open then stays False, so the setup is tried again on
-            ' the next tick.
+            ' An exception is ignored. Mp3Open then stays False, as it does while the media is still
+            ' opening and its duration reads 0, so the setup is tried again on the next tick.
             Try
                 If Not Mp3Open Then
                     TrackBar2.Maximum = Player.currentMedia.duration
                     TrackBar2.TickFrequency = Player.currentMedia.duration
                     TrackBar2.LargeChange = TrackBar2.Maximum / 10
-                    Mp3Open = True
+                    Mp3Open = Player.currentMedia.duration > 0
                 End If
                 TrackBar2.Value = CInt(Fix(Player.controls.currentPosition))
             Catch
