@@ -400,17 +400,16 @@ Partial Public Class Form1
                             Exit Sub
                         Else
                             OpenMetCodeTabel.Visible = True
-                            Dim sr1 As StreamReader
-                            sr1 = New StreamReader(FileToOpen, System.Text.Encoding.UTF8)
-                            Do While sr1.Peek() <> -1
-                                lines(LineCount) = sr1.ReadLine()
-                                Do While InStr(lines(LineCount), vbTab) > 0
-                                    TextisChanged1 = True
-                                    lines(LineCount) = lines(LineCount).Replace(vbTab, "   ")
+                            Using sr1 As StreamReader = New StreamReader(FileToOpen, System.Text.Encoding.UTF8)
+                                Do While sr1.Peek() <> -1
+                                    lines(LineCount) = sr1.ReadLine()
+                                    Do While InStr(lines(LineCount), vbTab) > 0
+                                        TextisChanged1 = True
+                                        lines(LineCount) = lines(LineCount).Replace(vbTab, "   ")
+                                    Loop
+                                    LineCount = LineCount + 1
                                 Loop
-                                LineCount = LineCount + 1
-                            Loop
-                            sr1.Close()
+                            End Using
                         End If
                     End If
                 Catch

@@ -245,9 +245,9 @@ Partial Public Class Form1
             OpslaanToolStripMenuItem.Visible = True
             ResetToolStripMenuItem.Visible = True
 
-            ' SameFolder turns True when this save uses the same folder as before, which skips the
+            ' SameFolder is True when this save uses the same folder as before, which skips the
             ' ini write below.
-            If SaveFolder = Path.GetDirectoryName(SaveFileDialog1.FileName) Then SameFolder = True
+            SameFolder = (SaveFolder = Path.GetDirectoryName(SaveFileDialog1.FileName))
             SaveFolder = Path.GetDirectoryName(SaveFileDialog1.FileName)
 
             TextIsChanged = False
@@ -645,13 +645,14 @@ cancel:
         Dim sr As StreamReader = New StreamReader(FileToOpen, System.Text.Encoding.UTF8)
         Dim i As Integer = 0
         ' This local array and the TL below hide the fields of the same names, so FormatToLyr's
-        ' data is left as it is. The buffer holds indices 0 to 2000.
+        ' data is left as it is. The buffer holds indices 0 to 2000 and grows for a longer file.
         Dim lines(2000) As String
         For j As Integer = 0 To 2000
             lines(j) = ""
         Next
         RichTextBox1.Text = ""
         Do While sr.Peek <> -1
+            If i > UBound(lines) Then ReDim Preserve lines(i)
             lines(i) = sr.ReadLine()
             Do While InStr(lines(i), Chr(9)) > 0
                 TextisChanged1 = True

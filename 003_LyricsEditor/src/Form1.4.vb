@@ -117,7 +117,8 @@ Partial Public Class Form1
             If FileToOpen <> "" Then
                 ExitScroller()
                 Process.Start(IO.Path.Combine(Application.StartupPath, "LyricsTextScroller.exe"), "/FromEditor" & FileToOpen)
-                MyBase.Dispose()
+                CloseCommand = True
+                Me.Close()
             End If
         End If
     End Sub

@@ -41,6 +41,7 @@ Partial Public Class Form1
                     lynmbr = lynmbr + 1
                 End While
                 On Error GoTo 0
+                sr.Close()
                 ' A missing marker also ends up here. After the inner loop reaches the end,
                 ' ReadLine returns Nothing, which compares equal to "" and sets Begin. An empty
                 ' line anywhere in the block is treated as an error in the same way.
