@@ -89,9 +89,9 @@ Partial Class Scroller
     ''' first when the click must land on a given spot.
     ''' </summary>
     <DllImport("user32", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)>
-    Public Shared Sub mouse_event(ByVal dwFlags As Long, ByVal dx As Long, ByVal dy As Long, ByVal cButtons As Long, ByVal dwExtraInfo As Long)
+    Public Shared Sub mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
     End Sub
-    Declare Function SetKeyboardState Lib "user32.dll" (ByVal lpKeyState As Byte) As Long 'Declaration
+    Declare Function SetKeyboardState Lib "user32.dll" (ByVal lpKeyState() As Byte) As Integer 'Declaration
     ''' <summary>
     ''' A full click is LEFTDOWN followed by LEFTUP. Sending only the down flag leaves the button
     ''' held for the whole system until an up event follows. The two flags can be Or'ed into a

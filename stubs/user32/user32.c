@@ -8,9 +8,9 @@
 
 int LockWindowUpdate(void *hWnd) { return 1; }
 int SetCursorPos(int x, int y) { return 1; }
-void mouse_event(long flags, long dx, long dy, long buttons, long extra) { }
+void mouse_event(int flags, int dx, int dy, int buttons, int extra) { }
 int HideCaret(int hWnd) { return 1; }
-long SetKeyboardState(unsigned char keyState) { return 1; }
+int SetKeyboardState(unsigned char *keyState) { return 1; }
 
 static KeySym keysym_of(int vk)
 {
