@@ -68,6 +68,19 @@ Public Class ScrollerKeysTests
         CloseScroller(scroller)
     End Sub
 
+    ''' <summary>The numpad's plus and minus are taken before the form's KeyDown: the message loop
+    ''' asks PreProcessMessage first, and a taken key goes no further.</summary>
+    <Fact>
+    Public Sub PlusAndMinusAreTakenBeforeTheKeyDown()
+        NewDataFolder()
+        Dim scroller = OpenInScroller(WriteLyric("Song.lyr"))
+        For Each key In {Keys.Add, Keys.Subtract}
+            Dim message = Windows.Forms.Message.Create(scroller.Handle, &H100, New IntPtr(key), IntPtr.Zero)
+            Assert.True(scroller.PreProcessMessage(message))
+        Next
+        CloseScroller(scroller)
+    End Sub
+
     <Fact>
     Public Sub WheelMovesTheTextOrTheAudioWhileARepeatPointIsChosen()
         NewDataFolder()

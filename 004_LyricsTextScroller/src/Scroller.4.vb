@@ -21,16 +21,16 @@ Partial Public Class Scroller
 		' through unchanged.
 		Select Case keyData
 			Case Keys.Add
-				keyData = Keys.Clear
+				Return True
 			Case Keys.Subtract
-				keyData = Keys.Clear
+				Return True
 			Case Keys.Return
-				keyData = Keys.Clear
 				' Closing waits for FormLoaded, so an Enter pressed while the display is still
 				' loading leaves it open.
 				If FormLoaded Then Me.Close()
+				Return True
 
 		End Select
-		keyData = Keys.Clear
+		Return MyBase.ProcessCmdKey(msg, keyData)
 	End Function
 End Class
