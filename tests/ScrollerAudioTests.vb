@@ -95,6 +95,15 @@ Public Class ScrollerAudioTests
     End Sub
 
     <Fact>
+    Public Sub DisconnectingAudioDropsTheLinkAndPutsNoRateIntoTheLyric()
+        Dim lyric = OpenWithAudio()
+        Answer("Yes")
+        Scroller.Mp3bestandOntkoppelen.PerformClick()
+        Assert.Empty(File.ReadAllLines(Path.Combine(UserMap(), "AudioFiles.dat")))
+        Assert.DoesNotContain(File.ReadAllLines(lyric), Function(line) line.StartsWith("Rate"))
+    End Sub
+
+    <Fact>
     Public Sub RepeatJumpsBackFromTheEndPointToTheBeginPoint()
         OpenWithAudio()
         Scroller.PlayToolStripMenuItem.PerformClick()

@@ -186,10 +186,10 @@ Partial Public Class Scroller
                 Dim Opgeslagen As Boolean = False
                 Do Until sr.peek = -1
                     i += 1
-                    If i = 2 And InStr(Lezen, "___") = 0 And InStr(Lezen, "---") = 0 Then
+                    If i = 2 And InStr(Lezen, "___") = 0 And InStr(Lezen, "---") = 0 And AudioRemove = False Then
                         sw.WriteLine(InvoerData & SaveData)
                         Opgeslagen = True
-                    ElseIf i = 3 And Opgeslagen = False Then
+                    ElseIf i = 3 And Opgeslagen = False And AudioRemove = False Then
                         sw.WriteLine(InvoerData & SaveData)
                     End If
                     sw.WriteLine(Lezen)
