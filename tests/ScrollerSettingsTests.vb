@@ -94,13 +94,18 @@ Public Class ScrollerSettingsTests
             Assert.Equal({instrument.Item2}, Section("<Instrument>", 1))
             Assert.True(Directory.Exists(Path.Combine(UserMap(), "Chords", instrument.Item2)))
         Next
-        ' The keyboard's pictures show from its folder, and once turned off they stay off.
+        ' The keyboard's pictures show from its folder, once turned off they stay off, and once
+        ' turned on again they stay on.
         Assert.True(scroller.Panel1.Visible)
         Assert.Single(scroller.Controls.OfType(Of PictureBox)().Where(Function(p) p.Image IsNot Nothing))
         scroller.UitToolStripMenuItem3.PerformClick()
         scroller.MandolaToolStripMenuItem.PerformClick()
         scroller.KeyboardToolStripMenuItem.PerformClick()
         Assert.False(scroller.Panel1.Visible)
+        scroller.AanToolStripMenuItem3.PerformClick()
+        scroller.MandolaToolStripMenuItem.PerformClick()
+        scroller.KeyboardToolStripMenuItem.PerformClick()
+        Assert.True(scroller.Panel1.Visible)
         Restart(scroller)
     End Sub
 
@@ -155,6 +160,25 @@ Public Class ScrollerSettingsTests
         Assert.Equal("added", File.ReadAllText(Path.Combine(pictures, "D.png")))
         ' The pictures folder opens in the file manager (bin/explorer.exe).
         scroller.OpgeslagenAfbeeldingenToolStripMenuItem.PerformClick()
+        Restart(scroller)
+    End Sub
+
+    <Fact>
+    Public Sub MovingThePictureFolderCopiesThePicturesItLacksAfterNone()
+        Dim data = NewDataFolder()
+        Dim scroller = Open(WriteLyric("Song.lyr", Song))
+        Dim pictures = Path.Combine(UserMap(), "Chords", "Guitar")
+        Array.ForEach({"A.png", "B.png", "C.png"}, Sub(name) Picture(Path.Combine(pictures, name)))
+        ' The first picture that the copy meets is in the new folder already.
+        Dim target = Directory.CreateDirectory(Path.Combine(data, "moved", "Chords", "Guitar")).FullName
+        Dim first = New DirectoryInfo(pictures).GetFiles("*.png")(0).Name
+        File.WriteAllText(Path.Combine(target, first), "older")
+        ' Yes, the folder, yes, Guitar's notice, None (skip the existing ones), the closing message.
+        Answer("Yes")
+        ChooseFolder(Path.Combine(data, "moved"), "Yes", "OK", "None", "OK")
+        scroller.SelectFolderToolStripMenuItem.PerformClick()
+        Assert.Equal("older", File.ReadAllText(Path.Combine(target, first)))
+        Assert.Equal(3, Directory.GetFiles(target, "*.png").Length)
         Restart(scroller)
     End Sub
 

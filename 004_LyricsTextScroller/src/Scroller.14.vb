@@ -489,13 +489,13 @@ Einde:
     End Sub
 
     ''' <summary>
-    ''' Copies every png file from CopyFromFolder to CopyToFolder. An empty source returns without a
-    ''' message and leaves StopCopy unchanged.
+    ''' Copies every png file from CopyFromFolder to CopyToFolder. An empty or missing source returns
+    ''' without a message and leaves StopCopy unchanged.
     ''' </summary>
     Sub DoCopy()
         RichTextBox1.Cursor = Cursors.WaitCursor
         Dim dirInfo As New System.IO.DirectoryInfo(CopyFromFolder)
-        Dim fileInfoArray As System.IO.FileInfo() = dirInfo.GetFiles("*.png")
+        Dim fileInfoArray As System.IO.FileInfo() = If(dirInfo.Exists, dirInfo.GetFiles("*.png"), New System.IO.FileInfo() {})
         If fileInfoArray.Length = 0 Then
             RichTextBox1.Cursor = Cursors.Default
             Exit Sub
@@ -548,6 +548,8 @@ Einde:
                             MsgBox(Mnu(154))
                             VerbergCursor = Mvisible
                             Exit Sub
+                        ' Ignore (none) skips every later file that already exists; the missing
+                        ' ones are still copied.
                         Case Windows.Forms.DialogResult.Ignore
                             OverwriteAll = True
                         ' Retry stays set for the rest of the loop, so every later file is copied
@@ -570,7 +572,7 @@ Einde:
                     Dialog11.Dispose()
                 End If
                 'Copy Or OverWrite file?
-                If OverwriteAll = False And (Copy Or Retry) Then
+                If Not (OverwriteAll And System.IO.File.Exists(CopyToFolder & fileInfoArray(intFilesLoop).Name)) And (Copy Or Retry) Then
                     FileCopy(CopyFromFolder & "\" & fileInfoArray(intFilesLoop).Name, CopyToFolder & fileInfoArray(intFilesLoop).Name)
                 End If
             Catch ex As Exception
