@@ -121,6 +121,8 @@ Partial Public Class Scroller
                 If ChS = 24 Then fits = True
                 ' Drops the control from an earlier call or pass before this slot is rebuilt.
                 Me.Controls.Remove(ChordPic(ChS))                     ' Verwijder conrol voor het geval ze al aangemaakt is.
+                ChordPic(ChS)?.Image?.Dispose()
+                ChordPic(ChS)?.Dispose()
                 If Chordnames(ChS) <> "" Then
                     PicNr = ChS
                     ' Opened only to read the aspect ratio, through a stream as below (Mono's
@@ -144,7 +146,10 @@ Partial Public Class Scroller
                     ChordPicW += PicWidth
 
                     Dim FS As New IO.FileStream(PicTureMap & Chordnames(ChS), IO.FileMode.Open)
-                    Dim Img As Image = Image.FromStream(FS)
+                    ' A copy: an image read from a stream needs that stream for as long as it lives.
+                    Dim Loaded As Image = Image.FromStream(FS)
+                    Dim Img As Image = New Bitmap(Loaded)
+                    Loaded.Dispose()
                     FS.Close()
                     ' Pictures are measured against the primary screen width, not the panel width.
                     If ChordPicW + CW_add <= Screen.PrimaryScreen.Bounds.Width Then
@@ -155,6 +160,7 @@ Partial Public Class Scroller
                         ChordPic(ChS).BringToFront()
                         ItemsFits += 1
                     Else
+                        Img.Dispose()
                         fits = False
                         ' BM limits the proportional shrink to one time per call. After that, only
                         ' the 0.5% steps below apply.
@@ -169,7 +175,7 @@ Partial Public Class Scroller
                             Else
                                 Panel1.Visible = True                 ' Zet panel1 zichtbaar.
                                 PicsLoaded = True
-                                Exit Sub
+                                GoTo Melding
                             End If
                         End If
 
@@ -184,7 +190,7 @@ Partial Public Class Scroller
                             If PicHeight < 50 Then
                                 Panel1.Visible = True                 ' Zet panel1 zichtbaar.
                                 PicsLoaded = True
-                                Exit Sub
+                                GoTo Melding
                             End If
                         End If
 
@@ -198,6 +204,7 @@ Partial Public Class Scroller
         PicsLoaded = True
 
         ' Set when more distinct chords were found than the 25 slots can hold.
+Melding:
         If LastNamePos1 = True Then
             Me.TopMost = False
             SetMouseVisible        'Mouse visible.

@@ -313,6 +313,10 @@ Partial Public Class Scroller
                 SetMouseVisible()
                 MsgBox(Mnu(94))
                 VerbergCursor = Mvisible
+                If AlwaysVisible = True Then
+                    TopMost = True
+                    Timer2.Start()
+                End If
                 Exit Sub
             End If
         End If

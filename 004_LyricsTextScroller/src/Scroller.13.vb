@@ -346,7 +346,7 @@ Select UsedFont
                 Browser.CommandText = FileToOpen
                 Browser.SelectfileFromScroller()
                 If LastSelected Then
-                    If Browser.ListBox1.SelectedIndex > 0 Then
+                    If Browser.ListBox1.Items.Count > 0 Then
                         ' Stores "On", the selected item text and the list's top index as three
                         ' lines.
                         IniMainData = "<SelectLastFile>"

@@ -375,9 +375,9 @@ Partial Public Class Scroller
         fbd.ShowNewFolderButton = True
         If fbd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Choosing the folder already in use only shows a message and copies nothing.
-            If ChoosenFolderNameToolStripMenuItem.Text = fbd.SelectedPath Then
+            If ChoosenFolderNameToolStripMenuItem.Text = fbd.SelectedPath & "\" Then
                 MsgBox(Mnu(162))
-                Exit Sub
+                GoTo Einde
             End If
 
             Ask = CStr(MsgBox(Mnu(153) & vbCrLf & fbd.SelectedPath, vbYesNo))
@@ -387,8 +387,7 @@ Partial Public Class Scroller
                 SNaam = fbd.SelectedPath
                 StopCopy = False
                 ' Instruments are copied one after another. When DoCopy sets StopCopy, the rest
-                ' are skipped, and so are the ini write and the menu update. Ukulele is last, so
-                ' no check follows it.
+                ' are skipped, and so are the ini write and the menu update.
                 If Directory.Exists(SNaam & "\Chords\Guitar") = False Then
                     Directory.CreateDirectory(SNaam & "\Chords\Guitar")
                 End If
@@ -452,6 +451,7 @@ Partial Public Class Scroller
                 CopyFromFolder = AkkoordenMap & "\Ukulele"
                 CopyIntrumentName = "Ukulele"
                 DoCopy()
+                If StopCopy Then GoTo Einde
                 PicTureMap = SNaam & "\"
                 'opslaan in Ini bestand
                 IniMainData = "<PictureFolder>"
@@ -475,6 +475,7 @@ Partial Public Class Scroller
         If VerbergCursor Then MouseHideTimer.Start()
         Application.DoEvents()
 Einde:
+        fbd.Dispose()
     End Sub
 
     ''' <summary>

@@ -34,11 +34,13 @@ Partial Public Class Scroller
             If File.Exists((Application.StartupPath) & "\LyricsEditor.exe") = True Then
                 If MessageBox.Show(FileToOpen & vbNewLine & Mnu(35) & vbNewLine & Mnu(36), Mnu(38), MessageBoxButtons.YesNo) = vbNo Then
                     VerbergCursor = Mvisible
+                    If AlwaysVisible = True Then TopMost = True : Timer2.Start()
                     Exit Sub
                 End If
             Else
                 MsgBox(FileToOpen & vbNewLine & Mnu(35), MsgBoxStyle.OkOnly + MsgBoxStyle.Critical)
                 VerbergCursor = Mvisible
+                If AlwaysVisible = True Then TopMost = True : Timer2.Start()
                 Exit Sub
             End If
 
@@ -210,6 +212,9 @@ Partial Public Class Scroller
                 KupPressed = True
                 Call OpenLyr()
             End If
+        Else
+            sw.Close()
+            File.Delete(FileToOpen & ".$$$")
         End If
         AudioRemove = False
     End Sub
@@ -366,7 +371,7 @@ Partial Public Class Scroller
         IndienGeenMp3OfMidiOnmiddelijkScrollenNaDrukkenOpPedaalOfToetsToolStripMenuItem.BackColor = SystemColors.Control
         StartenBijOpenenVanEenLyricToolStripMenuItem.BackColor = SystemColors.Control
         StartenNaDrukOpPedaalToolStripMenuItem.BackColor = SystemColors.Control
-        BijOpenenVanEenLyricToolStripMenuItem.BackColor = SystemColors.Control
+        BijOpenenVanEenLyricToolStripMenuItem.BackColor = Color.Aqua
         OnmiddelijkScrollenInaDrukkenOpPedaalOfToetsToolStripMenuItem.BackColor = SystemColors.Control
 
         KupPressed = True
@@ -673,8 +678,9 @@ Partial Public Class Scroller
 
                 ' Resume restarts scrolling, while pause only clears ScrollTimerEnabled.
                 ScrollTimerStart()
-            Catch
-
+            Catch ex As Exception
+                PPaused = True
+                MsgBox(ex.Message)
             End Try
         Else
             PPaused = True
@@ -759,6 +765,8 @@ Partial Public Class Scroller
                 End If
 
                 File.Move(UserMap & "\Temp.$$$", UserMap & "\AudioFiles.dat")
+            Else
+                NW.close()
             End If
             PLayerRB = False
             PlaySpeed = 1
