@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports LyricsTextScroller
 
 ' The LyricsTextScroller's start and its Scroller jobs through the default form instances as
@@ -91,4 +92,39 @@ Public Class ScrollerTests
         Assert.Equal(Path.GetDirectoryName(song), ini(Array.IndexOf(ini, "<BeatFolder>") + 1))
         CloseScroller(scroller)
     End Sub
+
+    ' Lyric lines wider than the screen (NumberOfChars) are split into display lines at spaces
+    ' free in both the lyric and its chord line; the next lyric line follows the last piece.
+    <Fact>
+    Public Sub LongLinesSplitIntoDisplayLinesUnderTheirChords()
+        NewDataFolder()
+        Dim scroller = OpenInScroller(WriteLyric("Song.lyr"))
+        Dim width = CInt(GetType(Scroller).GetField("NumberOfChars", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(scroller))
+        ' Four pieces with a colour marker: each piece is coloured, the marker shows nowhere.
+        Dim lines = Reopen(scroller, "Am     F", Sung(width * 7 \ 2) & "*2", "C     G", "la la")
+        Assert.Equal({"C     G", "la la"}, lines.Skip(10).Take(2))
+        Assert.DoesNotContain("*", Join(lines))
+        ' Four indented pieces, whose third piece with its indent reaches the width.
+        lines = Reopen(scroller, "Am     F", "    " & Sung(width * 7 \ 2 - 4), "C     G", "la la")
+        Assert.Equal({"C     G", "la la"}, lines.Skip(10).Take(2))
+        ' Three pieces without a space to split at: the pieces before the whole line stay empty.
+        Dim nana = "Na" & String.Concat(Enumerable.Repeat("-na", width \ 3 + 1)) & " " & Sung(width * 3 \ 2)
+        Answer("OK")
+        lines = Reopen(scroller, "Am     F", nana, "C     G", "la la")
+        Assert.Equal({"", "", ""}, lines.Skip(2).Take(3))
+        Assert.Equal({nana, "C     G", "la la"}, lines.Skip(6).Take(3))
+        CloseScroller(scroller)
+    End Sub
+
+    ' Writes a lyric of lines after a title and opens it in the Scroller; its display lines.
+    Private Shared Function Reopen(scroller As Scroller, ParamArray lines() As String) As String()
+        scroller.FileToOpen = WriteLyric("Long.lyr", {"Long", ""}.Concat(lines).ToArray())
+        scroller.OpenLyr()
+        Return scroller.RichTextBox1.Lines
+    End Function
+
+    ' A lyric of "la" words, length characters long.
+    Private Shared Function Sung(length As Integer) As String
+        Return String.Concat(Enumerable.Repeat("la ", length \ 3 + 1)).Substring(0, length).TrimEnd()
+    End Function
 End Class

@@ -223,7 +223,7 @@ Partial Public Class Scroller
                     Next
 
                     Me.Regels(n) = Mid(Regels, 1, LastSpace).TrimEnd(" "c) & StringColor
-                    Me.Chords(n) = Mid(Chords, 1, LastSpace - 1)
+                    Me.Chords(n) = Mid(Chords, 1, LastSpace)
                     Me.Regels(n + 1) = c & Mid(Regels, LastSpace + 1, LastSpace2 - LastSpace).TrimEnd(" "c) & StringColor
                     Me.Chords(n + 1) = c & Mid(Chords, LastSpace + 1, LastSpace2 - LastSpace)
                     NumberOfFirstSplittedLines += 1
@@ -268,7 +268,7 @@ Partial Public Class Scroller
                     If (exitsub = False) And (Len(Me.Regels(n + 2)) >= NumberOfChars) Then
 
                         For h As Integer = 1 To Len(Chords) - 1
-                            If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace < NumberOfChars Then LastSpace2 = CUShort(h)
+                            If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace2 < NumberOfChars Then LastSpace3 = CUShort(h)
                         Next
 
                         Me.Chords(n + 1) = c & Mid(Chords, LastSpace + 1, LastSpace2 - LastSpace)
@@ -309,7 +309,7 @@ Partial Public Class Scroller
 
                     Next
 
-                    Me.Regels(n) = Mid(Regels, 1, LastSpace).TrimEnd(" "c) & StringColor & StringColor
+                    Me.Regels(n) = Mid(Regels, 1, LastSpace).TrimEnd(" "c) & StringColor
                     Me.Chords(n) = Mid(Chords, 1, LastSpace)
 
                     Me.Regels(n + 1) = c & Mid(Regels, LastSpace + 1, LastSpace2 - LastSpace).TrimEnd(" "c) & StringColor
@@ -377,10 +377,10 @@ Partial Public Class Scroller
 
                     End If
 
-                    If (exitsub = False) And (Len(Me.Regels(n + 2)) >= NumberOfChars) Then
+                    If (exitsub = False) And (Len(Me.Regels(n + 3)) >= NumberOfChars) Then
 
                         For h As Integer = 1 To Len(Chords) - 1
-                            If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace <= NumberOfChars Then LastSpace2 = CUShort(h)
+                            If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace3 <= NumberOfChars Then LastSpace4 = CUShort(h)
                         Next
 
                         Me.Chords(n + 1) = c & Mid(Chords, LastSpace + 1, LastSpace2 - LastSpace)
@@ -411,9 +411,6 @@ Partial Public Class Scroller
                         End If
 
                     End If
-
-                    n += 1
-                    DoubledLines += 1
 
                 End If
 
