@@ -116,6 +116,19 @@ Public Class ScrollerTests
         CloseScroller(scroller)
     End Sub
 
+    ' A colour marker at a line's end ("*", "*2" ...) colours it and is not shown: also after a
+    ' lyric of one letter, and after a comment line indented more than the end message is long
+    ' (its ChrW(160), as a save writes it, keeps the spaces from making it a chord line; coloured,
+    ' it gets an empty chord line above it).
+    <Fact>
+    Public Sub ColourMarkersOfShortAndIndentedLinesAreNotShown()
+        NewDataFolder()
+        Dim indented = New String(" "c, 16) & "Chorus"
+        Dim scroller = OpenInScroller(WriteLyric("Song.lyr", "Song", "", "G     D", "O*", indented & "*2" & ChrW(160), "C     G", "la la"))
+        Assert.Equal({"G     D", "O", "", indented, "C     G", "la la"}, scroller.RichTextBox1.Lines.Skip(2).Take(6))
+        CloseScroller(scroller)
+    End Sub
+
     ' Writes a lyric of lines after a title and opens it in the Scroller; its display lines.
     Private Shared Function Reopen(scroller As Scroller, ParamArray lines() As String) As String()
         scroller.FileToOpen = WriteLyric("Long.lyr", {"Long", ""}.Concat(lines).ToArray())

@@ -55,7 +55,7 @@ Partial Public Class Scroller
                 Me.Regels(n) = Strings.Left(Me.Regels(n), Me.Regels(n).Length - 1)
             End If
 
-            If (Mid(Me.Regels(n), Me.Regels(n).Length - 1, 2) = "*4") Or (Mid(Me.Regels(n), Me.Regels(n).Length - 1, 2) = "*3") Or (Mid(Me.Regels(n), Me.Regels(n).Length - 1, 2) = "*2") Then
+            If Me.Regels(n).Length > 1 AndAlso ((Mid(Me.Regels(n), Me.Regels(n).Length - 1, 2) = "*4") Or (Mid(Me.Regels(n), Me.Regels(n).Length - 1, 2) = "*3") Or (Mid(Me.Regels(n), Me.Regels(n).Length - 1, 2) = "*2")) Then
                 StringColor = Mid(Me.Regels(n), Me.Regels(n).Length - 1, 2)
                 Me.Regels(n) = Strings.Left(Me.Regels(n), Me.Regels(n).Length - 2)
             End If

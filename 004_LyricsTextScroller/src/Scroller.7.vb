@@ -827,15 +827,15 @@ ReadNextLine:
             If Not Chords(i) = "" Then
                 Dim SpaceFound As Boolean = False
                 If Len(Regels(i)) > 1 Then
-                    For y As Integer = 1 To Len(Regels(n))
+                    For y As Integer = 1 To Len(Regels(i))
                         If Mid(Regels(i), y, 1) <> ChrW(160) Then SpaceFound = True
                     Next y
                 End If
                 If SpaceFound Then
                     If Mid(Regels(i), Regels(i).Length - 1, 2) = "*2" Then TheLine = 2 : Regels(i) = Regels(i).Remove(Regels(i).Length - 2, 2)
                     If Mid(Regels(i), Regels(i).Length, 1) = "*" Then TheLine = 2 : Regels(i) = Regels(i).Remove(Regels(i).Length - 1, 1) 'Remove a single * that came from a line * with * but with space beofre that becomes removed when trimmed
-                    If Mid(Regels(i), Regels(i).Length - 1, 2) = "*3" Then TheLine = 3 : Regels(i) = Regels(i).Remove(Regels(i).Length - 2, 2)
-                    If Mid(Regels(i), Regels(i).Length - 1, 2) = "*4" Then TheLine = 4 : Regels(i) = Regels(i).Remove(Regels(i).Length - 2, 2)
+                    If Regels(i).Length > 1 AndAlso Mid(Regels(i), Regels(i).Length - 1, 2) = "*3" Then TheLine = 3 : Regels(i) = Regels(i).Remove(Regels(i).Length - 2, 2)
+                    If Regels(i).Length > 1 AndAlso Mid(Regels(i), Regels(i).Length - 1, 2) = "*4" Then TheLine = 4 : Regels(i) = Regels(i).Remove(Regels(i).Length - 2, 2)
                     TypeFound = True
                 End If
 
@@ -845,7 +845,7 @@ ReadNextLine:
                 TheLine = 6
                 Dim SpaceFound As Boolean = False
                 If Len(Regels(i)) > 1 Then
-                    For y As Integer = 1 To Len(Regels(n))
+                    For y As Integer = 1 To Len(Regels(i))
                         If Mid(Regels(i), y, 1) <> " " Then SpaceFound = True
                     Next y
                 End If
