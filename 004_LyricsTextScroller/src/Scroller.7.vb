@@ -87,13 +87,11 @@ Partial Public Class Scroller
             NumberF.Close()
         End If
 
-        ' When saving over the open file, output goes to "<name>.$$$" first.
-        ' GetFileNameWithoutExtension drops the folder, so this name is relative to the current
-        ' directory.
+        ' When saving over the open file, output goes to "<name>.$$$" in the song's folder first.
         If Saving And UCase(FileToOpen) = UCase(SaveFilename) Then
-            If File.Exists(Path.GetFileNameWithoutExtension(FileToOpen) & ".$$$") Then _
-            My.Computer.FileSystem.DeleteFile(Path.GetFileNameWithoutExtension(FileToOpen) & ".$$$")
-            SaveFilename = Path.GetFileNameWithoutExtension(FileToOpen) & ".$$$"
+            If File.Exists(Path.ChangeExtension(FileToOpen, ".$$$")) Then _
+            My.Computer.FileSystem.DeleteFile(Path.ChangeExtension(FileToOpen, ".$$$"))
+            SaveFilename = Path.ChangeExtension(FileToOpen, ".$$$")
         End If
 
         Try
@@ -734,10 +732,11 @@ ReadNextLine:
         If Saving Then
             OpenFileForWrite2.Close()
             If System.IO.File.Exists(SaveFilename) Then
-                ' In the same-name case, "name.$$$" becomes "name.lyr" and replaces the old file.
+                ' "name.$$$" becomes "name.lyr" and replaces the old file; a file saved under its
+                ' own .lyr name stays as it is.
                 FileToOpen = SaveFilename.Replace(".$$$", ".lyr")
-                If File.Exists(FileToOpen) Then My.Computer.FileSystem.DeleteFile(FileToOpen)
-                File.Move(SaveFilename, FileToOpen)
+                If File.Exists(FileToOpen) And FileToOpen <> SaveFilename Then My.Computer.FileSystem.DeleteFile(FileToOpen)
+                If FileToOpen <> SaveFilename Then File.Move(SaveFilename, FileToOpen)
             End If
             OffToolStripMenuItem.PerformClick()
         End If
