@@ -410,6 +410,9 @@ Partial Public Class Scroller
                             Exit Sub
                         End If
 
+                        n += 1
+                        DoubledLines += 1
+
                     End If
 
                 End If
