@@ -9,7 +9,7 @@ Partial Public Class Browser
     Friend PrScrCycles As Integer
     Friend OpenedFromEditor As Boolean = False
     Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
-    Public Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Long, ByVal dx As Long, ByVal dy As Long, ByVal cButtons As Long, ByVal dwExtraInfo As Long)
+    Public Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
     Public Const MOUSEEVENTF_LEFTDOWN = &H2 'left mouse down
     Public Const MOUSEEVENTF_LEFTUP = &H4 'left mouse up
     ''' <summary>
