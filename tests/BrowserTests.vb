@@ -104,6 +104,10 @@ Public Class BrowserTests
         Dim lyrics = Folder("a.lyr", "b.lyr", "c.lyr", "d.lyr", "a.mp3")
         Add(browser, lyrics)
         Audio(lyrics & "\a.lyr", Path.Combine(lyrics, "a.mp3"))
+        SelectRows(browser)
+        Answer("OK")
+        browser.BestandWissenToolStripMenuItem.PerformClick()
+        Assert.Equal({"No file selected"}, Seen)
         SelectRows(browser, 1)
         Answer("No")
         browser.BestandWissenToolStripMenuItem.PerformClick()
@@ -184,6 +188,19 @@ Public Class BrowserTests
         Raise(browser.ListBox1, "OnKeyDown", ctrlA)
         If Not ctrlA.SuppressKeyPress Then Raise(browser.ListBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(1)))
         Assert.Equal(4, browser.ListBox1.SelectedItems.Count)
+        ' Three files put on the clipboard by another program, as a file manager does.
+        Dim outside = Folder("e.lyr", "f.lyr", "g.lyr")
+        Clipboard.SetDataObject(New DataObject(DataFormats.FileDrop, {"e.lyr", "f.lyr", "g.lyr"}.Select(Function(n) Path.Combine(outside, n)).ToArray()))
+        browser.BestandPlakkenToolStripMenuItem.PerformClick()
+        Assert.Equal({Nbsp & "a", Nbsp & "b", Nbsp & "c", Nbsp & "d", Nbsp & "e", Nbsp & "f", Nbsp & "g"}, Items(browser))
+        Assert.Equal({Nbsp & "e", Nbsp & "f", Nbsp & "g"}, browser.ListBox1.SelectedItems.Cast(Of String)())
+        ' A file pasted into its own folder stays as it is, without an overwrite question.
+        SelectRows(browser, 0)
+        browser.BestandKopierenToolStripMenuItem.PerformClick()
+        Answer("Yes")
+        browser.BestandPlakkenToolStripMenuItem.PerformClick()
+        Assert.Empty(Seen)
+        Assert.Equal("a.lyr", File.ReadAllText(Path.Combine(target, "a.lyr")))
     End Sub
 
     ''' <summary>The favourites folder lies in My Documents, which is HOME under Mono.</summary>
@@ -251,6 +268,41 @@ Public Class BrowserTests
         Assert.Equal("b.lyr", File.ReadAllText(Path.Combine(other, "moved.lyr")))
         Assert.Equal(other, Ini().SkipWhile(Function(line) line <> "<LastSaveFolder>").ElementAt(1))
         Assert.Equal({Nbsp & "a"}, Items(browser))
+        ' The file itself chosen as the target, and the overwrite confirmed: it stays as it is.
+        SelectRows(browser, 0)
+        Answer("Save|" & Path.Combine(source, "a.lyr"))
+        Confirm()
+        browser.KopierenNaarAndereMapToolStripMenuItem.PerformClick()
+        Assert.Equal("a.lyr", File.ReadAllText(Path.Combine(source, "a.lyr")))
+        Answer("Save|" & Path.Combine(source, "a.lyr"))
+        Confirm()
+        Choose(browser.BestandVerplaatsenNaarToolStripMenuItem1, "Select a folder")
+        Assert.Equal("a.lyr", File.ReadAllText(Path.Combine(source, "a.lyr")))
+        Assert.Equal({Nbsp & "a"}, Items(browser))
+    End Sub
+
+    <Fact>
+    Public Sub MouseWheelMovesTheSelectionAlsoWhenItIsScrolledOutOfView()
+        NewDataFolder()
+        RunScenarios(GetType(BrowserTests), NameOf(Wheel))
+    End Sub
+
+    Public Shared Sub Wheel()
+        Dim browser = StartBrowser()
+        Add(browser, Folder(Enumerable.Range(100, 300).Select(Function(i) i & ".lyr").ToArray()))
+        SelectRows(browser, 0)
+        ' A wheel step down as Mono sends it, with plain MouseEventArgs, after a pause: one item.
+        Threading.Thread.Sleep(200)
+        Application.DoEvents()
+        Raise(browser.ListBox1, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
+        Assert.Equal(1, browser.ListBox1.SelectedIndex)
+        ' The selection scrolled out of view to the left, then a wheel step up as Windows sends it.
+        SelectRows(browser, 0)
+        browser.ListBox1.TopIndex = 200
+        Dim up As New HandledMouseEventArgs(MouseButtons.None, 0, 0, 0, 120)
+        Raise(browser.ListBox1, "OnMouseWheel", up)
+        Assert.True(up.Handled)
+        Assert.Equal(0, browser.ListBox1.SelectedIndex)
     End Sub
 
     <Fact>
@@ -376,6 +428,20 @@ Public Class BrowserTests
     ''' <summary>Writes AudioFiles.dat: lyric and audio file in turn.</summary>
     Private Shared Sub Audio(ParamArray lines() As String)
         File.WriteAllLines(Path.Combine(UserMap(), "AudioFiles.dat"), lines)
+    End Sub
+
+    ''' <summary>Clicks OK in the coming message box that a dialog's own button opens, such as the
+    ''' save dialog's overwrite question (Answer's timer waits in that button's click meanwhile).</summary>
+    Private Shared Sub Confirm()
+        Dim confirming As New Timer With {.Interval = 50}
+        AddHandler confirming.Tick,
+            Sub()
+                Dim box = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance) IsNot Nothing)
+                If box Is Nothing Then Return
+                confirming.Dispose()
+                box.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+            End Sub
+        confirming.Start()
     End Sub
 
     ''' <summary>Answers the coming folder, colour or font dialog with value as the user's choice

@@ -64,6 +64,7 @@ Partial Public Class Browser
     End Sub
 
     Private Sub Wissen()
+        If ListBox1.SelectedIndex = -1 Then MsgBox(Mnu(17), MsgBoxStyle.Critical) : Exit Sub
         FileToOpen = LastDir & "\" & ListBox1.Items.Item(ListBox1.SelectedIndex).ToString & ".lyr"
         FileToOpen = FileToOpen.Replace((Chr(160)), "")
         ' Only the item at SelectedIndex is checked for existence. The other selected files are

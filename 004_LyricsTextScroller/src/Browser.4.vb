@@ -72,6 +72,7 @@ Partial Public Class Browser
         AudioKoppelingKopieren()
         LockWindowUpdate(Me.Handle)
         AudioKoppelingKopieren()
+        LockWindowUpdate(0)
     End Sub
 
     Public Sub WriteIniFile()
@@ -393,9 +394,10 @@ Partial Public Class Browser
                             MsgBox(ex.Message)
                             Dialog11.Dispose()
                         End Try
-                    Else
+                    ElseIf UCase(Path.GetFullPath(FiletoCopyTo)) <> UCase(Path.GetFullPath(FileToCopy)) Then
                         ' This single-file overwrite follows the save dialog's own overwrite
-                        ' prompt (OverwritePrompt defaults to True).
+                        ' prompt (OverwritePrompt defaults to True). A file chosen as its own
+                        ' target is left as it is.
                         File.Delete(FiletoCopyTo)
                         File.Copy(FileToCopy, FiletoCopyTo)
                         Application.DoEvents()

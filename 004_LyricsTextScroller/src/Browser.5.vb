@@ -92,8 +92,8 @@ Partial Public Class Browser
     End Sub
 
     Sub FilePlakken()
-        ' Both arrays are sized from the last copy made in this form, which stores the highest
-        ' index. The clipboard may therefore hold at most that many plus one .lyr files.
+        ' Both arrays are sized again from the clipboard's file list below, which may come from
+        ' another program as well as from the last copy made in this form.
         Dim Plakstatus(0 To NumberOfSelectedFiles) As Boolean
         Dim TempFiles(0 To NumberOfSelectedFiles) As String
         NRofFiles = 0
@@ -107,6 +107,8 @@ Partial Public Class Browser
             'Waarde van status = 0 --> niets, 6 --> OK, 7 --> Cancel
             'want zo werkt een messagebox met yes/no 
             'en yescancel 
+            NumberOfSelectedFiles = dataObj.GetData(DataFormats.FileDrop).Length - 1
+            ReDim Plakstatus(NumberOfSelectedFiles), TempFiles(NumberOfSelectedFiles)
             For Each myObj In dataObj.GetData(DataFormats.FileDrop)
                 CLBFile = Path.GetFileName(myObj)
 
@@ -115,8 +117,8 @@ Partial Public Class Browser
                     TempFiles(NRofFiles) = FiletoCopyTo
                     FileToCopy = myObj
                     ' Pasting into the folder the files came from would copy a file onto itself,
-                    ' so such entries are passed over.
-                    If myObj <> FiletoCopyTo Then
+                    ' so such entries are passed over, however their paths are written.
+                    If UCase(Path.GetFullPath(myObj)) <> UCase(Path.GetFullPath(FiletoCopyTo)) Then
                         If NumberOfSelectedFiles > 0 Then
                             Try
                                 If File.Exists(FiletoCopyTo) Then
@@ -496,8 +498,8 @@ fileexists:
 
     Private Sub Listbox1_Mousewheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.MouseWheel
         ' Marking the event handled stops the list box from scrolling by itself. Selection and
-        ' TopIndex are set below.
-        CType(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        ' TopIndex are set below. Mono passes plain MouseEventArgs, which cannot be marked.
+        If TypeOf e Is HandledMouseEventArgs Then CType(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
         Dim NewItem As Integer = ListBox1.SelectedIndex
         ' This is the column of the selection relative to the first visible item, counted from 1.
         ' For example, TopIndex 20, item 29 and 10 per column gives 1.
@@ -529,7 +531,7 @@ fileexists:
                 End If
             End If
         End If
-        Dim NewColumn As Byte = Math.Ceiling((NewItem + 1 - ListBox1.TopIndex) / ItemsPerColumn)
+        Dim NewColumn As Integer = Math.Ceiling((NewItem + 1 - ListBox1.TopIndex) / ItemsPerColumn)
         Application.DoEvents()
         ' The list scrolls right only when the selection was already in the last visible column.
         ' It moves by the number of columns the selection went past it.
@@ -577,6 +579,7 @@ fileexists:
             If Not Directory.Exists(LastDir) Then Exit Sub
             AddFolder()
         Catch ex As Exception
+            LockWindowUpdate(0)
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub

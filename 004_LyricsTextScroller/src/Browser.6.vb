@@ -404,10 +404,10 @@ Partial Public Class Browser
                                 MsgBox(ex.Message)
                                 Dialog11.Dispose()
                             End Try
-                        Else
+                        ElseIf UCase(Path.GetFullPath(FiletoCopyTo)) <> UCase(Path.GetFullPath(FileToCopy)) Then
                             ' A single target that already exists is overwritten without a second
                             ' prompt, because the SaveFileDialog's default OverwritePrompt has
-                            ' already asked.
+                            ' already asked. A file chosen as its own target stays where it is.
                             Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(FileToCopy, FiletoCopyTo, True)
                             Application.DoEvents()
                             AudioKoppelingKopieren()
@@ -491,8 +491,8 @@ Partial Public Class Browser
                 MyMenuItem = New System.Windows.Forms.ToolStripMenuItem(ComboBox1.Items(X).ToString)
                 MyMenuItem.Text = ComboBox1.Items(X).ToString
                 AddHandler MyMenuItem.Click, AddressOf MyMenuItems_Click
-                ' Here Name holds the folder's own index X, and LastDir is skipped as well.
-                MyMenuItem.Name = X
+                ' LastDir is skipped here as well.
+                MyMenuItem.Name = X + 1
                 If LastDir <> ComboBox1.Items(X).ToString Then BestandKopierenNaarToolStripMenuItem.DropDownItems.Add(MyMenuItem)
             End If
         Next
