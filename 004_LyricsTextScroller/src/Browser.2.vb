@@ -20,7 +20,7 @@ Partial Public Class Browser
             'Assign folder and file to create or use
             UserPath = LocalDir & "\LyricsTextScroller"
             AudioMap = UserPath & "\AudioFiles.dat"
-            AudioTemp = UserPath & "Audio$$$.$$$"
+            AudioTemp = UserPath & "\Audio$$$.$$$"
 
             'Search for folder User in appdata, create if not exists
             If Not Directory.Exists(UserPath) Then

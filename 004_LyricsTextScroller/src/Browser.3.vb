@@ -12,7 +12,7 @@ Partial Public Class Browser
             ' Remove the Chr(160) display prefix so the path matches the file on disk.
             FileToOpen = FileToOpen.Replace((Chr(160)), "")
             LyricsFilesOpener()
-        Catch : MsgBox(Mnu(17), MsgBoxStyle.Critical)
+        Catch ex As Exception : MsgBox(If(ListBox1.SelectedIndex = -1, Mnu(17), ex.Message), MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -25,19 +25,25 @@ Partial Public Class Browser
         ListBox1.Items.Clear()
         Dim thisdir As New DirectoryInfo(LastDir)
         Dim finfo As System.IO.FileInfo
-        For Each finfo In thisdir.GetFiles("*.lyr")
-            ' A three-letter pattern like "*.lyr" also matches longer extensions such as ".lyrx".
-            ' This exact, case-insensitive check keeps only true .lyr files.
-            If UCase(IO.Path.GetExtension(finfo.Name)) = ".LYR" Then
-                ' Each name gets a leading Chr(160) non-breaking space. Every path built from a
-                ' list item strips it again before touching the disk.
-                ListBox1.Items.Add(Chr(160) & Path.GetFileNameWithoutExtension(finfo.Name))
-            End If
-        Next
+        Try
+            For Each finfo In thisdir.GetFiles("*.lyr")
+                ' A three-letter pattern like "*.lyr" also matches longer extensions such as ".lyrx".
+                ' This exact, case-insensitive check keeps only true .lyr files.
+                If UCase(IO.Path.GetExtension(finfo.Name)) = ".LYR" Then
+                    ' Each name gets a leading Chr(160) non-breaking space. Every path built from a
+                    ' list item strips it again before touching the disk.
+                    ListBox1.Items.Add(Chr(160) & Path.GetFileNameWithoutExtension(finfo.Name))
+                End If
+            Next
+        Catch
+            ' A folder that cannot be read still releases the lock before the error goes on.
+            LockWindowUpdate(0)
+            Throw
+        End Try
         Try
             ' FindString does a case-insensitive prefix match, so it returns the first item that
             ' starts with the text, not only an exact name.
-            Dim i As Integer = ListBox1.FindString(Path.GetFileNameWithoutExtension(FileToOpen))
+            Dim i As Integer = ListBox1.FindString(Chr(160) & Path.GetFileNameWithoutExtension(FileToOpen))
             If i = -1 Then
                 ' If the last opened file is not found, keep the old index when it still exists,
                 ' else select the last item. When v is -1 or the list is empty, this gives -1,

@@ -78,7 +78,7 @@ Partial Public Class Browser
             ' to get the real file path.
             files(p) = files(p).Replace(ChrW(&HA0), "")
             If Not File.Exists(files(p)) Then
-                MsgBox(FileToOpen + vbCrLf + Mnu(23), MsgBoxStyle.Critical)
+                MsgBox(files(p) + vbCrLf + Mnu(23), MsgBoxStyle.Critical)
                 Exit Sub
             End If
         Next

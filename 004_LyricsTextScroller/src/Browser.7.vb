@@ -37,11 +37,11 @@ Partial Public Class Browser
             ' FileToCopy holds the bare file name until this point, so the destination is built
             ' before the name is prefixed with LastDir.
             FileToCopy = LastDir & "\" & FileToCopy
-            ' A missing source ends the whole handler. Later selections are not processed, and
-            ' AudioCleaner and Vernieuwen do not run.
+            ' A missing source ends the loop. Later selections are not processed, but AudioCleaner
+            ' and Vernieuwen still run for the files already moved.
             If Not File.Exists(FileToCopy) Then
                 MsgBox(FileToCopy & vbCrLf & Mnu(23), MsgBoxStyle.Critical)
-                Exit Sub
+                Exit For
             End If
 
             ' File.Move throws if the target exists, so a conflict takes the prompting branch
@@ -126,7 +126,7 @@ Partial Public Class Browser
 
         Next
 
-        ' This only runs when the loop finishes without any Exit Sub.
+        ' This runs when the loop finishes or a missing source ends it, but not after an Exit Sub.
         AudioCleaner()
         Vernieuwen()
 
