@@ -405,6 +405,9 @@ Partial Public Class Browser
                     End If
                 End If
                 BestandKopierenNaarToolStripMenuItem.DropDownItems.Clear()
+                If Not B3Coon And (B1Coon Or B2Coon) Then
+                    AudioKoppelingKopieren()
+                End If
             Next
         Else
             Exit Sub
