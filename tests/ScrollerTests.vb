@@ -119,13 +119,13 @@ Public Class ScrollerTests
     ' A colour marker at a line's end ("*", "*2" ...) colours it and is not shown: also after a
     ' lyric of one letter, and after a comment line indented more than the end message is long
     ' (its ChrW(160), as a save writes it, keeps the spaces from making it a chord line; coloured,
-    ' it gets an empty chord line above it).
+    ' it gets an empty chord line above it), and after a comment line of a marker alone.
     <Fact>
     Public Sub ColourMarkersOfShortAndIndentedLinesAreNotShown()
         NewDataFolder()
         Dim indented = New String(" "c, 16) & "Chorus"
-        Dim scroller = OpenInScroller(WriteLyric("Song.lyr", "Song", "", "G     D", "O*", indented & "*2" & ChrW(160), "C     G", "la la"))
-        Assert.Equal({"G     D", "O", "", indented, "C     G", "la la"}, scroller.RichTextBox1.Lines.Skip(2).Take(6))
+        Dim scroller = OpenInScroller(WriteLyric("Song.lyr", "Song", "", "G     D", "O*", indented & "*2" & ChrW(160), "C     G", "la la", "", "*3", "", "*2"))
+        Assert.Equal({"G     D", "O", "", indented, "C     G", "la la", "", "", "", ""}, scroller.RichTextBox1.Lines.Skip(2).Take(10))
         CloseScroller(scroller)
     End Sub
 

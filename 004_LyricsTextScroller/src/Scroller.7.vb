@@ -856,19 +856,19 @@ ReadNextLine:
                         If i = 1 Then TheLineType = 4
                         TypeFound = True
                     End If
-                    If Not TypeFound And Mid(Regels(i), Regels(i).Length - 1, 2) = "*3" Then
+                    If Not TypeFound AndAlso Mid(Regels(i), Regels(i).Length - 1, 2) = "*3" Then
                         TheLine = 3
                         Regels(i) = Regels(i).Remove(Regels(i).Length - 2, 2)
                         If i = 1 Then TheLineType = 3
                         TypeFound = True
                     End If
-                    If Not TypeFound And Mid(Regels(i), Regels(i).Length - 1, 2) = "*2" Then
+                    If Not TypeFound AndAlso Mid(Regels(i), Regels(i).Length - 1, 2) = "*2" Then
                         TheLine = 2
                         Regels(i) = Regels(i).Remove(Regels(i).Length - 2, 2)
                         If i = 1 Then TheLineType = 2
                         TypeFound = True
                     End If
-                    If Mid(Regels(i), Regels(i).Length, 1) = "*" Then TheLine = 2 : Regels(i) = Regels(i).Remove(Regels(i).Length - 1, 1) : If i = 1 Then TheLineType = 2
+                    If Regels(i).Length > 0 AndAlso Mid(Regels(i), Regels(i).Length, 1) = "*" Then TheLine = 2 : Regels(i) = Regels(i).Remove(Regels(i).Length - 1, 1) : If i = 1 Then TheLineType = 2
                 End If
             End If
 
