@@ -735,8 +735,10 @@ ReadNextLine:
                 ' "name.$$$" becomes "name.lyr" and replaces the old file; a file saved under its
                 ' own .lyr name stays as it is.
                 FileToOpen = SaveFilename.Replace(".$$$", ".lyr")
-                If File.Exists(FileToOpen) And FileToOpen <> SaveFilename Then My.Computer.FileSystem.DeleteFile(FileToOpen)
-                If FileToOpen <> SaveFilename Then File.Move(SaveFilename, FileToOpen)
+                If FileToOpen <> SaveFilename Then
+                    If File.Exists(FileToOpen) Then My.Computer.FileSystem.DeleteFile(FileToOpen)
+                    File.Move(SaveFilename, FileToOpen)
+                End If
             End If
             OffToolStripMenuItem.PerformClick()
         End If
