@@ -294,17 +294,17 @@ Public Class Form1
             TextBox1.Select()
             Exit Sub
         Else
-            Dim FilensteyPad As String = TextBox1.Text
+            Dim FileName As String = TextBox1.Text
             ' "/" is a path separator, so slash chords are saved with a no-break space in its
             ' place: C/G becomes C, U+00A0, G in the file name.
-            FilensteyPad = FilensteyPad.Replace("/", ChrW(160))
+            FileName = FileName.Replace("/", ChrW(160))
 
 
             ' Rejects the other characters Windows does not allow in file names.
             Dim Onjuist As Boolean = False
-            If Len(FilensteyPad) > 0 Then
-                For i As Integer = 1 To Len(FilensteyPad)
-                    Dim c As String = Mid(FilensteyPad, i, 1)
+            If Len(FileName) > 0 Then
+                For i As Integer = 1 To Len(FileName)
+                    Dim c As String = Mid(FileName, i, 1)
                     Select Case c
                         Case "\"
                             Onjuist = True
@@ -355,7 +355,7 @@ Public Class Form1
                 If c.Visible Then c.DrawToBitmap(bmpScreenCapture, c.Bounds)
             Next
             Try
-                Using fs As New FileStream(dpath & FilensteyPad & ".png", FileMode.Create)
+                Using fs As New FileStream(dpath & FileName & ".png", FileMode.Create)
                     bmpScreenCapture.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
                 End Using
             Catch ex As Exception
