@@ -390,7 +390,7 @@ Public Class Form1
         End If
         Panel1.Width = oldwidth
     End Sub
-    Sub CloseLabel1()
+    Sub CloseLabel3()
         Label3.Visible = False
     End Sub
     ''' <summary>
@@ -788,10 +788,10 @@ Public Class Form1
         ' falls back to the system language without a message.
         If Selectedtongue <> "English" And Selectedtongue <> "Nederlands" And Selectedtongue <> "Deutsch" And Selectedtongue <> "Français" Then
             Dim prob As Boolean = False
-            Dim NoFile As Boolean = False
-            Dim NomoreData As Boolean = False
+            Dim BlockFound As Boolean = False
+            Dim FileFound As Boolean = False
             If File.Exists(Selectedtongue) Then
-                NomoreData = True
+                FileFound = True
                 Try
                     Using sr As StreamReader = New StreamReader(Selectedtongue)
                         Do While sr.Peek() <> -1
@@ -800,7 +800,7 @@ Public Class Form1
                             ' inside that block marks it as faulty. If the marker appears twice,
                             ' the later block wins.
                             If sr.ReadLine() = "<ChordsPictureMaker>" Then
-                                NoFile = True
+                                BlockFound = True
                                 For i As Integer = 0 To 15
 
                                     Mnu(i) = sr.ReadLine
@@ -821,8 +821,8 @@ Public Class Form1
             ' A file that exists but has no block, or a faulty one, is reported, and then the
             ' system language is used. The built-in tables overwrite all 16 entries, so a
             ' half-read block never shows.
-            If NomoreData Then
-                If NoFile = False Or prob = True Then
+            If FileFound Then
+                If BlockFound = False Or prob = True Then
                     MsgBox("Error in " & Selectedtongue)
                 Else
                     ' Keeps the file's texts and skips the built-in tables.
