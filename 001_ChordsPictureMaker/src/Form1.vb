@@ -935,14 +935,14 @@ filled:
         End If
         temptext = TextBox1.Text
         sel = TextBox1.SelectionStart
-        Dim tempLabWidth2 As Integer
+        Dim BaseWidth As Integer
         ' With a fret number the base width includes its margin, e.g. 285 + 50 + 33 = 368 for a
         ' two-digit number when CorWidth is 285.
         If Val(TextBox2.Text) > 0 Then
-            tempLabWidth2 = CorWidth + Shift + PosNumber
-            PreviousLabelWidth = tempLabWidth2
+            BaseWidth = CorWidth + Shift + PosNumber
+            PreviousLabelWidth = BaseWidth
         Else
-            tempLabWidth2 = CorWidth
+            BaseWidth = CorWidth
             Label5.Text = TextBox1.Text
             PreviousLabelWidth = Panel1.Width
         End If
@@ -950,7 +950,7 @@ filled:
         sel = TextBox1.SelectionStart
 
         ' A name that fits goes back to the fixed layout, which undoes any earlier centring.
-        If Label5.Width <= tempLabWidth2 Then
+        If Label5.Width <= BaseWidth Then
             BeginInstelling()
             Exit Sub
         End If
@@ -1381,10 +1381,10 @@ filled:
         End If
 
 
-        Dim tempLabWidth2 As Integer
-        tempLabWidth2 = CorWidth + Shift + PosNumber
+        Dim BaseWidth As Integer
+        BaseWidth = CorWidth + Shift + PosNumber
         ' Without a fret number, a name that fits the base width resets to the plain layout.
-        If (Label4.Width <= tempLabWidth2) And Not (Nrvoor) Then
+        If (Label4.Width <= BaseWidth) And Not (Nrvoor) Then
             TBNul()
         End If
         temptext = TextBox1.Text
@@ -1440,12 +1440,12 @@ filled:
             PosNumber = 0
 
         End If
-        If PreviousLabelWidth <= tempLabWidth2 Then
-            PreviousLabelWidth = tempLabWidth2
+        If PreviousLabelWidth <= BaseWidth Then
+            PreviousLabelWidth = BaseWidth
         End If
         ' A name within the base width needs no centring. A fret-number layout is re-applied with
         ' absolute positions.
-        If Label5.Width <= tempLabWidth2 Then
+        If Label5.Width <= BaseWidth Then
 
             If Nrvoor Then
                 BeginInstelling()
@@ -1459,7 +1459,7 @@ filled:
         Verschil = Math.Floor(Label5.Width - PreviousLabelWidth) / 2
 
         Panel1.Width = Label5.Width
-        If Panel1.Width <= tempLabWidth2 Then
+        If Panel1.Width <= BaseWidth Then
             If Nrvoor Then
                 BeginInstelling()
                 Exit Sub
@@ -1471,14 +1471,14 @@ filled:
         TextBox1.Width = Panel1.Width
 
 
-        If Label5.Width - 6 > tempLabWidth2 Then
+        If Label5.Width - 6 > BaseWidth Then
             ShiftPicPos()
         End If
 
-        If Label5.Width >= tempLabWidth2 Then
+        If Label5.Width >= BaseWidth Then
             PreviousLabelWidth = Label5.Width
         Else
-            PreviousLabelWidth = tempLabWidth2
+            PreviousLabelWidth = BaseWidth
         End If
 
     End Sub
