@@ -606,7 +606,7 @@ Partial Public Class Form1
         ' multiline TextBox never gets a line break. Backspace is applied below.
         If Char.IsControl(InputStr) And InputStr <> vbBack Then Exit Sub
         OpslaanLabel.Visible = False
-        Dim RecPostion As Boolean = False
+        Dim BackspaceDone As Boolean = False
         temptext = TextBox1.Text
         If Not TBbegin Then
             ' The first key replaces the placeholder. Backspace or space as the first key does
@@ -625,12 +625,12 @@ Partial Public Class Form1
         End If
 
         If TextBox1.Text.Length = 0 And (InputStr = vbNullChar Or InputStr = vbBack Or InputStr = " ") Then Exit Sub
-        ' Backspace removes the character before the caret. RecPostion marks the edit as done, so
+        ' Backspace removes the character before the caret. BackspaceDone marks the edit as done, so
         ' no insertion follows.
         If InputStr = vbBack And sel > 0 Then
             TextBox1.Text = TextBox1.Text.Remove(sel - 1, 1)
             TextBox1.SelectionStart = (sel - 1)
-            RecPostion = True
+            BackspaceDone = True
         End If
         ' Deleting the first character leaves position 0 empty, so the next character typed there
         ' is capitalised.
@@ -640,7 +640,7 @@ Partial Public Class Form1
         If Asc(InputStr) = 8 Then InputStr = vbNullChar
         ' Insertion happens only when the caret is past position 0. At position 0 a character is
         ' added only by the BK2 step below.
-        If RecPostion = False And TextBox1.SelectionStart > 0 Then
+        If BackspaceDone = False And TextBox1.SelectionStart > 0 Then
             TextBox1.Text = TextBox1.Text.Insert(sel, InputStr)
             TextBox1.SelectionStart = (sel + 1)
         End If
@@ -653,7 +653,7 @@ Partial Public Class Form1
             BK2 = False
         End If
         ' Empty text: the typed character becomes the whole text, upper-cased.
-        If RecPostion = False And TextBox1.Text.Length = 0 Then
+        If BackspaceDone = False And TextBox1.Text.Length = 0 Then
             temptext = InputStr
             InputStr = vbNullChar
             TextBox1.Text = UCase(temptext)
@@ -664,7 +664,7 @@ Partial Public Class Form1
         temptext = TextBox1.Text
         Label2.Text = TextBox1.Text
 
-        If RecPostion = False And Label2.Width < Panel1.Width And (sel + 1) <= Label2.Width And sel > 0 Then
+        If BackspaceDone = False And Label2.Width < Panel1.Width And (sel + 1) <= Label2.Width And sel > 0 Then
             ' Mid is 1-based, so Mid(text, sel, 1) is the character before the one just typed. A
             ' character typed after "/" is upper-cased: "C/e" gives "C/E".
             If Mid(Label2.Text, sel, 1) = "/" Then
