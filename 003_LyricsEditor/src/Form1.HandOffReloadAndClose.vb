@@ -388,12 +388,11 @@ Partial Public Class Form1
                 FileToOpen = IO.Path.GetDirectoryName(FileToOpen) & "\" & System.IO.Path.GetFileNameWithoutExtension(FileToOpen) & ".lyr"
                 TextBox1.Text = FileToOpen
             End If
-            ' Closing is held back until the user answers. 6, 7 and 2 are the MsgBoxResult values
-            ' Yes, No and Cancel.
+            ' Closing is held back until the user answers.
             e.Cancel = True
             Answer = MsgBox(mnu(33), MsgBoxStyle.YesNoCancel)
             Select Case Answer
-                Case 6
+                Case MsgBoxResult.Yes
                     e.Cancel = False
                     If FileToOpen <> "" Then
                         Dim regels As Integer = RichTextBox1.Lines.Length
@@ -414,12 +413,12 @@ Partial Public Class Form1
                         OpslaanAls()
                     End If
 
-                Case 7
+                Case MsgBoxResult.No
                     e.Cancel = False
                     Exit Sub
 
                 ' Cancel leaves e.Cancel True, so the form stays open.
-                Case 2
+                Case MsgBoxResult.Cancel
                     Exit Sub
             End Select
             ' Reads the SaveCanceled value set by OpslaanAls, so cancelling the Save As dialog

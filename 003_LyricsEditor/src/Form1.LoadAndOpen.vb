@@ -235,17 +235,17 @@ Partial Public Class Form1
     Private Sub OpenenToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenenToolStripMenuItem.Click
         If TextIsChanged = True Then
             Answer = CByte(MsgBox(mnu(33), MsgBoxStyle.YesNoCancel))
-            ' MsgBox returns 6 for Yes, 7 for No and 2 for Cancel. This reads as Not (Answer = 2),
-            ' so Cancel does nothing and leaves the current text in place.
-            If Answer = 2 = False Then
+            ' This reads as Not (Answer = MsgBoxResult.Cancel), so Cancel does nothing and leaves
+            ' the current text in place.
+            If Answer = MsgBoxResult.Cancel = False Then
                 Select Case Answer
-                    Case 7  '"Nein/No/Nee/Non"
+                    Case MsgBoxResult.No  '"Nein/No/Nee/Non"
                         'Geen milieusparen in deze zaken.
                         UseCodeTable = False
                         FileToOpen = ""
                         BestandOpenen()
                         Exit Sub
-                    Case 6  '"Ja/OK"
+                    Case MsgBoxResult.Yes  '"Ja/OK"
                         If FileToOpen <> "" Then
                             Dim n As Integer = RichTextBox1.Lines.Length
                             Dim write As New IO.StreamWriter(FileToOpen, False, System.Text.Encoding.UTF8)
