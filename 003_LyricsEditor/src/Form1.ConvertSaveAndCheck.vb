@@ -47,7 +47,7 @@ Partial Public Class Form1
                     If i = 0 Then
                         RichTextBox1.AppendText((Mid(s, 8, s.Length - 8)))
                     Else
-                        RichTextBox1.AppendText(Chr(13) + Chr(10) + (Mid(s, 8, s.Length - 8)))
+                        RichTextBox1.AppendText(vbCrLf + (Mid(s, 8, s.Length - 8)))
                     End If
                     s = ""
                 End If
@@ -55,7 +55,7 @@ Partial Public Class Form1
                     If i = 0 Then
                         RichTextBox1.AppendText((Mid(s, 4, s.Length - 4)))
                     Else
-                        RichTextBox1.AppendText(Chr(13) + Chr(10) + (Mid(s, 4, s.Length - 4)))
+                        RichTextBox1.AppendText(vbCrLf + (Mid(s, 4, s.Length - 4)))
                     End If
                     s = ""
                 End If
@@ -63,7 +63,7 @@ Partial Public Class Form1
                     If i = 0 Then
                         RichTextBox1.AppendText((Mid(s, 9, s.Length - 9)))
                     Else
-                        RichTextBox1.AppendText(Chr(13) + Chr(10) + (Mid(s, 9, s.Length - 9)))
+                        RichTextBox1.AppendText(vbCrLf + (Mid(s, 9, s.Length - 9)))
                     End If
                     s = ""
                 End If
@@ -71,7 +71,7 @@ Partial Public Class Form1
                     If i = 0 Then
                         RichTextBox1.AppendText((Mid(s, 6, s.Length - 6)))
                     Else
-                        RichTextBox1.AppendText(Chr(13) + Chr(10) + (Mid(s, 6, s.Length - 6)))
+                        RichTextBox1.AppendText(vbCrLf + (Mid(s, 6, s.Length - 6)))
                     End If
                     s = ""
                 End If
@@ -155,15 +155,15 @@ Partial Public Class Form1
                     If text = "" And item <> "" Then RichTextBox1.AppendText(item)
 
                     If text <> "" And item <> "" Then
-                        RichTextBox1.AppendText(Chr(13) + Chr(10) + item)
+                        RichTextBox1.AppendText(vbCrLf + item)
                     End If
 
                 Else
 
-                    If text <> "" Then RichTextBox1.AppendText(Chr(13) + Chr(10) + (text))
+                    If text <> "" Then RichTextBox1.AppendText(vbCrLf + (text))
 
                     If item <> "" Then
-                        RichTextBox1.AppendText(Chr(13) + Chr(10) + item)
+                        RichTextBox1.AppendText(vbCrLf + item)
                     End If
 
                 End If
@@ -321,7 +321,7 @@ Partial Public Class Form1
 
             Dim content As String = Clipboard.GetText()
             ' Tabs become three spaces, the same as when loading and checking.
-            content = content.Replace(Chr(9), "   ")
+            content = content.Replace(vbTab, "   ")
             ' Only the trailing line breaks are removed, e.g. "a" & vbCrLf gives "a", but "a" &
             ' vbCrLf & vbCrLf gives "a" & vbCrLf.
             content = content.TrimEnd(Chr(10))
@@ -377,9 +377,9 @@ Partial Public Class Form1
             For i As Integer = 0 To RegsNR - 1
 NextCheck:
 
-                If InStr(Regs(i), Chr(9)) > 0 Then
+                If InStr(Regs(i), vbTab) > 0 Then
                     TextisChanged1 = True
-                    Regs(i) = Regs(i).replace(Chr(9), "   ")
+                    Regs(i) = Regs(i).replace(vbTab, "   ")
                     GoTo NextCheck
                 End If
 
@@ -654,9 +654,9 @@ cancel:
         Do While sr.Peek <> -1
             If i > UBound(lines) Then ReDim Preserve lines(i)
             lines(i) = sr.ReadLine()
-            Do While InStr(lines(i), Chr(9)) > 0
+            Do While InStr(lines(i), vbTab) > 0
                 TextisChanged1 = True
-                lines(i) = lines(i).Replace(Chr(9), "   ")
+                lines(i) = lines(i).Replace(vbTab, "   ")
             Loop
             i += 1
         Loop
@@ -672,7 +672,7 @@ cancel:
                     RichTextBox1.Font = New Font("Lyricstext 6", Fontmaat, FontStyle.Regular)
                 End If
                 ' Only the last line has no line break, so no empty line is added at the end.
-                RichTextBox1.AppendText(lines(i) + Chr(13) + Chr(10))
+                RichTextBox1.AppendText(lines(i) + vbCrLf)
             Else
                 If FontBold Then
                     RichTextBox1.Font = New Font("Lyricstext 6", Fontmaat, FontStyle.Bold)
