@@ -90,7 +90,7 @@ Partial Public Class Form1
                 ' still owed, and each lyric character after a chord uses up one instead of adding
                 ' a space, so chords stay over their syllables. Example: "[C]Hello [G]world" gives
                 ' text "C     G    " and item "Hello world", with C over H and G over w.
-                For j As Integer = 0 To CInt(s.Length - 1)
+                For j As Integer = 0 To s.Length - 1
                     If s(j) = "[" Then haschords = True
 
                     Application.DoEvents()
@@ -214,7 +214,7 @@ Partial Public Class Form1
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
 
 
-            FileToOpen = SaveFileDialog1.FileName.ToString
+            FileToOpen = SaveFileDialog1.FileName
 
 
             ' The .lyr is cut here and added back once below, e.g. "song.lyr" gives "song.lyr" and
@@ -367,10 +367,10 @@ Partial Public Class Form1
 
         If RichTextBox1.TextLength > 0 Then
 
-            Dim RegsNR As Integer = CInt(RichTextBox1.Lines.Length)
+            Dim RegsNR As Integer = RichTextBox1.Lines.Length
             Dim Regs(RegsNR) As Object
 
-            For i As Integer = 0 To CInt(RegsNR - 1)
+            For i As Integer = 0 To RegsNR - 1
                 Regs(i) = RichTextBox1.Lines(i)
             Next
 
@@ -392,7 +392,7 @@ NextCheck:
 
             RichTextBox1.Text = ""
 
-            For i As Integer = 0 To CInt(RegsNR - 1)
+            For i As Integer = 0 To RegsNR - 1
 
                 RichTextBox1.SelectionLength = 0
                 STArtLine = RichTextBox1.TextLength
@@ -529,16 +529,11 @@ NextCheck:
         ' and keeps the old size.
         On Error GoTo cancel
 
-        Dim InputOld As Integer = CInt(Fontmaat)
-
-
         Fontmaat = CByte(InputBox(mnu(31), "Font", "16"))
         TopMost = False
         ' The size is kept between 6 and 40 points.
         If Fontmaat < 6 Then Fontmaat = 6
         If Fontmaat > 40 Then Fontmaat = 40
-        Dim fsize As Byte = CInt(Fontmaat)
-        Fontmaat = fsize
 
         LockWindowUpdate(Me.Handle)
 

@@ -83,7 +83,7 @@ Partial Public Class Form1
                     Else
                         SaveFileDialog1.Title = mnu(4)
                         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                            FileToOpen = SaveFileDialog1.FileName.ToString
+                            FileToOpen = SaveFileDialog1.FileName
                             ' InitialDirectory takes the previous LastDirectory before
                             ' LastDirectory becomes the new full file path.
                             SaveFileDialog1.InitialDirectory = LastDirectory
@@ -496,7 +496,7 @@ Partial Public Class Form1
                         Else
                             SaveFileDialog1.Title = mnu(4)
                             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                                FileToOpen = SaveFileDialog1.FileName.ToString
+                                FileToOpen = SaveFileDialog1.FileName
                                 SaveFileDialog1.InitialDirectory = LastDirectory
                                 LastDirectory = FileToOpen
                                 SaveFileDialog1.RestoreDirectory = True

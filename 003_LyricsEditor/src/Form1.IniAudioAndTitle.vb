@@ -179,7 +179,7 @@ Partial Public Class Form1
         OpenFileDialog2.InitialDirectory = LastMp3Dir
         OpenFileDialog2.FileName = GetFileName(AudioFile)
         If OpenFileDialog2.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Mp3Filename = OpenFileDialog2.FileName.ToString
+            Mp3Filename = OpenFileDialog2.FileName
             Dim ExtensionFile As String = GetExtension(Mp3Filename)
             If UCase(ExtensionFile) = UCase(".MP3") Or UCase(ExtensionFile) = UCase(".WAV") Then
                 ' The folder is saved only when no pairing was found.

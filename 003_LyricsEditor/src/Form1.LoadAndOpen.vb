@@ -144,7 +144,7 @@ Partial Public Class Form1
         Else
             LeeslyricsToolStripMenuItem.Visible = False
         End If
-        TextBox1.BackColor = System.Drawing.Color.FromArgb(CType(CType(201, Byte), Integer), CType(CType(233, Byte), Integer), CType(CType(249, Byte), Integer))
+        TextBox1.BackColor = System.Drawing.Color.FromArgb(201, 233, 249)
         OpenMetCodeTabel.Visible = False
         OpslaanToolStripMenuItem.Enabled = False
         OpslaanToolStripMenuItem.Visible = False
@@ -179,7 +179,7 @@ Partial Public Class Form1
         Mp3FileTextBox.Anchor = (AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right)
         Panel1.Anchor = (AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right)
         Panel1.BackColor = Color.WhiteSmoke
-        Mp3FileTextBox.BackColor = System.Drawing.Color.FromArgb(CByte(CType(235, Byte)), CByte(CType(235, Byte)), CByte(CType(235, Byte)))
+        Mp3FileTextBox.BackColor = System.Drawing.Color.FromArgb(235, 235, 235)
         UseCodeTable = False
         TextBox2.Location = New Point(0, MenuStrip1.Height * VerhH)
         TextBox2.Width = TextBox2.Width * VerhH
