@@ -208,7 +208,6 @@ Partial Public Class Form1
         SaveFileDialog1.FileName = Path.GetFileNameWithoutExtension(FileToOpen)
 
         Dim varTL As Integer
-        Dim t As String
 
 
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
@@ -229,12 +228,10 @@ Partial Public Class Form1
             Dim i As Integer
 
             For i = 0 To varTL - 2
-                t = RichTextBox1.Lines(i)
-                sw.WriteLine(t)
+                sw.WriteLine(RichTextBox1.Lines(i))
             Next
             If i = varTL - 1 Then
-                t = RichTextBox1.Lines(i)
-                sw.Write(t)
+                sw.Write(RichTextBox1.Lines(i))
             End If
 
             sw.Close()
@@ -276,7 +273,6 @@ Partial Public Class Form1
             If UCase(Path.GetExtension(FileToOpen)) <> ".LYR" Then FileToOpen = Path.GetDirectoryName(FileToOpen) & "\" & Path.GetFileNameWithoutExtension(FileToOpen) & ".lyr"
 
             Dim varTL As Integer
-            Dim t As String
 
             varTL = RichTextBox1.Lines.Length
 
@@ -285,13 +281,11 @@ Partial Public Class Form1
             Dim i As Integer
 
             For i = 0 To varTL - 2
-                t = RichTextBox1.Lines(i)
-                sw.WriteLine(t)
+                sw.WriteLine(RichTextBox1.Lines(i))
             Next
             ' Same rule as in OpslaanAls: the last line is written without a line break.
             If i = varTL - 1 Then
-                t = RichTextBox1.Lines(i)
-                sw.Write(t)
+                sw.Write(RichTextBox1.Lines(i))
             End If
 
             sw.Close()
