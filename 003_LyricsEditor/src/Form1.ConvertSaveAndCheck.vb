@@ -82,14 +82,14 @@ Partial Public Class Form1
 
 
                 Dim haschords As Boolean = False
-                Dim noitemfound As Boolean = False
-                Dim varx As Byte = 0
+                Dim chordfound As Boolean = False
+                Dim chordsahead As Byte = 0
 
 
-                ' Chord letters go to text and lyric letters to item. varx counts chord letters
-                ' still owed, and each lyric character after a chord uses up one instead of adding
-                ' a space, so chords stay over their syllables. Example: "[C]Hello [G]world" gives
-                ' text "C     G    " and item "Hello world", with C over H and G over w.
+                ' Chord letters go to text and lyric letters to item. chordsahead counts chord
+                ' letters still owed, and each lyric character after a chord uses up one instead of
+                ' adding a space, so chords stay over their syllables. Example: "[C]Hello [G]world"
+                ' gives text "C     G    " and item "Hello world", with C over H and G over w.
                 For j As Integer = 0 To s.Length - 1
                     If s(j) = "[" Then haschords = True
 
@@ -98,14 +98,14 @@ Partial Public Class Form1
                     If haschords Then
 
                         If s(j) <> "[" And s(j) <> "]" Then
-                            varx += 1
+                            chordsahead += 1
                             text = text + s(j)
                         End If
                     Else
-                        If haschords = False And varx = 0 Then
+                        If haschords = False And chordsahead = 0 Then
                             text = text + " "
                         End If
-                        If varx > 0 Then varx -= 1
+                        If chordsahead > 0 Then chordsahead -= 1
 
                     End If
 
@@ -129,19 +129,19 @@ Partial Public Class Form1
                     End If
 
                     If s(j) = "]" Then
-                        If haschords Then noitemfound = True
+                        If haschords Then chordfound = True
                         haschords = False
                     End If
                 Next
 
-                ' noitemfound is True only after a closed chord, so a line without chords yields
+                ' chordfound is True only after a closed chord, so a line without chords yields
                 ' no chord line.
-                If noitemfound = False Then text = ""
-                noitemfound = False
+                If chordfound = False Then text = ""
+                chordfound = False
 
                 text = text.Replace("[", "")
                 text = text.Replace("]", "")
-                varx = 0
+                chordsahead = 0
 
                 item = item.TrimEnd(" ")
 
