@@ -498,11 +498,11 @@ Partial Public Class Form1
         LockWindowUpdate(Handle)
         Dim TitleDown(RichTextBox1.Lines.Length - 1) As String
         Dim Regels As Integer = RichTextBox1.Lines.Length - 1
-        Dim SpatieFound As Boolean = False
+        Dim TextFound As Boolean = False
         Dim EmptyLine1 As Boolean = True
         Dim lengte As Integer
         Dim NewRegel As String
-        Dim onderstrepen As Boolean
+        Dim MarkerFound As Boolean
         For i As Integer = 0 To RichTextBox1.Lines(0).Length - 1
             If RichTextBox1.Lines(0).Chars(i) <> " " Then EmptyLine1 = False
         Next
@@ -519,15 +519,15 @@ Partial Public Class Form1
         lengte = TitleDown(0).Length
         NewRegel = ""
         RichTextBox1.Text = ""
-        onderstrepen = False
+        MarkerFound = False
         For i As Integer = 0 To TitleDown(0).Length - 1
             ' A "*" in the last three characters ends the underline, and from there the title's
             ' own characters are copied. Example: "  Title *" becomes "  ¯¯¯¯¯¯*". Leading spaces
             ' stay spaces.
-            If i > TitleDown(0).Length - 4 And TitleDown(0).Chars(i) = "*" Then onderstrepen = True
-            If Not onderstrepen Then
-                If TitleDown(0).Chars(i) <> " " Or SpatieFound Then
-                    SpatieFound = True
+            If i > TitleDown(0).Length - 4 And TitleDown(0).Chars(i) = "*" Then MarkerFound = True
+            If Not MarkerFound Then
+                If TitleDown(0).Chars(i) <> " " Or TextFound Then
+                    TextFound = True
                     NewRegel = NewRegel.Insert(i, "¯")
                 Else
                     NewRegel = NewRegel.Insert(i, " ")
