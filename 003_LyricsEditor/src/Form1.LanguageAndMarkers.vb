@@ -8,7 +8,7 @@ Partial Public Class Form1
     Private Sub TaalInstellen()
 #Region "menutaal"
         Dim Laden As Boolean
-        Dim Begin As Boolean
+        Dim EmptyLineFound As Boolean
         ' Any other value of menutaal is taken as the path of a language file. If that file does
         ' not exist, menutaal and mnu are left as they are and none of the language blocks below
         ' apply.
@@ -36,16 +36,16 @@ Partial Public Class Form1
                     lijn = sr.ReadLine
                     mnu(lynmbr) = lijn
                     If lijn = "" Then
-                        Begin = True
+                        EmptyLineFound = True
                     End If
                     lynmbr = lynmbr + 1
                 End While
                 On Error GoTo 0
                 sr.Close()
                 ' A missing marker also ends up here. After the inner loop reaches the end,
-                ' ReadLine returns Nothing, which compares equal to "" and sets Begin. An empty
-                ' line anywhere in the block is treated as an error in the same way.
-                If Laden = False Or Begin = True Then
+                ' ReadLine returns Nothing, which compares equal to "" and sets EmptyLineFound. An
+                ' empty line anywhere in the block is treated as an error in the same way.
+                If Laden = False Or EmptyLineFound = True Then
                     MsgBox("Error found in " & menutaal, MsgBoxStyle.Critical)
                     ' Falling back to "English" here works only because the built-in blocks below
                     ' run after the file is read. The English block then overwrites all 59 entries
