@@ -347,7 +347,7 @@ Partial Public Class Form1
     Private Sub CheckFile()
         Dim linetocheck As Boolean = False
         Dim ShowNote As Boolean = False
-        Dim Rate As Boolean = False
+        Dim ChordLine As Boolean = False
         Dim Check As Boolean = False
         Dim STArtLine As Integer
         Dim EndLine As Integer
@@ -407,12 +407,12 @@ NextCheck:
 
                 ' A chord line right after another chord line is marked; both flags are then
                 ' cleared, so a run of chord lines alternates between green and red.
-                If Rate Then ShowNote = True
+                If ChordLine Then ShowNote = True
 
                 ' Five spaces or a degree sign marks a chord line, unless it holds a non-breaking
                 ' space.
                 If ((InStr(Regs(i), "     ") > 0 Or InStr(Regs(i), "°") > 0) And InStr(Regs(i), ChrW(160)) = 0) Then
-                    Rate = True
+                    ChordLine = True
                 Else
                     ' Check records that there is at least one plain lyric line after the first
                     ' three lines that is not a Tempo, Wait» or Rate» line.
@@ -421,16 +421,16 @@ NextCheck:
                     End If
 
 
-                    Rate = False
+                    ChordLine = False
                     ShowNote = False
                 End If
 
 
                 TypeItem = 1
-                If Rate Then TypeItem = 2
+                If ChordLine Then TypeItem = 2
                 If ShowNote Then TypeItem = 3
                 If ShowNote Then
-                    Rate = False
+                    ChordLine = False
                     ShowNote = False
                 End If
 
