@@ -187,7 +187,7 @@ Partial Public Class Form1
                 arrayCount = arrayCount + 1
             End While
 
-        Catch FileIOException As System.Exception
+        Catch ex As System.Exception
             ' A failed read clears the file name and both change flags, leaving an empty editor
             ' with nothing to save.
             LockWindowUpdate(0)
