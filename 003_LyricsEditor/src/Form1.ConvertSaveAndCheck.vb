@@ -81,7 +81,7 @@ Partial Public Class Form1
                 Application.DoEvents()
 
 
-                Dim haschords As Boolean = False
+                Dim inchord As Boolean = False
                 Dim chordfound As Boolean = False
                 Dim chordsahead As Byte = 0
 
@@ -91,25 +91,25 @@ Partial Public Class Form1
                 ' adding a space, so chords stay over their syllables. Example: "[C]Hello [G]world"
                 ' gives text "C     G    " and item "Hello world", with C over H and G over w.
                 For j As Integer = 0 To s.Length - 1
-                    If s(j) = "[" Then haschords = True
+                    If s(j) = "[" Then inchord = True
 
                     Application.DoEvents()
 
-                    If haschords Then
+                    If inchord Then
 
                         If s(j) <> "[" And s(j) <> "]" Then
                             chordsahead += 1
                             text = text + s(j)
                         End If
                     Else
-                        If haschords = False And chordsahead = 0 Then
+                        If inchord = False And chordsahead = 0 Then
                             text = text + " "
                         End If
                         If chordsahead > 0 Then chordsahead -= 1
 
                     End If
 
-                    If haschords = False And s(j) <> "[" And s(j) <> "]" Then
+                    If inchord = False And s(j) <> "[" And s(j) <> "]" Then
 
                         If j = 0 Then
                             If s(j) <> "[" And s(j) <> " " Then
@@ -129,8 +129,8 @@ Partial Public Class Form1
                     End If
 
                     If s(j) = "]" Then
-                        If haschords Then chordfound = True
-                        haschords = False
+                        If inchord Then chordfound = True
+                        inchord = False
                     End If
                 Next
 
