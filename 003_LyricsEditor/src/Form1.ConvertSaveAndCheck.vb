@@ -16,15 +16,15 @@ Partial Public Class Form1
     Public Sub FormatToLyr()
         RichTextBox1.Text = ""
 
-        Dim text As String = ""
-        Dim item As String = ""
+        Dim chords As String = ""
+        Dim lyric As String = ""
         Dim emptyline As Boolean = False
         Dim s As String = ""
 
         For i As Integer = 0 To TL
 
-            text = ""
-            item = ""
+            chords = ""
+            lyric = ""
             emptyline = False
             s = lines(i)
 
@@ -86,10 +86,10 @@ Partial Public Class Form1
                 Dim chordsahead As Byte = 0
 
 
-                ' Chord letters go to text and lyric letters to item. chordsahead counts chord
+                ' Chord letters go to chords and lyric letters to lyric. chordsahead counts chord
                 ' letters still owed, and each lyric character after a chord uses up one instead of
                 ' adding a space, so chords stay over their syllables. Example: "[C]Hello [G]world"
-                ' gives text "C     G    " and item "Hello world", with C over H and G over w.
+                ' gives chords "C     G    " and lyric "Hello world", with C over H and G over w.
                 For j As Integer = 0 To s.Length - 1
                     If s(j) = "[" Then inchord = True
 
@@ -99,11 +99,11 @@ Partial Public Class Form1
 
                         If s(j) <> "[" And s(j) <> "]" Then
                             chordsahead += 1
-                            text = text + s(j)
+                            chords = chords + s(j)
                         End If
                     Else
                         If inchord = False And chordsahead = 0 Then
-                            text = text + " "
+                            chords = chords + " "
                         End If
                         If chordsahead > 0 Then chordsahead -= 1
 
@@ -113,15 +113,15 @@ Partial Public Class Form1
 
                         If j = 0 Then
                             If s(j) <> "[" And s(j) <> " " Then
-                                item = item + s(j)
+                                lyric = lyric + s(j)
                             End If
                         Else
 
                             ' A space right after a closing bracket is dropped from the lyric.
                             If s(j - 1) = "]" And s(j) <> " " Then
-                                item = item + s(j)
+                                lyric = lyric + s(j)
                             ElseIf s(j - 1) <> "]" Then
-                                item = item + s(j)
+                                lyric = lyric + s(j)
                             End If
 
                         End If
@@ -136,34 +136,34 @@ Partial Public Class Form1
 
                 ' chordfound is True only after a closed chord, so a line without chords yields
                 ' no chord line.
-                If chordfound = False Then text = ""
+                If chordfound = False Then chords = ""
                 chordfound = False
 
-                text = text.Replace("[", "")
-                text = text.Replace("]", "")
+                chords = chords.Replace("[", "")
+                chords = chords.Replace("]", "")
                 chordsahead = 0
 
-                item = item.TrimEnd(" ")
+                lyric = lyric.TrimEnd(" ")
 
                 ' CheckFile takes a run of five spaces as the mark of a chord line, so a chord
                 ' line without one gets it as padding.
-                If text <> "" And InStr(text, "     ") = 0 Then text = text + "     "
+                If chords <> "" And InStr(chords, "     ") = 0 Then chords = chords + "     "
                 If i = 0 Then
 
-                    If text <> "" Then RichTextBox1.AppendText((text))
+                    If chords <> "" Then RichTextBox1.AppendText((chords))
 
-                    If text = "" And item <> "" Then RichTextBox1.AppendText(item)
+                    If chords = "" And lyric <> "" Then RichTextBox1.AppendText(lyric)
 
-                    If text <> "" And item <> "" Then
-                        RichTextBox1.AppendText(vbCrLf + item)
+                    If chords <> "" And lyric <> "" Then
+                        RichTextBox1.AppendText(vbCrLf + lyric)
                     End If
 
                 Else
 
-                    If text <> "" Then RichTextBox1.AppendText(vbCrLf + (text))
+                    If chords <> "" Then RichTextBox1.AppendText(vbCrLf + (chords))
 
-                    If item <> "" Then
-                        RichTextBox1.AppendText(vbCrLf + item)
+                    If lyric <> "" Then
+                        RichTextBox1.AppendText(vbCrLf + lyric)
                     End If
 
                 End If
