@@ -100,8 +100,8 @@ Partial Public Class Browser
         Dim dataObj As IDataObject = Clipboard.GetDataObject()
         Dim myObj As String
         Dim Status As Byte = 0
-        Dim NeedtoSkip As Boolean = False
-        Dim ReplaceTwoFiles As Boolean = False
+        Dim ReplaceThisFile As Boolean = False
+        Dim ReplaceAllFiles As Boolean = False
         Dim SkipAll As Boolean = False
         If dataObj.GetDataPresent(DataFormats.FileDrop) Then
             'Waarde van status = 0 --> niets, 6 --> OK, 7 --> Cancel
@@ -122,11 +122,11 @@ Partial Public Class Browser
                         If NumberOfSelectedFiles > 0 Then
                             Try
                                 If File.Exists(FiletoCopyTo) Then
-                                    NeedtoSkip = True
-                                    ' Once SkipAll or ReplaceTwoFiles is set, later conflicts
+                                    ReplaceThisFile = True
+                                    ' Once SkipAll or ReplaceAllFiles is set, later conflicts
                                     ' are not prompted and the existing target is skipped or
                                     ' copied over below.
-                                    If Not ReplaceTwoFiles And Not SkipAll Then
+                                    If Not ReplaceAllFiles And Not SkipAll Then
                                         Dialog11.Label1.Text = Mnu(31)
                                         Dialog11.TextBox1.Text = FiletoCopyTo
                                         Dialog11.OK_Button.Text = Mnu(58)
@@ -145,9 +145,9 @@ Partial Public Class Browser
                                             Case = DialogResult.Ignore
                                                 SkipAll = True
                                             Case = DialogResult.Retry
-                                                ReplaceTwoFiles = True
+                                                ReplaceAllFiles = True
                                             Case = DialogResult.Abort
-                                                NeedtoSkip = False
+                                                ReplaceThisFile = False
                                             Case = DialogResult.Cancel
                                                 Dialog11.Dispose()
                                                 Exit Sub
@@ -155,10 +155,10 @@ Partial Public Class Browser
                                         Dialog11.Dispose()
                                     End If
                                 End If
-                                ' For an existing target, NeedtoSkip stays True unless Abort
+                                ' For an existing target, ReplaceThisFile stays True unless Abort
                                 ' cleared it or SkipAll is set, and True here means the file is
                                 ' copied over it.
-                                If (NeedtoSkip And Not SkipAll) Or ReplaceTwoFiles Or Not File.Exists(FiletoCopyTo) Then
+                                If (ReplaceThisFile And Not SkipAll) Or ReplaceAllFiles Or Not File.Exists(FiletoCopyTo) Then
                                     FileCopy(FileToCopy, FiletoCopyTo)
                                     If CutFiles Then File.Delete(myObj)
                                     FileToCopy = myObj

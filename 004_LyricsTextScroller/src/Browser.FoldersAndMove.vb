@@ -332,7 +332,7 @@ Partial Public Class Browser
         Dim I As Byte
         If SaveFilenameDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim MultiYes As Boolean = False
-            Dim MutiAll As Boolean = False
+            Dim MultiAll As Boolean = False
             Dim MultiNone As Boolean = False
             For J = 0 To ListBox1.SelectedItems.Count - 1
                 FileToCopy = ListBox1.SelectedItems(J).ToString
@@ -365,7 +365,7 @@ Partial Public Class Browser
                                 ' overwrites this and every later collision without asking, and
                                 ' Ignore skips this and every later collision.
                                 MultiYes = True
-                                If System.IO.File.Exists(FiletoCopyTo) And Not MutiAll And Not MultiNone Then
+                                If System.IO.File.Exists(FiletoCopyTo) And Not MultiAll And Not MultiNone Then
                                     With Dialog11
                                         .Label1.Text = Mnu(31)
                                         .TextBox1.Text = FiletoCopyTo
@@ -386,7 +386,7 @@ Partial Public Class Browser
                                         Case Windows.Forms.DialogResult.Ignore
                                             MultiNone = True
                                         Case Windows.Forms.DialogResult.Retry
-                                            MutiAll = True
+                                            MultiAll = True
                                         Case Windows.Forms.DialogResult.Abort
                                             MultiYes = False
                                         Case Windows.Forms.DialogResult.Cancel
@@ -395,7 +395,7 @@ Partial Public Class Browser
                                     End Select
                                     Dialog11.Dispose()
                                 End If
-                                If Not MultiNone And (MultiYes Or MutiAll) Then
+                                If Not MultiNone And (MultiYes Or MultiAll) Then
                                     Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(FileToCopy, FiletoCopyTo, True)
                                     Application.DoEvents()
                                     AudioKoppelingKopieren()
@@ -414,7 +414,7 @@ Partial Public Class Browser
                         End If
                     End If
                     BestandKopierenNaarToolStripMenuItem.DropDownItems.Clear()
-                    If MultiNone = False And (MultiYes = True Or MutiAll = True) Then AudioKoppelingKopieren()
+                    If MultiNone = False And (MultiYes = True Or MultiAll = True) Then AudioKoppelingKopieren()
                 End If
             Next
         Else

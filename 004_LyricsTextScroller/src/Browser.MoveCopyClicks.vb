@@ -15,7 +15,7 @@ Partial Public Class Browser
             Exit Sub
         End If
 
-        Dim nietvermeld As Boolean = False
+        Dim vervangdeze As Boolean = False
         Dim vervangalles As Boolean = False
         Dim overslaanalles As Boolean = False
 
@@ -59,7 +59,7 @@ Partial Public Class Browser
                     Try
                         ' This is reset for every conflicting file, so Abort skips only the
                         ' current file.
-                        nietvermeld = True
+                        vervangdeze = True
                         ' After Ignore (skip all) or Retry (replace all), no further dialogs
                         ' appear and every later conflict follows that choice.
                         If File.Exists(FiletoCopyTo) And overslaanalles = False And vervangalles = False Then
@@ -86,7 +86,7 @@ Partial Public Class Browser
                                     Case System.Windows.Forms.DialogResult.Retry
                                         vervangalles = True
                                     Case System.Windows.Forms.DialogResult.Abort
-                                        nietvermeld = False
+                                        vervangdeze = False
                                     Case System.Windows.Forms.DialogResult.Cancel
                                         Dialog11.Dispose()
                                         Exit Sub
@@ -96,7 +96,7 @@ Partial Public Class Browser
 
                         End If
 
-                        If Not overslaanalles And (nietvermeld Or vervangalles) Then
+                        If Not overslaanalles And (vervangdeze Or vervangalles) Then
                             ' The overwrite flag True replaces the existing target, where
                             ' File.Move would throw.
                             Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(FileToCopy, FiletoCopyTo, True)
@@ -140,7 +140,7 @@ Partial Public Class Browser
             Exit Sub
         End If
 
-        Dim nietvermeld As Boolean = False
+        Dim vervangdeze As Boolean = False
         Dim vervangalles As Boolean = False
         Dim overslaanalles As Boolean = False
 
@@ -170,7 +170,7 @@ Partial Public Class Browser
 
                 If ListBox1.SelectedItems.Count > 1 Then
                     Try
-                        nietvermeld = True
+                        vervangdeze = True
                         If File.Exists(FiletoCopyTo) And overslaanalles = False And vervangalles = False Then
                             With Dialog11
                                 .Label1.Text = Mnu(31)
@@ -193,7 +193,7 @@ Partial Public Class Browser
                                     Case System.Windows.Forms.DialogResult.Retry
                                         vervangalles = True
                                     Case System.Windows.Forms.DialogResult.Abort
-                                        nietvermeld = False
+                                        vervangdeze = False
                                     Case System.Windows.Forms.DialogResult.Cancel
                                         Dialog11.Dispose()
                                         Exit Sub
@@ -203,7 +203,7 @@ Partial Public Class Browser
 
                         End If
 
-                        If Not overslaanalles And (nietvermeld Or vervangalles) Then
+                        If Not overslaanalles And (vervangdeze Or vervangalles) Then
                             ' FileCopy overwrites an existing target.
                             FileCopy(FileToCopy, FiletoCopyTo)
                             Application.DoEvents()

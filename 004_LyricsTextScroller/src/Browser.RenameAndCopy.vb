@@ -327,12 +327,12 @@ Partial Public Class Browser
         dlg.RestoreDirectory = True
 
 
-        Dim B1Coon, B2Coon, B3Coon As Boolean
+        Dim OverwriteThis, OverwriteAll, SkipAll As Boolean
 
         If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            B1Coon = False
-            B2Coon = False
-            B3Coon = False
+            OverwriteThis = False
+            OverwriteAll = False
+            SkipAll = False
             For IngevoerdeTekst = 0 To ListBox1.SelectedItems.Count - 1
                 FileToCopy = ListBox1.SelectedItems(IngevoerdeTekst).ToString
                 FileToCopy = FileToCopy.Replace(ChrW(160), "")
@@ -353,12 +353,12 @@ Partial Public Class Browser
                 Else
                     If ListBox1.SelectedItems.Count > 1 Then
                         Try
-                            ' B1Coon overwrites the current file and Abort clears it. Retry sets
-                            ' B2Coon, which overwrites all remaining files. Ignore sets B3Coon,
-                            ' which skips all remaining files. Once B2Coon or B3Coon is set, the
+                            ' OverwriteThis overwrites the current file and Abort clears it. Retry sets
+                            ' OverwriteAll, which overwrites all remaining files. Ignore sets SkipAll,
+                            ' which skips all remaining files. Once OverwriteAll or SkipAll is set, the
                             ' dialog is not shown again. No and Cancel end the whole copy.
-                            B1Coon = True
-                            If File.Exists(FiletoCopyTo) And (B2Coon = False) And (B3Coon = False) Then
+                            OverwriteThis = True
+                            If File.Exists(FiletoCopyTo) And (OverwriteAll = False) And (SkipAll = False) Then
                                 With Dialog11
                                     .Label1.Text = Mnu(31) ' "Toepasbaar op alle !"
                                     .TextBox1.Text = FiletoCopyTo
@@ -374,18 +374,18 @@ Partial Public Class Browser
                                         Dialog11.Dispose()
                                         Exit Sub
                                     Case Windows.Forms.DialogResult.Ignore
-                                        B3Coon = True
+                                        SkipAll = True
                                     Case Windows.Forms.DialogResult.Retry
-                                        B2Coon = True
+                                        OverwriteAll = True
                                     Case Windows.Forms.DialogResult.Abort
-                                        B1Coon = False
+                                        OverwriteThis = False
                                     Case Windows.Forms.DialogResult.Cancel
                                         Dialog11.Dispose()
                                         Exit Sub
                                 End Select
                                 Dialog11.Dispose()
                             End If
-                            If Not B3Coon And (B1Coon Or B2Coon) Then
+                            If Not SkipAll And (OverwriteThis Or OverwriteAll) Then
                                 FileCopy(FileToCopy, FiletoCopyTo)
                                 Application.DoEvents()
                                 AudioKoppelingKopieren()
@@ -405,7 +405,7 @@ Partial Public Class Browser
                     End If
                 End If
                 BestandKopierenNaarToolStripMenuItem.DropDownItems.Clear()
-                If Not B3Coon And (B1Coon Or B2Coon) Then
+                If Not SkipAll And (OverwriteThis Or OverwriteAll) Then
                     AudioKoppelingKopieren()
                 End If
             Next
