@@ -81,15 +81,15 @@ Partial Public Class Browser
         End If
         ' MsgBox returns a MsgBoxResult. A Byte is enough to hold Yes (6) and No (7).
         Dim Antwoord As Byte
-        Dim Bestandsinhoud As String = ""
+        Dim Bestandsnaam As String = ""
 
         ' This is the index of the last selected item. It is -1 when nothing is selected, and then
         ' the loop below does not run.
         Dim ListBoxHuidigenummer As Integer = ListBox1.SelectedItems.Count - 1
         If MultiSelect = False Then
-            ' Bestandsinhoud is still empty here, so the single-file prompt starts with a blank
+            ' Bestandsnaam is still empty here, so the single-file prompt starts with a blank
             ' line.
-            Antwoord = MsgBox(Bestandsinhoud & vbCrLf & Mnu(24), MsgBoxStyle.YesNo)
+            Antwoord = MsgBox(Bestandsnaam & vbCrLf & Mnu(24), MsgBoxStyle.YesNo)
         Else
             Antwoord = MsgBox(Mnu(53), MsgBoxStyle.YesNo)
         End If
@@ -97,17 +97,17 @@ Partial Public Class Browser
         Try
             ' The loop walks the selection from the end toward index 0.
             For ListBoxHuidigenummer = ListBoxHuidigenummer To 0 Step -1
-                Bestandsinhoud = ListBox1.SelectedItems.Item(ListBoxHuidigenummer).ToString
+                Bestandsnaam = ListBox1.SelectedItems.Item(ListBoxHuidigenummer).ToString
                 ' Strip the Chr(160) display prefix before building the path. An empty result is
                 ' skipped.
-                Bestandsinhoud = Bestandsinhoud.Replace((Chr(160)), "")
-                If Bestandsinhoud <> "" Then
-                    Bestandsinhoud = LastDir + "\" + Bestandsinhoud + ".lyr"
+                Bestandsnaam = Bestandsnaam.Replace((Chr(160)), "")
+                If Bestandsnaam <> "" Then
+                    Bestandsnaam = LastDir + "\" + Bestandsnaam + ".lyr"
 
                     ' On No, the sub returns here before AudioCleaner and Vernieuwen run, so the
                     ' list is not refreshed.
                     If Antwoord <> vbYes Then Exit Sub
-                    If Antwoord = vbYes Then If File.Exists(Bestandsinhoud) = True Then Kill(Bestandsinhoud)
+                    If Antwoord = vbYes Then If File.Exists(Bestandsnaam) = True Then Kill(Bestandsnaam)
                 End If
             Next
 
@@ -193,22 +193,22 @@ Partial Public Class Browser
         'map favorieten maken indien de map niet bestaat
         If Directory.Exists(FavorFolder) = False Then Directory.CreateDirectory(FavorFolder)
 
-        Dim Bestandsinhoud As String
+        Dim Bestandsnaam As String
         ' Adding the favorited file
         For Count = 0 To ListBox1.SelectedItems.Count - 1
             ' Append .lyr before stripping Chr(160). The prefix is at the start of the name, so
             ' the order does not change the result.
-            Bestandsinhoud = ListBox1.SelectedItems.Item(Count).ToString & ".lyr"
-            Bestandsinhoud = Bestandsinhoud.Replace((Chr(160)), "")
+            Bestandsnaam = ListBox1.SelectedItems.Item(Count).ToString & ".lyr"
+            Bestandsnaam = Bestandsnaam.Replace((Chr(160)), "")
             ' Files are never copied when the current folder is already the favourites folder,
             ' because source and target would be the same.
-            If File.Exists(LastDir & "\" & Bestandsinhoud) And LastDir <> FavorFolder Then
+            If File.Exists(LastDir & "\" & Bestandsnaam) And LastDir <> FavorFolder Then
                 ' File.Copy without overwrite throws if the target exists, so an older favourite
                 ' copy is deleted first.
-                If File.Exists(FavorFolder & "\" & Bestandsinhoud) Then File.Delete(FavorFolder & "\" & Bestandsinhoud)
-                File.Copy(LastDir & "\" & Bestandsinhoud, FavorFolder & "\" & Bestandsinhoud)
-                FileToCopy = LastDir & "\" & Bestandsinhoud
-                FiletoCopyTo = FavorFolder & "\" & Bestandsinhoud
+                If File.Exists(FavorFolder & "\" & Bestandsnaam) Then File.Delete(FavorFolder & "\" & Bestandsnaam)
+                File.Copy(LastDir & "\" & Bestandsnaam, FavorFolder & "\" & Bestandsnaam)
+                FileToCopy = LastDir & "\" & Bestandsnaam
+                FiletoCopyTo = FavorFolder & "\" & Bestandsnaam
                 AudioKoppelingKopieren()
             End If
         Next

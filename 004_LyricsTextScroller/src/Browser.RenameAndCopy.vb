@@ -18,41 +18,41 @@ Partial Public Class Browser
             If FileToOpen = "" Then MsgBox(Mnu(17)) : Exit Sub
             FileToOpen &= ".lyr"
             If File.Exists(FileToOpen) = False Then MsgBox(FileToOpen & vbNewLine & Mnu(23), MsgBoxStyle.Critical) : Exit Sub
-            Dim VernieuwenNieuwNaamLijst As String = ""
+            Dim NieuweNaam As String = ""
             Dim q As Boolean = False
-            Dim VernieuwenNieuwNaam As String = ""
-            For IngevoerdeTekst = 0 To ListBox1.SelectedItems.Count - 1
-                VernieuwenNieuwNaam = ListBox1.SelectedItems(IngevoerdeTekst).ToString
-                VernieuwenNieuwNaam = VernieuwenNieuwNaam.Replace(ChrW(160), "")
-                If VernieuwenNieuwNaam = "" Then Continue For
-                FileToOpen = LastDir & "\" & VernieuwenNieuwNaam & ".lyr"
-                VernieuwenNieuwNaamLijst = InputBox(Mnu(18), "LyricsBrowser", VernieuwenNieuwNaam)
+            Dim OudeNaam As String = ""
+            For i = 0 To ListBox1.SelectedItems.Count - 1
+                OudeNaam = ListBox1.SelectedItems(i).ToString
+                OudeNaam = OudeNaam.Replace(ChrW(160), "")
+                If OudeNaam = "" Then Continue For
+                FileToOpen = LastDir & "\" & OudeNaam & ".lyr"
+                NieuweNaam = InputBox(Mnu(18), "LyricsBrowser", OudeNaam)
                 ' Cancelling or clearing the name ends the whole rename. Files already renamed
                 ' keep their new names, and the list is not refreshed.
-                If VernieuwenNieuwNaamLijst = "" Then Exit Sub
+                If NieuweNaam = "" Then Exit Sub
                 q = False
                 While q = False
                     ' Rejects the characters Windows forbids in file names and asks again until
                     ' the name is valid.
-                    If InStr(VernieuwenNieuwNaamLijst, "\") > 0 Or InStr(VernieuwenNieuwNaamLijst, "/") > 0 Or InStr(VernieuwenNieuwNaamLijst, "*") > 0 _
-                        Or InStr(VernieuwenNieuwNaamLijst, "?") > 0 Or InStr(VernieuwenNieuwNaamLijst, """") > 0 _
-                        Or InStr(VernieuwenNieuwNaamLijst, "<") > 0 Or InStr(VernieuwenNieuwNaamLijst, ">") > 0 _
-                        Or InStr(VernieuwenNieuwNaamLijst, "|") > 0 Or InStr(VernieuwenNieuwNaamLijst, ":") > 0 Then
+                    If InStr(NieuweNaam, "\") > 0 Or InStr(NieuweNaam, "/") > 0 Or InStr(NieuweNaam, "*") > 0 _
+                        Or InStr(NieuweNaam, "?") > 0 Or InStr(NieuweNaam, """") > 0 _
+                        Or InStr(NieuweNaam, "<") > 0 Or InStr(NieuweNaam, ">") > 0 _
+                        Or InStr(NieuweNaam, "|") > 0 Or InStr(NieuweNaam, ":") > 0 Then
                         MsgBox("\ / : * ? "" < > | " & Mnu(36))
-                        VernieuwenNieuwNaamLijst = InputBox(Mnu(18), "LyricsBrowser", VernieuwenNieuwNaam)
-                        If VernieuwenNieuwNaamLijst = "" Then Exit Sub
+                        NieuweNaam = InputBox(Mnu(18), "LyricsBrowser", OudeNaam)
+                        If NieuweNaam = "" Then Exit Sub
                     Else
                         q = True
                     End If
                 End While
                 ' A typed ".lyr" in any case is removed so it is not doubled. "Song.LYR" becomes
                 ' "Song.lyr".
-                If UCase(Path.GetExtension(VernieuwenNieuwNaamLijst)) = ".LYR" Then VernieuwenNieuwNaamLijst = Path.GetFileNameWithoutExtension(VernieuwenNieuwNaamLijst)
-                IndexFile = VernieuwenNieuwNaamLijst & ".lyr"
-                VernieuwenNieuwNaamLijst = LastDir & "\" & VernieuwenNieuwNaamLijst & ".lyr"
+                If UCase(Path.GetExtension(NieuweNaam)) = ".LYR" Then NieuweNaam = Path.GetFileNameWithoutExtension(NieuweNaam)
+                IndexFile = NieuweNaam & ".lyr"
+                NieuweNaam = LastDir & "\" & NieuweNaam & ".lyr"
                 ' An existing target is never overwritten. The user gets a message instead.
-                If File.Exists(VernieuwenNieuwNaamLijst) = False Then
-                    FiletoCopyTo = VernieuwenNieuwNaamLijst
+                If File.Exists(NieuweNaam) = False Then
+                    FiletoCopyTo = NieuweNaam
                     MoveFile()
                 Else
                     MsgBox(Mnu(54))
@@ -84,25 +84,25 @@ Partial Public Class Browser
         If File.Exists(IniFile) Then
             ' Ini file hernoemen naar .$$$
             File.Move(IniFile, UserPath & "\$$$.$$$")
-            Dim LyrPathTemp As String = ""
+            Dim IniRegel As String = ""
             Dim objReader As New StreamReader(UserPath & "\$$$.$$$", System.Text.Encoding.UTF8)
             Dim VernieuwenLijst As New StreamWriter(IniFile, False, System.Text.Encoding.UTF8)
 
             Dim Found As Boolean = False
             Dim DeSkip As Boolean = False
             While objReader.Peek() <> -1
-                LyrPathTemp = objReader.ReadLine
+                IniRegel = objReader.ReadLine
                 ' A matching header starts a skip: every old line up to the next line beginning
                 ' with "<" is dropped and replaced by the new values. For example, "<Language>",
                 ' "English", "<LastSaveFolder>" with Inidata1 = "Deutsch" becomes "<Language>",
                 ' "Deutsch", "<LastSaveFolder>".
-                If LyrPathTemp = IniMainData Then
+                If IniRegel = IniMainData Then
                     Found = True
                     DeSkip = True
 
-                    If Not Inidata1 = "" Then LyrPathTemp = objReader.ReadLine
-                    If Not Inidata2 = "" Then LyrPathTemp = objReader.ReadLine
-                    If Not Inidata3 = "" Then LyrPathTemp = objReader.ReadLine
+                    If Not Inidata1 = "" Then IniRegel = objReader.ReadLine
+                    If Not Inidata2 = "" Then IniRegel = objReader.ReadLine
+                    If Not Inidata3 = "" Then IniRegel = objReader.ReadLine
 
                     VernieuwenLijst.WriteLine(IniMainData)
                     If Not Inidata1 = "" Then VernieuwenLijst.WriteLine(Inidata1)
@@ -112,10 +112,10 @@ Partial Public Class Browser
                 End If
                 ' Any line starting with "<" is treated as the next section header and ends the
                 ' skip, so data lines must never begin with "<".
-                If InStr(LyrPathTemp, "<") = 1 Then DeSkip = False
+                If InStr(IniRegel, "<") = 1 Then DeSkip = False
                 ' Blank lines are never copied, so each rewrite also drops empty lines from the
                 ' old file.
-                If (DeSkip = False) And (LyrPathTemp <> "") Then VernieuwenLijst.WriteLine(LyrPathTemp)
+                If (DeSkip = False) And (IniRegel <> "") Then VernieuwenLijst.WriteLine(IniRegel)
             End While
             ' A section missing from the file is appended at the end.
             If Not Found Then
@@ -333,8 +333,8 @@ Partial Public Class Browser
             OverwriteThis = False
             OverwriteAll = False
             SkipAll = False
-            For IngevoerdeTekst = 0 To ListBox1.SelectedItems.Count - 1
-                FileToCopy = ListBox1.SelectedItems(IngevoerdeTekst).ToString
+            For i = 0 To ListBox1.SelectedItems.Count - 1
+                FileToCopy = ListBox1.SelectedItems(i).ToString
                 FileToCopy = FileToCopy.Replace(ChrW(160), "")
                 If FileToCopy = "" Then Continue For
                 FileToCopy &= ".lyr"
