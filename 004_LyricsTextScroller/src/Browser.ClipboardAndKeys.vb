@@ -11,12 +11,12 @@ Partial Public Class Browser
         ' tagged <DrumBeatFile>. Only pairs where both files exist and the audio line ends in
         ' .mp3, .mid or .wav are kept.
         If File.Exists(AudioMap) Then
-            Dim tempout As Object = New System.IO.StreamWriter(AudioTemp, False, System.Text.Encoding.UTF8)
+            Dim tempout As New System.IO.StreamWriter(AudioTemp, False, System.Text.Encoding.UTF8)
             Dim textin As String = ""
             Dim LyrF As String = ""
             Dim DrumF As String = ""
             Dim LyrExists As Boolean = False
-            Dim textinput As Object = New StreamReader(AudioMap, System.Text.Encoding.UTF8)
+            Dim textinput As New StreamReader(AudioMap, System.Text.Encoding.UTF8)
             While textinput.peek > -1
                 textin = textinput.ReadLine()
                 If UCase(Microsoft.VisualBasic.Right(textin, 4)) = ".LYR" And File.Exists(textin) Then

@@ -447,10 +447,9 @@ Partial Public Class Browser
     Friend Sub AudioKoppelingKopieren()
         If Not File.Exists(AudioMap) Then Exit Sub
         Dim Regel As String = ""
-        Dim Regel1 As String = ""
+        Dim AudioRegel As String = ""
         Dim Gekoppelde As Boolean = False
-        Dim Reader As String = ""
-        Dim ReaderLine As String = ""
+        Dim Extensie As String = ""
         If TransponedFile <> "" Then 'Speciaal voor met modified te doen
             Dim ObjReader1 As New StreamReader(AudioMap, System.Text.Encoding.UTF8)
             While ObjReader1.Peek() <> -1
@@ -459,20 +458,19 @@ Partial Public Class Browser
                 ' link. Paths are compared case-insensitively.
                 If UCase(Regel) = UCase(TransponedFile) Then
                     Gekoppelde = True
-                    Reader = ObjReader1.ReadLine
-                    Regel1 = Reader
-                    Dim Regel2 As String
+                    AudioRegel = ObjReader1.ReadLine
+                    Dim AudioPad As String
                     ' A link may carry the 14-character "<DrumBeatFile>" prefix. Mid from position
                     ' 15 strips it, so "<DrumBeatFile>C:\a.wav" gives "C:\a.wav".
-                    If InStr(Regel1, "<DrumBeatFile>") = 1 Then
-                        Regel2 = Mid(Regel1, 15, Regel1.Length)
+                    If InStr(AudioRegel, "<DrumBeatFile>") = 1 Then
+                        AudioPad = Mid(AudioRegel, 15, AudioRegel.Length)
                     Else
-                        Regel2 = Regel1
+                        AudioPad = AudioRegel
                     End If
-                    Reader = UCase(VB.Right(Regel1, 4))
+                    Extensie = UCase(VB.Right(AudioRegel, 4))
                     ' A link counts only if it ends in .MP3, .MID or .WAV and the audio file
                     ' exists.
-                    If (Not Reader = ".MP3" And Not Reader = ".MID" And Not Reader = ".WAV") Or Not File.Exists(Regel2) Then
+                    If (Not Extensie = ".MP3" And Not Extensie = ".MID" And Not Extensie = ".WAV") Or Not File.Exists(AudioPad) Then
                         Gekoppelde = False
                     End If
                 End If
@@ -485,7 +483,7 @@ Partial Public Class Browser
                     ' then the same audio line.
                     Dim AudioCopyLijst As New StreamWriter(AudioMap, True, System.Text.Encoding.UTF8)
                     AudioCopyLijst.WriteLine(FiletoCopyTo)
-                    AudioCopyLijst.WriteLine(Regel1)
+                    AudioCopyLijst.WriteLine(AudioRegel)
                     AudioCopyLijst.Close()
                     AudioCleaner()
                     If Scroller.Visible = True Then
@@ -506,26 +504,25 @@ Partial Public Class Browser
             If UCase(Regel) = UCase(FiletoCopyTo) Then Gekoppelde = True
         End While
         objReader.Close()
-        Dim Regel3 As String = ""
+        Dim RegelPad As String = ""
         objReader = New StreamReader(AudioMap, System.Text.Encoding.UTF8)
         While objReader.Peek() <> -1
             Regel = objReader.ReadLine
             If InStr(Regel, "<DrumBeatFile>") = 1 Then
-                Regel3 = Mid(Regel, 15, Regel.Length)
+                RegelPad = Mid(Regel, 15, Regel.Length)
             Else
-                Regel3 = Regel
+                RegelPad = Regel
             End If
             If Gekoppelde = True Then
                 ' Codigo toegevoegd voor indien de audiovideofile niet meer bestaat (fout gemaakt in een kopieer scrip)
-                Reader = UCase(VB.Right(Regel, 4))
-                If (Not Reader = ".MP3" And Not Reader = ".MID" And Not Reader = ".WAV") Or Not File.Exists(Regel3) Then Gekoppelde = False
+                Extensie = UCase(VB.Right(Regel, 4))
+                If (Not Extensie = ".MP3" And Not Extensie = ".MID" And Not Extensie = ".WAV") Or Not File.Exists(RegelPad) Then Gekoppelde = False
             End If
             If Gekoppelde = True Then
-                Regel1 = Regel
                 objReader.Close()
                 Dim AudioCopyLijst As New StreamWriter(AudioMap, True, System.Text.Encoding.UTF8)
                 AudioCopyLijst.WriteLine(FiletoCopyTo)
-                AudioCopyLijst.WriteLine(Regel1)
+                AudioCopyLijst.WriteLine(Regel)
                 AudioCopyLijst.Close()
                 AudioCleaner()
                 Exit Sub
