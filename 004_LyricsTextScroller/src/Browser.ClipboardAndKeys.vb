@@ -308,10 +308,10 @@ fileexists:
                             Fileindex = ListBox1.Items.IndexOf(ChangedItem)
                             ListBox1.SelectedIndex = Fileindex
                             ' This is the number of columns the whole list needs. For example, 25
-                            ' items at 10 per column gives Floor(24 / 10) + 1 = 3. ColumInUse
+                            ' items at 10 per column gives Floor(24 / 10) + 1 = 3. ColumnInUse
                             ' counts from 1: index 9 is column 1 and index 10 is column 2.
                             Dim aant_kol As Byte = Math.Floor((ListBox1.Items.Count - 1) / ItemsPerColumn) + 1
-                            ColumInUse = Math.Ceiling((Fileindex + 1) / ItemsPerColumn)
+                            ColumnInUse = Math.Ceiling((Fileindex + 1) / ItemsPerColumn)
                             ' When every column fits on screen, no scrolling is needed and the
                             ' loop carries on.
                             If aant_kol > AantalKolommen Then
@@ -321,14 +321,14 @@ fileexists:
                                     ListBox1.TopIndex = TopListItem
                                     Exit Sub
                                 End If
-                                If TopListItem > ((ColumInUse - 1) * ItemsPerColumn) - 1 Then
+                                If TopListItem > ((ColumnInUse - 1) * ItemsPerColumn) - 1 Then
                                     ListBox1.TopIndex = Math.Floor(Fileindex / ItemsPerColumn) * ItemsPerColumn
                                 Else
-                                    If TopListItem < (ColumInUse * ItemsPerColumn) - 1 Then
+                                    If TopListItem < (ColumnInUse * ItemsPerColumn) - 1 Then
                                         ' This puts the selected column at the right edge. For
                                         ' example, column 7 with 3 visible columns at 10 per
                                         ' column gives TopIndex 40.
-                                        ListBox1.TopIndex = (ColumInUse - AantalKolommen) * ItemsPerColumn
+                                        ListBox1.TopIndex = (ColumnInUse - AantalKolommen) * ItemsPerColumn
                                     End If
                                 End If
                                 Exit Sub
@@ -503,7 +503,7 @@ fileexists:
         Dim NewItem As Integer = ListBox1.SelectedIndex
         ' This is the column of the selection relative to the first visible item, counted from 1.
         ' For example, TopIndex 20, item 29 and 10 per column gives 1.
-        ColumInUse = Math.Ceiling((NewItem + 1 - ListBox1.TopIndex) / ItemsPerColumn)
+        ColumnInUse = Math.Ceiling((NewItem + 1 - ListBox1.TopIndex) / ItemsPerColumn)
         Application.DoEvents()
         ListBox1.ClearSelected()
         ' The wheel moves one item while Scroller.T7Ticks is above zero and three otherwise. The
@@ -535,7 +535,7 @@ fileexists:
         Application.DoEvents()
         ' The list scrolls right only when the selection was already in the last visible column.
         ' It moves by the number of columns the selection went past it.
-        If NewColumn > ColumInUse And ColumInUse = AantalKolommen Then
+        If NewColumn > ColumnInUse And ColumnInUse = AantalKolommen Then
             ListBox1.TopIndex = ListBox1.TopIndex + ((NewColumn - AantalKolommen) * ItemsPerColumn)
         End If
         ListBox1.SelectedIndex = NewItem

@@ -15,8 +15,8 @@ Partial Public Class Browser
         ' window stops repainting.
         LockWindowUpdate(Me.Handle)
         Dim I As Byte
-        Dim FavorFolderFound As Boolean = False
-        Dim SaveFirstFavorFolder As Boolean = False
+        Dim FolderListed As Boolean = False
+        Dim FolderIsEmpty As Boolean = False
         Dim X As Integer
         SaveComBoBox = True
         For M = 0 To ComboBox1.Items.Count - 1
@@ -25,19 +25,19 @@ Partial Public Class Browser
             If UCase(ComboBox1.Items(M)) = UCase(LastDir) Then
                 SaveComBoBox = False
             End If
-            If FavorFolderFound = Not True And UCase(ComboBox1.Items(M)) = UCase(LastDir) Then
+            If FolderListed = Not True And UCase(ComboBox1.Items(M)) = UCase(LastDir) Then
                 ' LastDir takes the stored spelling because IndexOf matches case-sensitively and
                 ' would otherwise return -1.
                 LastDir = ComboBox1.Items(M)
                 I = ComboBox1.Items.IndexOf(LastDir)
                 MapVerwijderenUitDeLijstToolStripMenuItem.Visible = True
-                FavorFolderFound = True
+                FolderListed = True
             End If
         Next
         ' With an empty file list the folder itself goes into the ini as the second field;
         ' otherwise "*" is written.
-        If ListBox1.Items.Count = 0 Then SaveFirstFavorFolder = True
-        If Not FavorFolderFound Then
+        If ListBox1.Items.Count = 0 Then FolderIsEmpty = True
+        If Not FolderListed Then
             ComboBox1.Items.Add(LastDir)
             I = ComboBox1.Items.IndexOf(LastDir)
             ComboBox1.SelectedIndex = I
@@ -48,7 +48,7 @@ Partial Public Class Browser
             MapVerwijderenUitDeLijstToolStripMenuItem.Visible = True
         End If
         If SaveComBoBox = True Then
-            If ListBox1.Items.Count = 0 Then SaveFirstFavorFolder = True
+            If ListBox1.Items.Count = 0 Then FolderIsEmpty = True
             Using sw As New StreamWriter(UserPath & "\Maps.ini", False, Encoding.UTF8)
                 For X = 0 To ComboBox1.Items.Count - 1
                     sw.WriteLine(If(ComboBox1.Items(X).ToString = FavorDir, FavorFolder, ComboBox1.Items(X).ToString))
@@ -58,7 +58,7 @@ Partial Public Class Browser
             ' an empty third field.
             IniMainData = "<SelectedFolder>"
             Inidata1 = ComboBox1.SelectedIndex.ToString
-            If SaveFirstFavorFolder = True Then
+            If FolderIsEmpty = True Then
                 Inidata2 = LastDir
             Else
                 Inidata2 = "*"
@@ -327,7 +327,7 @@ Partial Public Class Browser
 
         Dim dirtmp As DirectoryInfo
         Dim DirExists As Boolean
-        Dim NewFolder As String
+        Dim ListedFolder As String
         Dim sw As StreamWriter
         Dim I As Byte
         If SaveFilenameDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -429,9 +429,9 @@ Partial Public Class Browser
         ' This comparison is case-sensitive, unlike in AddFolder. A target equal to FavorFolder is
         ' recorded as FavorDir.
         For X As Integer = 0 To ComboBox1.Items.Count - 1
-            NewFolder = ComboBox1.Items(X).ToString
+            ListedFolder = ComboBox1.Items(X).ToString
             If dirtmp.ToString = FavorFolder Then dirtmp = New System.IO.DirectoryInfo(FavorDir)
-            If dirtmp.ToString = NewFolder Or dirtmp.ToString = FavorFolder Then DirExists = True
+            If dirtmp.ToString = ListedFolder Or dirtmp.ToString = FavorFolder Then DirExists = True
         Next
 
         If DirExists = False Then ComboBox1.Items.Add(dirtmp.ToString)
@@ -483,14 +483,14 @@ Partial Public Class Browser
         BestandKopierenNaarToolStripMenuItem.DropDownItems.Clear()
         Dim MyMenuItem As ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem(Mnu(19))
         MyMenuItem.Text = Mnu(19)
-        AddHandler MyMenuItem.Click, AddressOf MyMenuItems_Click
+        AddHandler MyMenuItem.Click, AddressOf CopyMyMenuItems_Click
         MyMenuItem.Name = "0"
         BestandKopierenNaarToolStripMenuItem.DropDownItems.Add(MyMenuItem)
         For X As Integer = 0 To ComboBox1.Items.Count - 1
             If ComboBox1.SelectedItem <> ComboBox1.Items(X) Then
                 MyMenuItem = New System.Windows.Forms.ToolStripMenuItem(ComboBox1.Items(X).ToString)
                 MyMenuItem.Text = ComboBox1.Items(X).ToString
-                AddHandler MyMenuItem.Click, AddressOf MyMenuItems_Click
+                AddHandler MyMenuItem.Click, AddressOf CopyMyMenuItems_Click
                 ' LastDir is skipped here as well.
                 MyMenuItem.Name = X + 1
                 If LastDir <> ComboBox1.Items(X).ToString Then BestandKopierenNaarToolStripMenuItem.DropDownItems.Add(MyMenuItem)
@@ -505,14 +505,14 @@ Partial Public Class Browser
         BestandKopierenNaarMenuItem.DropDownItems.Clear()
         Dim MyMenuItem As ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem(Mnu(19))
         MyMenuItem.Text = Mnu(19)
-        AddHandler MyMenuItem.Click, AddressOf MyMenuItems_Click
+        AddHandler MyMenuItem.Click, AddressOf CopyMyMenuItems_Click
         MyMenuItem.Name = "0"
         BestandKopierenNaarMenuItem.DropDownItems.Add(MyMenuItem)
         For X As Integer = 0 To ComboBox1.Items.Count - 1
             If ComboBox1.SelectedItem <> ComboBox1.Items(X) Then
                 MyMenuItem = New System.Windows.Forms.ToolStripMenuItem(ComboBox1.Items(X).ToString)
                 MyMenuItem.Text = ComboBox1.Items(X).ToString
-                AddHandler MyMenuItem.Click, AddressOf MyMenuItems_Click
+                AddHandler MyMenuItem.Click, AddressOf CopyMyMenuItems_Click
                 MyMenuItem.Name = X + 1
                 BestandKopierenNaarMenuItem.DropDownItems.Add(MyMenuItem)
             End If

@@ -59,12 +59,12 @@ Partial Public Class Browser
 
             'Variables to generate the initial menu settings
             Dim IniData As String = ""
-            Dim digit As Byte = 0
+            Dim FolderIndex As Byte = 0
 
             'Lees de ini file van C:\user\appdata\Local\LyricsTextScroller
             '====================================================
             Dim LF1 As Font
-            Dim firstrun As Boolean
+            Dim SavedFolderFound As Boolean
 
             If File.Exists(IniFile) Then
 
@@ -80,7 +80,7 @@ Partial Public Class Browser
 
                         If IniData = "<SelectedFolder>" Then
                             IniData = objIniReader.ReadLine
-                            digit = CByte(Val(IniData))
+                            FolderIndex = CByte(Val(IniData))
                         End If
 
 
@@ -274,7 +274,7 @@ Partial Public Class Browser
             '------- Haal de beschikbare mappen op
 
 
-            firstrun = False
+            SavedFolderFound = False
 
             If File.Exists(UserPath & "\Maps.ini") Then
 
@@ -294,7 +294,7 @@ Partial Public Class Browser
                         ComboBox1.Items.Add(SelectMap)
                         ' This is set only when at least one saved folder still exists. Otherwise
                         ' the Examples folder is offered below.
-                        firstrun = True
+                        SavedFolderFound = True
                     End If
                 End While
 
@@ -308,10 +308,10 @@ Partial Public Class Browser
 
 
                 '--- Herstel de combobox naar de Selectedfolder. ---
-                If ComboBox1.Items.Count <= digit Then
+                If ComboBox1.Items.Count <= FolderIndex Then
                     ComboBox1.SelectedIndex = ComboBox1.Items.Count - 1
                 Else
-                    ComboBox1.SelectedIndex = digit
+                    ComboBox1.SelectedIndex = FolderIndex
                 End If
                 '---------------------------------------------------
 
@@ -321,7 +321,7 @@ Partial Public Class Browser
 
             'Add the examples folder 
             '--- Create the Examples folder if not exists in C:\Users\{yourname}\AppData\LocalApplicationData
-            If firstrun = False Then
+            If SavedFolderFound = False Then
                 If Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\LyricsTextScroller\Examples") Then
                     ComboBox1.Items.Add(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\LyricsTextScroller\Examples")
                     ComboBox1.SelectedIndex = 0
@@ -404,7 +404,7 @@ Partial Public Class Browser
 
                     ' A negative column or row makes CByte throw. The catch below then leaves the
                     ' pointer where it is.
-                    Dim mouseColumn As Byte = CByte(Math.Floor(ColumInUse - (ListBox1.TopIndex / ItemsPerColumn)))
+                    Dim mouseColumn As Byte = CByte(Math.Floor(ColumnInUse - (ListBox1.TopIndex / ItemsPerColumn)))
                     Dim mouseRow As Byte = CByte(ListBox1.SelectedIndex - TopListItem - ((mouseColumn - 1) * ItemsPerColumn))
 
                     ' This centres the pointer on the selected item. For example, with 640-pixel

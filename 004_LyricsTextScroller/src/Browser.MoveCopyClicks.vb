@@ -133,7 +133,7 @@ Partial Public Class Browser
     End Sub
 
 
-    Private Sub MyMenuItems_Click(sender As Object, e As EventArgs)
+    Private Sub CopyMyMenuItems_Click(sender As Object, e As EventArgs)
 
         If sender.ToString = Mnu(19) Then
             kopierennaaranderemap()

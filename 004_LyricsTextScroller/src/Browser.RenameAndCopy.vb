@@ -412,8 +412,8 @@ Partial Public Class Browser
         Else
             Exit Sub
         End If
-        Dim Directory1 As New IO.FileInfo(dlg.FileName.ToString)
-        Dim Directory2 As IO.DirectoryInfo = Directory1.Directory
+        Dim SavedFile As New IO.FileInfo(dlg.FileName.ToString)
+        Dim SaveFolder As IO.DirectoryInfo = SavedFile.Directory
         FiletoCopyTo = dlg.FileName.ToString
         Dim OldSaveFolderFound As Boolean = False
         Dim OldSaveFolder As String = ""
@@ -421,11 +421,11 @@ Partial Public Class Browser
             OldSaveFolder = ComboBox1.Items.Item(X).ToString
             ' A directory equal to FavorFolder is replaced with FavorDir and counts as already
             ' listed.
-            If Directory2.ToString = FavorFolder Then Directory2 = New IO.DirectoryInfo(FavorDir)
-            If (Directory2.ToString = OldSaveFolder) Or (Directory2.ToString = FavorFolder) Then OldSaveFolderFound = True
+            If SaveFolder.ToString = FavorFolder Then SaveFolder = New IO.DirectoryInfo(FavorDir)
+            If (SaveFolder.ToString = OldSaveFolder) Or (SaveFolder.ToString = FavorFolder) Then OldSaveFolderFound = True
         Next
         ' Only folders not yet in the list are added, and then Maps.ini is rewritten.
-        If OldSaveFolderFound = False Then ComboBox1.Items.Add(Directory2.ToString)
+        If OldSaveFolderFound = False Then ComboBox1.Items.Add(SaveFolder.ToString)
         Dim VernieuwenLijst As New System.IO.StreamWriter(UserPath & "\Maps.ini", False, System.Text.Encoding.UTF8)
         For X As Byte = 0 To CByte(ComboBox1.Items.Count - 1)
             VernieuwenLijst.WriteLine(If(ComboBox1.Items(X).ToString = FavorDir, FavorFolder, ComboBox1.Items(X).ToString))

@@ -30,7 +30,7 @@ Partial Public Class Browser
     ''' </summary>
     Private ColumnAtOpening As UShort = 0
     Private TopListItem As Integer = 0
-    Private ColumInUse As Integer = 0
+    Private ColumnInUse As Integer = 0
     ''' <summary>
     ''' Byte holds 0 to 255; with VB's default overflow checking, assigning 256 or more throws
     ''' OverflowException.
