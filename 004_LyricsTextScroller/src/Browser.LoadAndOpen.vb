@@ -262,7 +262,7 @@ Partial Public Class Browser
             ElseIf BFontstyle = "Italic" Then
                 ListBox1.Font = New System.Drawing.Font(LF1.FontFamily, LF1.Size, FontStyle.Italic, LF1.Unit, LF1.GdiCharSet)
             Else
-                ListBox1.Font = New System.Drawing.Font(LF1.FontFamily, LF1.Size, CType(FontStyle.Regular, FontStyle), LF1.Unit, LF1.GdiCharSet)
+                ListBox1.Font = New System.Drawing.Font(LF1.FontFamily, LF1.Size, FontStyle.Regular, LF1.Unit, LF1.GdiCharSet)
             End If
 
 
@@ -467,13 +467,11 @@ Partial Public Class Browser
         TopMost = False
         LockWindowUpdate(Me.Handle)
 
-        Dim Temp As Byte = AantalKolommen
         ' Input from 1 to 250 is accepted, otherwise the old count stays. Decimals are rounded by
         ' CByte, so "2.7" gives 3.
         Dim KolomN As String = InputBox(Mnu(20), Mnu(21), 3)
 
         If Val(KolomN) < 1 Or Val(KolomN) > 250 Or IsNumeric(KolomN) = False Then
-            AantalKolommen = Temp
             ' Every early exit must release the window lock taken above.
             LockWindowUpdate(0)
             Exit Sub

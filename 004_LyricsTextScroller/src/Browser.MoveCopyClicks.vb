@@ -113,7 +113,7 @@ Partial Public Class Browser
 
                     ' MsgBox returns 6 for Yes and 7 for No. With No, the existing target is left
                     ' alone and the loop goes on.
-                    Dim Antwoord As Byte = MsgBox(Mnu(31) & vbCrLf & FiletoCopyTo, CType(MsgBoxStyle.YesNo, MsgBoxStyle))
+                    Dim Antwoord As Byte = MsgBox(Mnu(31) & vbCrLf & FiletoCopyTo, MsgBoxStyle.YesNo)
                     If Antwoord = 2 Then
                         Exit Sub
                     ElseIf Antwoord = 6 Then
@@ -217,7 +217,7 @@ Partial Public Class Browser
 
                 Else
 
-                    Dim Antwoord As Byte = MsgBox(Mnu(31) & vbCrLf & FiletoCopyTo, CType(MsgBoxStyle.YesNo, MsgBoxStyle))
+                    Dim Antwoord As Byte = MsgBox(Mnu(31) & vbCrLf & FiletoCopyTo, MsgBoxStyle.YesNo)
                     ' With No, the loop goes on to the next file.
                     If Antwoord = 2 Then
                         Exit For

@@ -200,10 +200,10 @@ Partial Public Class Browser
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.InitialDirectory = Application.StartupPath & "\Languages"
         If Not OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then Exit Sub
-        LanguageFile = OpenFileDialog1.FileName.ToString
+        LanguageFile = OpenFileDialog1.FileName
         ' The extension is checked case-insensitively, because a typed name can get past the
         ' dialog's filter.
-        If Not UCase(UCase(VB.Right(LanguageFile, 4))) = ".LNG" Then MsgBox(Mnu(28), MsgBoxStyle.Critical) : Exit Sub ' "Onjuiste taal bestand"
+        If Not UCase(VB.Right(LanguageFile, 4)) = ".LNG" Then MsgBox(Mnu(28), MsgBoxStyle.Critical) : Exit Sub ' "Onjuiste taal bestand"
         IniMainData = "<Language>"
         Inidata1 = LanguageFile
         Inidata2 = ""
@@ -341,7 +341,7 @@ Partial Public Class Browser
                 If ListBox1.SelectedItems.Count > 1 Then
                     FiletoCopyTo = Path.GetDirectoryName(dlg.FileName) & "\" & FileToCopy
                 Else
-                    FiletoCopyTo = dlg.FileName.ToString
+                    FiletoCopyTo = dlg.FileName
                 End If
                 FileToCopy = LastDir & "\" & FileToCopy
                 If File.Exists(FileToCopy) = False Then MsgBox(FileToCopy & vbNewLine & Mnu(23), MsgBoxStyle.Critical) : Exit Sub
@@ -412,9 +412,9 @@ Partial Public Class Browser
         Else
             Exit Sub
         End If
-        Dim SavedFile As New IO.FileInfo(dlg.FileName.ToString)
+        Dim SavedFile As New IO.FileInfo(dlg.FileName)
         Dim SaveFolder As IO.DirectoryInfo = SavedFile.Directory
-        FiletoCopyTo = dlg.FileName.ToString
+        FiletoCopyTo = dlg.FileName
         Dim OldSaveFolderFound As Boolean = False
         Dim OldSaveFolder As String = ""
         For X As Int32 = 0 To ComboBox1.Items.Count - 1
