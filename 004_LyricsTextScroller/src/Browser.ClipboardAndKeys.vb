@@ -176,10 +176,10 @@ Partial Public Class Browser
                                 ' with Status at 7, which skips the copy.
                                 Status = MsgBox(FiletoCopyTo & " " & Mnu(31), MsgBoxStyle.YesNo)
                                 Select Case Status
-                                    Case 2
+                                    Case vbCancel
                                         CutFiles = False
                                         Exit Sub
-                                    Case 6
+                                    Case vbYes
                                         GoTo Noallfiles
                                     Case Else
                                         GoTo fileexists

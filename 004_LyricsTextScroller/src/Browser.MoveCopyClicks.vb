@@ -114,9 +114,9 @@ Partial Public Class Browser
                     ' MsgBox returns 6 for Yes and 7 for No. With No, the existing target is left
                     ' alone and the loop goes on.
                     Dim Antwoord As Byte = MsgBox(Mnu(31) & vbCrLf & FiletoCopyTo, MsgBoxStyle.YesNo)
-                    If Antwoord = 2 Then
+                    If Antwoord = vbCancel Then
                         Exit Sub
-                    ElseIf Antwoord = 6 Then
+                    ElseIf Antwoord = vbYes Then
                         Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(FileToCopy, FiletoCopyTo, True)
                         Application.DoEvents()
                         AudioKoppelingKopieren()
@@ -219,9 +219,9 @@ Partial Public Class Browser
 
                     Dim Antwoord As Byte = MsgBox(Mnu(31) & vbCrLf & FiletoCopyTo, MsgBoxStyle.YesNo)
                     ' With No, the loop goes on to the next file.
-                    If Antwoord = 2 Then
+                    If Antwoord = vbCancel Then
                         Exit For
-                    ElseIf Antwoord = 6 Then
+                    ElseIf Antwoord = vbYes Then
                         ' File.Copy without an overwrite flag throws on an existing target, so the
                         ' target is deleted first.
                         File.Delete(FiletoCopyTo)
