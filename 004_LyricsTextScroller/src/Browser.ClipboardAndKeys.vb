@@ -236,10 +236,9 @@ fileexists:
         TopListItem = ListBox1.TopIndex
         Dim b As Boolean = False
         For f As Integer = 0 To ListBox1.Items.Count - 1
-            Dim c As Boolean = Not (b)
             ' Only the first item whose text, after the non-breaking space, starts with the typed
             ' character is selected. b blocks later matches.
-            If c And (InStr(UCase(ListBox1.Items(f)), UCase(ChrW(&HA0) + e.KeyChar)) = 1) Then
+            If Not b And (InStr(UCase(ListBox1.Items(f)), UCase(ChrW(&HA0) + e.KeyChar)) = 1) Then
                 ListBox1.SelectedItems.Clear()
                 ListBox1.SelectedIndex = f
                 b = True

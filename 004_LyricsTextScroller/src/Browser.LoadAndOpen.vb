@@ -530,7 +530,7 @@ Partial Public Class Browser
             Dim objIniReader As New StreamReader(UserPath & "\$$$.$$$", Encoding.UTF8)
             Dim objIniWriter As New StreamWriter(Me.IniFile, False, Encoding.UTF8)
 
-            Dim Font1 As Boolean = False
+            Dim FontFound As Boolean = False
             Dim FTitle As Boolean = False
 
 
@@ -539,7 +539,7 @@ Partial Public Class Browser
                 IniData = objIniReader.ReadLine
 
                 If IniData = "<BrowserFont>" Then
-                    Font1 = True
+                    FontFound = True
                     FTitle = True
                     IniData = objIniReader.ReadLine
                     IniData = objIniReader.ReadLine
@@ -577,7 +577,7 @@ Partial Public Class Browser
             End While
 
             ' No font section was found, so one is appended.
-            If Font1 = False Then
+            If FontFound = False Then
                 objIniWriter.WriteLine("<BrowserFont>")
                 objIniWriter.WriteLine(ListBox1.Font.Name)
                 objIniWriter.WriteLine(ListBox1.Font.Size)
