@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Public Class Mediacenter
 
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
+    Private Sub Mediacenter_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
         ' Counts down because each closed form leaves OpenForms, and index 0 is left open.
         For i As Integer = My.Application.OpenForms.Count - 1 To 1 Step -1
             My.Application.OpenForms(i).Close()
@@ -14,7 +14,7 @@ Public Class Mediacenter
         Me.Close()
     End Sub
 
-    Private Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Mediacenter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Width *= My.Forms.Browser.VerhH
         Height *= My.Forms.Browser.VerhH
         Label1.Left = 0

@@ -9,7 +9,7 @@ Partial Public Class Scroller
     ''' Selects "LyricsText 4" italic. The font 4 menu and its italic item are highlighted, and
     ''' every other font item is cleared.
     ''' </summary>
-    Private Sub CursiefToolStripMenuItem43_Click(sender As Object, e As System.EventArgs) Handles CursiefToolStripMenuItem4.Click
+    Private Sub CursiefToolStripMenuItem4_Click(sender As Object, e As System.EventArgs) Handles CursiefToolStripMenuItem4.Click
         'LyricsText 4 for italic
         UsedFont = "LyricsText 4"
         Lettertype1ToolStripMenuItem.BackColor = Color.WhiteSmoke
@@ -299,7 +299,7 @@ Select UsedFont
         IniMainData = ""
     End Sub
 
-    Private Sub form3_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub Scroller_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Closing is refused while the text box shows the wait cursor.
         If RichTextBox1.Cursor = Cursors.WaitCursor Then
             e.Cancel = True

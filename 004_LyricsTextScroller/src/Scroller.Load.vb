@@ -8,9 +8,9 @@ Imports System.Management
 Partial Public Class Scroller
     Inherits System.Windows.Forms.Form
 
-#Region " Form3 Load "
+#Region " Scroller Load "
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Scroller_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Browser.Hide()
         ' This stops the form from repainting while it is built. The branch that loads no lyric

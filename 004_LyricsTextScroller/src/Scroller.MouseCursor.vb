@@ -79,37 +79,37 @@ Partial Public Class Scroller
             Cursor.Show()
         End If
     End Sub
-    Private Sub BestandToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BestandToolStripMenuItem.Click
+    Private Sub BestandToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BestandToolStripMenuItem.Click
         SetMouseVisible()
         MenuClicked = True
         VerbergCursor = Mvisible
     End Sub
 
-    Private Sub InstellingenToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InstellingenToolStripMenuItem.Click
+    Private Sub InstellingenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InstellingenToolStripMenuItem.Click
         SetMouseVisible()
         MenuClicked = True
         VerbergCursor = Mvisible
     End Sub
 
-    Private Sub KeyChanToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KeyChanToolStripMenuItem.Click
+    Private Sub KeyChanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KeyChanToolStripMenuItem.Click
         SetMouseVisible()
         MenuClicked = True
         VerbergCursor = Mvisible
     End Sub
 
-    Private Sub MetronoomToolStripMenuItem1_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MetronoomToolStripMenuItem1.Click
+    Private Sub MetronoomToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MetronoomToolStripMenuItem1.Click
         SetMouseVisible()
         MenuClicked = True
         VerbergCursor = Mvisible
     End Sub
 
-    Private Sub VertraagdeStartToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VertraagdeStartToolStripMenuItem.Click
+    Private Sub VertraagdeStartToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VertraagdeStartToolStripMenuItem.Click
         SetMouseVisible()
         MenuClicked = True
         VerbergCursor = Mvisible
     End Sub
 
-    Private Sub TempoToolStripMenuItem_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TempoToolStripMenuItem.Click
+    Private Sub TempoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TempoToolStripMenuItem.Click
         SetMouseVisible()
         MenuClicked = True
         VerbergCursor = Mvisible

@@ -2,7 +2,7 @@ Imports System.IO
 Partial Public Class Scroller
     Inherits System.Windows.Forms.Form
 
-    Private Sub SetPauseInBetweenToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetPauseInBetweenToolStripMenuItem.Click
+    Private Sub SetPauseInBetweenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetPauseInBetweenToolStripMenuItem.Click
         'pausetijd tussen repeats
         MenuClicked = True
         ' Timer2_Tick calls Activate. It is stopped while the dialog is open so the form does not
@@ -28,7 +28,7 @@ Partial Public Class Scroller
         If AlwaysVisible Then Timer2.Start()
     End Sub
 
-    Private Sub ScrollAudioAndSelectToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScrollAudioAndSelectToolStripMenuItem.Click
+    Private Sub ScrollAudioAndSelectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScrollAudioAndSelectToolStripMenuItem.Click
         'selecteren om tempo te instellen in audio
         NieuwTempoVoorDezeLyricInstellenToolStripMenuItem.Visible = False
         HuidigTempoOpslaanToolStripMenuItem.Visible = False
