@@ -66,7 +66,7 @@ Partial Public Class Scroller
         Dim LineLenght, CountFirstLineTop, LineOnlyWithSpaceTop, FirstChords, TelChAllInSecond As Integer
         Dim TelChCorrectChordsInSecond, bytepos As Byte
         Dim ReadChords, MaatInfoFound, BeatInfoFound, LyricsLine, FirstlineAndOtherLine, Lyrline As Boolean
-        Dim TempFile, Temptext, BackupLine, BeatInfo, Chbckup As String
+        Dim ChordName, Temptext, BackupLine, BeatInfo, Chbckup As String
         Dim TheLine, TheLineType As Byte
         Dim TypeFound As Boolean
 
@@ -111,11 +111,11 @@ Partial Public Class Scroller
             For Keyx As Integer = 0 To 11
                 ' A single correction of 12 is applied, so ChangeKey must lie between -12 and 12.
                 ' For example ChangeKey 2 with Keyx 11 gives 13 and then 1.
-                Dim ChordLine2 As SByte = Keyx + ChangeKey
-                If ChordLine2 < 0 Then ChordLine2 += 12
-                If ChordLine2 > 11 Then ChordLine2 -= 12
+                Dim TransposedIndex As SByte = Keyx + ChangeKey
+                If TransposedIndex < 0 Then TransposedIndex += 12
+                If TransposedIndex > 11 Then TransposedIndex -= 12
 
-                ChordChanged(Keyx) = Chordlist(ChordLine2)
+                ChordChanged(Keyx) = Chordlist(TransposedIndex)
                 ' Only A#, D# and G# are shown as flats.
                 If ChangeAtoB Then
                     If ChordChanged(Keyx) = "A#" Then ChordChanged(Keyx) = "Bb"
@@ -129,16 +129,16 @@ Partial Public Class Scroller
         Mp3File = ""
         Mp3FileExist = False
         CanPlay = False
-        Dim MP3File2 As Object
+        Dim AudioFilesReader As Object
         Dim DrumRate As Boolean = False
         ' AudioFiles.dat is read as alternating lines: a song path, then its audio path. The match
         ' is case-insensitive and a later match overrides an earlier one. An audio line starting
         ' with the 14-character "<DrumBeatFile>" marks a drum loop.
         If File.Exists(UserMap & "\AudioFiles.dat") Then
-            MP3File2 = New StreamReader(UserMap & "\AudioFiles.dat", System.Text.Encoding.UTF8) 'Open read file
-            Do While MP3File2.peek > -1
-                If UCase(MP3File2.ReadLine) = UCase(FileToOpen) And MP3File2.peek > -1 Then
-                    Dim Readline As String = MP3File2.ReadLine
+            AudioFilesReader = New StreamReader(UserMap & "\AudioFiles.dat", System.Text.Encoding.UTF8) 'Open read file
+            Do While AudioFilesReader.peek > -1
+                If UCase(AudioFilesReader.ReadLine) = UCase(FileToOpen) And AudioFilesReader.peek > -1 Then
+                    Dim Readline As String = AudioFilesReader.ReadLine
                     If InStr(Readline, "<DrumBeatFile>") = 1 Then
                         Readline = Mid(Readline, 15, Readline.Length)
                         If Readline <> WavFile Then DrumLoaded = False ' another lyric's loop is read anew
@@ -151,7 +151,7 @@ Partial Public Class Scroller
                     If File.Exists(Mp3File) Then Mp3FileExist = True
                 End If
             Loop
-            MP3File2.Close()
+            AudioFilesReader.Close()
         End If
 
         If Mp3FileExist Then
@@ -287,7 +287,7 @@ Partial Public Class Scroller
         TelChAllInSecond = 0
         bytepos = 0
         TelChCorrectChordsInSecond = 0
-        TempFile = ""
+        ChordName = ""
         BackupLine = ""
         TextCheck = False
         Addlines = 0
@@ -364,13 +364,13 @@ Partial Public Class Scroller
                 Temptext = Regel & " " 'add one space to include last chord
                 For y As Integer = 0 To Len(Temptext) - 1
                     If y < Len(Temptext) - 1 And (Temptext(y) <> " " And Temptext(y) <> "°" And Temptext(y) <> "-" And Temptext(y) <> "/" And Temptext(y) <> "!") Then
-                        TempFile = TempFile & Regel(y) 'build up chords one by one till first space found
+                        ChordName = ChordName & Regel(y) 'build up chords one by one till first space found
                     Else
-                        If Len(TempFile) > 0 AndAlso (UCase(TempFile(0)) = "A" Or UCase(TempFile(0)) = "B" Or UCase(TempFile(0)) = "C" Or UCase(TempFile(0)) = "D" _
-                            Or UCase(TempFile(0)) = "E" Or UCase(TempFile(0)) = "F" Or UCase(TempFile(0)) = "G") Then
+                        If Len(ChordName) > 0 AndAlso (UCase(ChordName(0)) = "A" Or UCase(ChordName(0)) = "B" Or UCase(ChordName(0)) = "C" Or UCase(ChordName(0)) = "D" _
+                            Or UCase(ChordName(0)) = "E" Or UCase(ChordName(0)) = "F" Or UCase(ChordName(0)) = "G") Then
                             TelChAllInSecond = TelChAllInSecond + 1    'chords not detected during first test, but used to test this for the second test
                         End If
-                        TempFile = ""
+                        ChordName = ""
                     End If
                 Next y
                 ' test existence of Chords on first line build up
@@ -379,14 +379,14 @@ Partial Public Class Scroller
                     Temptext = Regel & " "
                     For y As Integer = 0 To Len(Temptext) - 1 ' built up chords on linet to look for chords
                         If y < Len(Temptext) - 1 And (Temptext(y) <> " " And Temptext(y) <> "°" And Temptext(y) <> "-" And Temptext(y) <> "/" And Temptext(y) <> "!") Then
-                            TempFile = TempFile & Regel(y) 'build up chords one by one till first space found
+                            ChordName = ChordName & Regel(y) 'build up chords one by one till first space found
                         Else
-                            If Len(TempFile) > 0 AndAlso (UCase(TempFile(0)) = "A" Or UCase(TempFile(0)) = "B" Or UCase(TempFile(0)) = "C" Or UCase(TempFile(0)) = "D" _
-                             Or UCase(TempFile(0)) = "E" Or UCase(TempFile(0)) = "F" Or UCase(TempFile(0)) = "G") Then  'and number of chords found on line in variable
+                            If Len(ChordName) > 0 AndAlso (UCase(ChordName(0)) = "A" Or UCase(ChordName(0)) = "B" Or UCase(ChordName(0)) = "C" Or UCase(ChordName(0)) = "D" _
+                             Or UCase(ChordName(0)) = "E" Or UCase(ChordName(0)) = "F" Or UCase(ChordName(0)) = "G") Then  'and number of chords found on line in variable
                                 ReadChords = True
                                 TelChCorrectChordsInSecond = TelChCorrectChordsInSecond + 1
                             End If
-                            TempFile = ""
+                            ChordName = ""
                         End If
                     Next y
                     NumberOfChordsInFirstChordline = TelChCorrectChordsInSecond

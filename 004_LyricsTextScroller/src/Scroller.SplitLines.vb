@@ -92,7 +92,7 @@ Partial Public Class Scroller
             End If
 
             Dim lastlinewascut As Boolean = False
-            Dim exitsub As Boolean = False
+            Dim ChordsCutAgain As Boolean = False
 
             ' The chord line is padded to the lyric's length, so a column h means the same
             ' position in both strings. The last pad character is a non-breaking space, which the
@@ -157,7 +157,7 @@ Partial Public Class Scroller
                     ' NumberOfChars columns after LastSpace.
                     If Len(Me.Chords(n + 1)) >= NumberOfChars Then
 
-                        exitsub = True
+                        ChordsCutAgain = True
 
                         For h As Integer = 1 To Len(Chords) - 1
                             If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace <= NumberOfChars Then LastSpace2 = CUShort(h)
@@ -187,7 +187,7 @@ Partial Public Class Scroller
 
                     ' This re-split happens only when the chord re-split did not, so the pieces
                     ' are never cut twice.
-                    If (exitsub = False) And (Len(Me.Regels(n + 1)) >= NumberOfChars) Then
+                    If (ChordsCutAgain = False) And (Len(Me.Regels(n + 1)) >= NumberOfChars) Then
 
                         For h As Integer = 1 To Len(Chords) - 1
                             If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace <= NumberOfChars Then LastSpace2 = CUShort(h)
@@ -239,7 +239,7 @@ Partial Public Class Scroller
                     ' LastSpace3 gives a fourth piece.
                     If Len(Me.Chords(n + 2)) >= NumberOfChars Then
 
-                        exitsub = True
+                        ChordsCutAgain = True
 
                         For h As Integer = 1 To Len(Chords) - 1
                             If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace2 < NumberOfChars Then LastSpace3 = CUShort(h)
@@ -265,7 +265,7 @@ Partial Public Class Scroller
 
                     End If
 
-                    If (exitsub = False) And (Len(Me.Regels(n + 2)) >= NumberOfChars) Then
+                    If (ChordsCutAgain = False) And (Len(Me.Regels(n + 2)) >= NumberOfChars) Then
 
                         For h As Integer = 1 To Len(Chords) - 1
                             If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace2 < NumberOfChars Then LastSpace3 = CUShort(h)
@@ -328,7 +328,7 @@ Partial Public Class Scroller
                     ' LastSpace4.
                     If Len(Me.Chords(n + 3)) >= NumberOfChars Then
 
-                        exitsub = True
+                        ChordsCutAgain = True
 
                         For h As Integer = 1 To Len(Chords) - 1
                             If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace3 <= NumberOfChars Then LastSpace4 = CUShort(h)
@@ -377,7 +377,7 @@ Partial Public Class Scroller
 
                     End If
 
-                    If (exitsub = False) And (Len(Me.Regels(n + 3)) >= NumberOfChars) Then
+                    If (ChordsCutAgain = False) And (Len(Me.Regels(n + 3)) >= NumberOfChars) Then
 
                         For h As Integer = 1 To Len(Chords) - 1
                             If Mid(Regels, h, 1) = " " And Mid(Chords, h, 1) = " " And h - LastSpace3 <= NumberOfChars Then LastSpace4 = CUShort(h)
