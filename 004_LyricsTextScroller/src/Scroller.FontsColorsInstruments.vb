@@ -261,39 +261,39 @@ Select UsedFont
         ' deleted first. IniFile itself must exist, or the move fails and nothing is rewritten.
         File.Move(IniFile, UserMap & "\" & "$$$.$$$")
         Dim lineoftext As String = ""
-        Dim File2 As New StreamReader(UserMap & "\" & "$$$.$$$", Encoding.UTF8)
-        Dim File3 As New StreamWriter(IniFile, False, Encoding.UTF8)
+        Dim Reader As New StreamReader(UserMap & "\" & "$$$.$$$", Encoding.UTF8)
+        Dim Writer As New StreamWriter(IniFile, False, Encoding.UTF8)
         Dim DataSaved As Boolean = False
         Dim DeleteDataLines As Boolean = False
-        Do While File2.Peek <> -1
-            lineoftext = File2.ReadLine
+        Do While Reader.Peek <> -1
+            lineoftext = Reader.ReadLine
             If lineoftext = IniMainData Then
                 DataSaved = True
                 DeleteDataLines = True
                 ' Reads past as many old value lines as there are new values. Any further old
                 ' lines stay suppressed by DeleteDataLines until a line starting with "<" appears.
-                If IniData1 <> "" Then lineoftext = File2.ReadLine
-                If IniData2 <> "" Then lineoftext = File2.ReadLine
-                If IniData3 <> "" Then lineoftext = File2.ReadLine
-                File3.WriteLine(IniMainData)
-                If IniData1 <> "" Then File3.WriteLine(IniData1)
-                If IniData2 <> "" Then File3.WriteLine(IniData2)
-                If IniData3 <> "" Then File3.WriteLine(IniData3)
+                If IniData1 <> "" Then lineoftext = Reader.ReadLine
+                If IniData2 <> "" Then lineoftext = Reader.ReadLine
+                If IniData3 <> "" Then lineoftext = Reader.ReadLine
+                Writer.WriteLine(IniMainData)
+                If IniData1 <> "" Then Writer.WriteLine(IniData1)
+                If IniData2 <> "" Then Writer.WriteLine(IniData2)
+                If IniData3 <> "" Then Writer.WriteLine(IniData3)
             End If
             ' A line starting with "<" begins the next section, which is copied again.
             If InStr(lineoftext, "<") = 1 Then DeleteDataLines = False
             ' Blank lines are never copied, so the rewritten file contains none.
-            If Not DeleteDataLines And lineoftext <> "" Then File3.WriteLine(lineoftext)
+            If Not DeleteDataLines And lineoftext <> "" Then Writer.WriteLine(lineoftext)
         Loop
         If Not DataSaved Then
-            File3.WriteLine(IniMainData)
-            If IniData1 <> "" Then File3.WriteLine(IniData1)
-            If IniData2 <> "" Then File3.WriteLine(IniData2)
-            If IniData3 <> "" Then File3.WriteLine(IniData3)
+            Writer.WriteLine(IniMainData)
+            If IniData1 <> "" Then Writer.WriteLine(IniData1)
+            If IniData2 <> "" Then Writer.WriteLine(IniData2)
+            If IniData3 <> "" Then Writer.WriteLine(IniData3)
         End If
         ' Both streams must be closed before the temp copy can be deleted and IniFile reused.
-        File2.Close()
-        File3.Close()
+        Reader.Close()
+        Writer.Close()
         Application.DoEvents()
         My.Computer.FileSystem.DeleteFile(UserMap & "\" & "$$$.$$$")
         IniMainData = ""

@@ -218,8 +218,8 @@ Partial Public Class Scroller
     ''' </summary>
     Sub WriteChangeKeyIni()
         Dim text_line As String = ""
-        Dim DiCount As Boolean = False
-        Dim DoingCounter As Boolean = False
+        Dim HeaderFound As Boolean = False
+        Dim DataFound As Boolean = False
         ' File.Move throws when the target already exists, so a leftover temp file is removed
         ' first.
         If File.Exists(UserMap & "\" & "$$$.$$$") Then My.Computer.FileSystem.DeleteFile(UserMap & "\" & "$$$.$$$")
@@ -231,7 +231,7 @@ Partial Public Class Scroller
         Do While reader.Peek <> -1
             text_line = reader.ReadLine()
             If text_line = "<Changekey>" Then
-                DiCount = True : DoingCounter = True
+                HeaderFound = True : DataFound = True
                 ' The three old value lines are skipped so the fresh values written below replace
                 ' them instead of following them.
                 text_line = reader.ReadLine
@@ -242,14 +242,14 @@ Partial Public Class Scroller
                 writer.WriteLine(ChangeKey)
                 If ConnectedWarning = True Then writer.WriteLine("On") Else writer.WriteLine("Off")
             End If
-            ' DoingCounter stays set until a line starting with "<", so any extra lines in the old
+            ' DataFound stays set until a line starting with "<", so any extra lines in the old
             ' block are dropped too. The next section tag ends the skip and is copied.
-            If InStr(text_line, "<", CompareMethod.Binary) = 1 Then DoingCounter = False
-            If DoingCounter = False And text_line <> "" Then
+            If InStr(text_line, "<", CompareMethod.Binary) = 1 Then DataFound = False
+            If DataFound = False And text_line <> "" Then
                 writer.WriteLine(text_line)
             End If
         Loop
-        If DiCount = False Then
+        If HeaderFound = False Then
             writer.WriteLine("<Changekey>")
             If RememberKchange = True Then writer.WriteLine("On") Else writer.WriteLine("Off")
             writer.WriteLine(ChangeKey)

@@ -718,8 +718,8 @@ Partial Public Class Scroller
             Dim NW As Object = New StreamWriter(UserMap & "\Temp.$$$", False, Encoding:=System.Text.Encoding.UTF8)
             Dim lyr_Mp3 As Boolean = False
             Dim LyrFileLine As String = ""
-            Dim AUVF As Boolean = False
-            Dim AudioLine As String = ""
+            Dim OtherLyricRead As Boolean = False
+            Dim OtherLyricLine As String = ""
             Dim DrumLine As Boolean = False
             If File.Exists(UserMap & "\AudioFiles.dat") = True Then
                 Dim ReadReader As Object = New StreamReader(UserMap & "\AudioFiles.dat", Encoding.UTF8)
@@ -731,10 +731,10 @@ Partial Public Class Scroller
                         LyrFileLine = Mid(LyrFileLine, 15, LyrFileLine.Length)
                         DrumLine = True
                     End If
-                    ' AUVF is set only by a kept .lyr line just before, so an audio line counts
-                    ' only directly after its lyric.
-                    If AUVF = True AndAlso ((UCase(Strings.Right(LyrFileLine, 4)) = ".MP3" Or UCase(Strings.Right(LyrFileLine, 4)) = ".MID" Or (UCase(Strings.Right(LyrFileLine, 4)) = ".WAV")) And (System.IO.File.Exists(LyrFileLine) = True)) Then
-                        NW.WriteLine(AudioLine)
+                    ' OtherLyricRead is set only by a kept .lyr line just before, so an audio line
+                    ' counts only directly after its lyric.
+                    If OtherLyricRead = True AndAlso ((UCase(Strings.Right(LyrFileLine, 4)) = ".MP3" Or UCase(Strings.Right(LyrFileLine, 4)) = ".MID" Or (UCase(Strings.Right(LyrFileLine, 4)) = ".WAV")) And (System.IO.File.Exists(LyrFileLine) = True)) Then
+                        NW.WriteLine(OtherLyricLine)
                         If DrumLine = True Then
                             NW.WriteLine("<DrumBeatFile>" & LyrFileLine)
                         Else
@@ -745,13 +745,13 @@ Partial Public Class Scroller
                         ' link for this lyric was found; without one the Mnu(66) message is shown.
                         If LyrFileLine = FileToOpen Then
                             lyr_Mp3 = True
-                            AUVF = False
+                            OtherLyricRead = False
                         Else
-                            AUVF = True
-                            AudioLine = LyrFileLine
+                            OtherLyricRead = True
+                            OtherLyricLine = LyrFileLine
                         End If
                     Else
-                        AUVF = False
+                        OtherLyricRead = False
                     End If
 
                     DrumLine = False

@@ -53,7 +53,7 @@ Partial Public Class Scroller
         If FileToOpen <> "" Then Call OpenLyr()
     End Sub
     Public Sub OpenLng()
-        Dim Ahead As Boolean, AddFound As Boolean
+        Dim Ahead As Boolean, FaultFound As Boolean
         LngOpen = False
         ' A missing file only resets MenuTaal to "English". LngOpen stays False and Mnu is not
         ' touched.
@@ -78,7 +78,7 @@ Partial Public Class Scroller
                 ' An empty entry marks the file as faulty. So does running past the end before all
                 ' entries are read, because ReadLine then returns Nothing, which compares equal to
                 ' "".
-                If MlIn = "" Then AddFound = True
+                If MlIn = "" Then FaultFound = True
                 If n = 1 Then MsgEnd = MlIn
                 If n > 1 Then Mnu(n) = MlIn
                 n += 1
@@ -87,7 +87,7 @@ Partial Public Class Scroller
             ' On a faulty file, entries already read stay in Mnu. The menu language then falls
             ' back to the one matching the current culture's three-letter ISO code and is written
             ' to the ini. LngOpen still ends True and TaalInstellen still runs.
-            If Ahead = False Or AddFound = True Then
+            If Ahead = False Or FaultFound = True Then
                 Me.TopMost = False
                 Call SetMouseVisible()
                 MsgBox("Error found in " & MenuTaal, MsgBoxStyle.Critical)

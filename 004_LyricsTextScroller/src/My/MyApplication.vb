@@ -45,7 +45,7 @@ Partial Friend Class MyApplication
             GoTo BeEn
         End If
 
-        Dim prjName As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\LyricsTextScroller\LyricsTextScroller.ini"
+        Dim IniFile As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\LyricsTextScroller\LyricsTextScroller.ini"
         Dim RedColor As Byte = 0
         Dim GreenColor As Byte = 0
         ' Without a saved file or section the scroller background stays at 0, 0, 50.
@@ -60,19 +60,19 @@ Partial Friend Class MyApplication
         Dim BrowserBlue As Byte
 
         'Determine scroller background color from previous use
-        If IO.File.Exists(prjName) Then
-            Dim sr As New System.IO.StreamReader(prjName, System.Text.Encoding.UTF8)
-            Dim TrackString As String
+        If IO.File.Exists(IniFile) Then
+            Dim sr As New System.IO.StreamReader(IniFile, System.Text.Encoding.UTF8)
+            Dim IniLine As String
             Do While sr.Peek <> -1
-                TrackString = sr.ReadLine
+                IniLine = sr.ReadLine
                 ' Each marker is followed by three lines for red, green and blue; non-numeric
                 ' lines give 0, and values outside 0 to 255 make CByte throw.
-                If TrackString = "<BackColor>" Then
+                If IniLine = "<BackColor>" Then
                     RedColor = CByte(Val(sr.ReadLine))
                     GreenColor = CByte(Val(sr.ReadLine))
                     BlueColor = CByte(Val(sr.ReadLine))
                 End If
-                If TrackString = "<BrowserBackColor>" Then
+                If IniLine = "<BrowserBackColor>" Then
                     BrowserRed = CByte(Val(sr.ReadLine))
                     BrowserGreen = CByte(Val(sr.ReadLine))
                     BrowserBlue = CByte(Val(sr.ReadLine))
