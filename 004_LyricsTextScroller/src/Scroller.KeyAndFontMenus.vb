@@ -26,24 +26,24 @@ Partial Public Class Scroller
             MsgBox(Mnu(94)) : VerbergCursor = Mvisible : Exit Sub
         End If
         Dim Cnt As Integer
-        Dim TestStop, CopyIt, OverWrite As Boolean
+        Dim CopyThisFile, SkipAll, OverWrite As Boolean
         Dim folderDlg As New FolderBrowserDialog
         folderDlg.ShowNewFolderButton = True
 
-        TestStop = False : CopyIt = False : OverWrite = False
+        CopyThisFile = False : SkipAll = False : OverWrite = False
         If folderDlg.ShowDialog() = DialogResult.OK Then
             If MessageBox.Show(Me.Text & vbCrLf & Mnu(93) &
                                vbCrLf & folderDlg.SelectedPath &
                                "?", " ", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then Exit Sub
             If Directory.Exists(folderDlg.SelectedPath & "\" & Me.Text) = False Then Directory.CreateDirectory(folderDlg.SelectedPath & "\" & Me.Text)
-            ' TestStop is reset for each file. CopyIt and OverWrite, once set, apply to all
+            ' CopyThisFile is reset for each file. SkipAll and OverWrite, once set, apply to all
             ' remaining files.
             For Cnt = 0 To dInfo.Length - 1
                 Try
-                    TestStop = True
+                    CopyThisFile = True
                     ' The existing-file dialog is shown only while neither "all" choice has been
                     ' made.
-                    If (File.Exists(folderDlg.SelectedPath & "\" & Me.Text & "\" & dInfo(Cnt).Name) And (OverWrite = False And CopyIt = False)) Then
+                    If (File.Exists(folderDlg.SelectedPath & "\" & Me.Text & "\" & dInfo(Cnt).Name) And (OverWrite = False And SkipAll = False)) Then
                         Dialog11.TextBox1.Text = dInfo(Cnt).Name
                         Dialog11.OK_Button.Text = Mnu(156)
                         Dialog11.No_Button.Text = Mnu(157)
@@ -51,21 +51,21 @@ Partial Public Class Scroller
                         Dialog11.None_Button.Text = Mnu(159)
                         Dialog11.Cancel_Button.Text = Mnu(160)
                         Dialog11.ShowDialog()
-                        ' No and Cancel end the whole export. Ignore sets CopyIt and Retry sets
-                        ' OverWrite. Abort skips this file only. OK leaves TestStop set, so this
-                        ' one file is copied.
+                        ' No and Cancel end the whole export. Ignore sets SkipAll and Retry sets
+                        ' OverWrite. Abort skips this file only. OK leaves CopyThisFile set, so
+                        ' this one file is copied.
                         Select Case Dialog11.DialogResult
                             Case DialogResult.No : Dialog11.Dispose() : Exit Sub
-                            Case DialogResult.Ignore : CopyIt = True
+                            Case DialogResult.Ignore : SkipAll = True
                             Case DialogResult.Retry : OverWrite = True
-                            Case DialogResult.Abort : TestStop = False
+                            Case DialogResult.Abort : CopyThisFile = False
                             Case DialogResult.Cancel : Dialog11.Dispose() : Exit Sub
                         End Select
                         Dialog11.Dispose()
                     End If
-                    ' Once CopyIt is set, no further file is copied, whether or not it exists in
+                    ' Once SkipAll is set, no further file is copied, whether or not it exists in
                     ' the target.
-                    If CopyIt = False And (TestStop = True Or OverWrite = True) Then
+                    If SkipAll = False And (CopyThisFile = True Or OverWrite = True) Then
                         ' PicTureMap is joined with no separator, so it must end with one. The
                         ' Name of each entry is appended to both folders as the file name.
                         FileCopy(PicTureMap & dInfo(Cnt).Name, folderDlg.SelectedPath & "\" & Me.Text & "\" & dInfo(Cnt).Name)

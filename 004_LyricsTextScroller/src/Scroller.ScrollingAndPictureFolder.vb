@@ -501,9 +501,9 @@ Einde:
             RichTextBox1.Cursor = Cursors.Default
             Exit Sub
         End If
-        Dim OverwriteAll As Boolean = False
+        Dim SkipAll As Boolean = False
         Dim Copy As Boolean = False
-        Dim Retry As Boolean = False
+        Dim OverwriteAll As Boolean = False
         Select Case CopyIntrumentName
             Case "Guitar"
                 TranslatedInstrument = Mnu(115)
@@ -527,8 +527,8 @@ Einde:
         For intFilesLoop As Integer = 0 To fileInfoArray.Length - 1
             Try
                 Copy = True
-                ' The question is only asked while neither Retry nor OverwriteAll is set.
-                If System.IO.File.Exists(CopyToFolder & fileInfoArray(intFilesLoop).Name) And Not Retry And Not OverwriteAll Then
+                ' The question is only asked while neither OverwriteAll nor SkipAll is set.
+                If System.IO.File.Exists(CopyToFolder & fileInfoArray(intFilesLoop).Name) And Not OverwriteAll And Not SkipAll Then
                     'Overwrite file?
                     Dialog11.TextBox1.Text = CopyIntrumentName & "\" & fileInfoArray(intFilesLoop).Name
                     Dialog11.OK_Button.Text = Mnu(156)
@@ -552,11 +552,11 @@ Einde:
                         ' Ignore (none) skips every later file that already exists; the missing
                         ' ones are still copied.
                         Case Windows.Forms.DialogResult.Ignore
-                            OverwriteAll = True
-                        ' Retry stays set for the rest of the loop, so every later file is copied
-                        ' without asking.
+                            SkipAll = True
+                        ' OverwriteAll stays set for the rest of the loop, so every later file is
+                        ' copied without asking.
                         Case Windows.Forms.DialogResult.Retry
-                            Retry = True
+                            OverwriteAll = True
                         ' Abort skips only this file.
                         Case Windows.Forms.DialogResult.Abort
                             Copy = False
@@ -573,7 +573,7 @@ Einde:
                     Dialog11.Dispose()
                 End If
                 'Copy Or OverWrite file?
-                If Not (OverwriteAll And System.IO.File.Exists(CopyToFolder & fileInfoArray(intFilesLoop).Name)) And (Copy Or Retry) Then
+                If Not (SkipAll And System.IO.File.Exists(CopyToFolder & fileInfoArray(intFilesLoop).Name)) And (Copy Or OverwriteAll) Then
                     FileCopy(CopyFromFolder & "\" & fileInfoArray(intFilesLoop).Name, CopyToFolder & fileInfoArray(intFilesLoop).Name)
                 End If
             Catch ex As Exception
