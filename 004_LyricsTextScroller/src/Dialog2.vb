@@ -286,12 +286,12 @@ Public Class Dialog2
     Private Sub Cancel_Button_Click(sender As System.Object, e As System.EventArgs) Handles Cancel_Button.Click
         Scroller.MetronoomDialog = False
         Scroller.MetronoomBeats.Interval = Fix(60000 / ExistingBeats)
-        ' s3 records whether the restored pattern has any beat at all.
-        Dim s3 As Boolean = False
+        ' HasBeat records whether the restored pattern has any beat at all.
+        Dim HasBeat As Boolean = False
         For i = 0 To 8
             Scroller.Tellen(i) = Scroller.LoadedMetronoom(i)
             If Scroller.Tellen(i) > 0 Then
-                s3 = True
+                HasBeat = True
             End If
         Next
 
@@ -299,7 +299,7 @@ Public Class Dialog2
 
         ' The metronome restarts only if a pattern exists and it was running when the dialog
         ' opened. Otherwise it is stopped and its tick count cleared.
-        If s3 And MetronoomON Then
+        If HasBeat And MetronoomON Then
             Scroller.MetronoomBeats.Enabled = True
         Else
             Scroller.MetronoomBeats.Enabled = False
@@ -393,16 +393,16 @@ Public Class Dialog2
         Scroller.MetronoomDialog = False
 
         Scroller.MetronoomBeats.Interval = Fix(60000 / ExistingBeats)
-        Dim s3 As Boolean = False
+        Dim HasBeat As Boolean = False
         For i = 0 To 8
             Scroller.Tellen(i) = Scroller.LoadedMetronoom(i)
             If Scroller.Tellen(i) > 0 Then
-                s3 = True
+                HasBeat = True
             End If
         Next
 
         Scroller.ResetMetronoom()
-        If s3 And MetronoomON Then
+        If HasBeat And MetronoomON Then
             Scroller.MetronoomBeats.Enabled = True
         Else
 

@@ -342,7 +342,7 @@ Select UsedFont
         ' In this branch the song list closes as well. Otherwise it is shown again, and the song
         ' just scrolled may be reselected in it.
         If CloseF1 Or NoCores Then
-            If Close27 Then
+            If ClosedByEscape Then
                 Browser.CommandText = FileToOpen
                 Browser.SelectfileFromScroller()
                 If LastSelected Then

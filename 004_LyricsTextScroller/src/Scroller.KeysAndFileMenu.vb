@@ -12,7 +12,7 @@ Partial Public Class Scroller
     Private Sub Scroller_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         e.Handled = True
         If e.KeyCode = Keys.Escape Then
-            Close27 = True
+            ClosedByEscape = True
             CloseF1 = True
             Me.Close()
             Exit Sub

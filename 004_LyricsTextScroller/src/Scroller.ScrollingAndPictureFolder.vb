@@ -77,7 +77,7 @@ Partial Public Class Scroller
             ' This empty loop is the only delay between steps. It burns CPU for ScrollTime passes,
             ' so a larger ScrollTime gives a slower scroll, and the real time depends on processor
             ' speed rather than a clock.
-            For SecondsCount As Double = 1 To EndCount
+            For Pass As Double = 1 To EndCount
             Next
             Try
                 ' Invoke runs UpdateScreen on the UI thread because the RichTextBox may only be
@@ -180,20 +180,20 @@ Partial Public Class Scroller
         TopMost = False
         Timer2.Stop()
         KupPressed = False
-        Dim BmpmInput As String = ""
+        Dim SpeedInput As String = ""
         Dim ret As Boolean = False
         ' Asks again until the value lies in 25..500. A negative or non-numeric answer, including
         ' the empty string InputBox returns on Cancel, leaves without saving.
         While ret = False
             Try
-                BmpmInput = ""
-                BmpmInput = InputBox(Mnu(111) & vbCrLf & Mnu(65), , GeneralSpeed)
-                If Val(BmpmInput) < 0 Or IsNumeric(BmpmInput) = False Then
+                SpeedInput = ""
+                SpeedInput = InputBox(Mnu(111) & vbCrLf & Mnu(65), , GeneralSpeed)
+                If Val(SpeedInput) < 0 Or IsNumeric(SpeedInput) = False Then
                     If AlwaysVisible Then Timer2.Start()
                     Exit Sub
                 End If
-                If Val(BmpmInput) > 24 And Val(BmpmInput) < 501 Then
-                    GeneralSpeed = CInt(Val(BmpmInput))
+                If Val(SpeedInput) > 24 And Val(SpeedInput) < 501 Then
+                    GeneralSpeed = CInt(Val(SpeedInput))
                     AlgemeneSnelheidToolStripMenuItem.Text = Mnu(111) & " =   " & CStr(GeneralSpeed)
                     ' The setting grows with the square of the speed: 150 gives 225, 500 gives
                     ' 2500, and 25 gives 6.25, which CInt rounds to 6.

@@ -21,7 +21,7 @@ Partial Public Class Scroller
 	Private FormLoaded As Boolean = False
 	Private KeyDoNothing As Boolean = False
 	Friend ReopenFile As Boolean = False
-	Private Close27 As Boolean = False
+	Private ClosedByEscape As Boolean = False
 	Private PreviousSelecteFile As String = ""
 	Private CloseX As Boolean = False
 	Friend SetMousePointer As Boolean = True
