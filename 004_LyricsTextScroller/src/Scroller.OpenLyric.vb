@@ -392,7 +392,7 @@ Partial Public Class Scroller
                     NumberOfChordsInFirstChordline = TelChCorrectChordsInSecond
                 End If
                 Chords(n) = Regel 'put text with Chord in new array
-                If InStr(Chords(n), "°") > 0 Then Temptext = Chords(n).Replace("°", " ") : Chords(n) = Temptext
+                If InStr(Chords(n), "°") > 0 Then Chords(n) = Chords(n).Replace("°", " ")
                 If Chords(n).IndexOf(vbTab) > -1 Then Chords(n) = Chords(n).Replace(vbTab, "   ")
                 ' The three trailing spaces leave room for a chord that widens. They also make
                 ' sure the Y2 scans below reach a separator before indexing past the end of
@@ -665,8 +665,7 @@ ChordLineDone:
             If FirstLine Then CountFirstLineTop = CountFirstLineTop + 1
             ' The ChrW(160) marker added on save is not shown.
             If InStr(Regels(n), ChrW(160)) > 0 Then
-                Dim NoSlash As String = Regels(n).Replace(ChrW(160), " ")
-                Regels(n) = NoSlash
+                Regels(n) = Regels(n).Replace(ChrW(160), " ")
             End If
             If Saving Then 'write all info to the saving file except that of numbers greater or equal to extraline
                 ' Lines before the last end with WriteLine. An empty lyric under a chord line is

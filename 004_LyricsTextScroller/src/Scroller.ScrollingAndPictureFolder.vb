@@ -73,11 +73,10 @@ Partial Public Class Scroller
     Sub Scrolltimer()
         'deze thread controleert het rollen van de lyric over het beeld
         While ScrollTimerEnabled
-            Dim EndCount As Double = ScrollTime
             ' This empty loop is the only delay between steps. It burns CPU for ScrollTime passes,
             ' so a larger ScrollTime gives a slower scroll, and the real time depends on processor
             ' speed rather than a clock.
-            For Pass As Double = 1 To EndCount
+            For Pass As Double = 1 To ScrollTime
             Next
             Try
                 ' Invoke runs UpdateScreen on the UI thread because the RichTextBox may only be

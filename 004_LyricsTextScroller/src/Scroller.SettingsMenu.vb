@@ -26,7 +26,7 @@ Partial Public Class Scroller
         OpenFileDialog1.InitialDirectory = Application.StartupPath + "\Languages"
         OpenFileDialog1.Multiselect = False
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            LanguageFile = OpenFileDialog1.FileName.ToString
+            LanguageFile = OpenFileDialog1.FileName
             ' The extension is checked again because the dialog filter does not stop a typed file
             ' name. The check ignores letter case.
             If UCase(Strings.Right(LanguageFile, 4)) <> ".LNG" Then
@@ -92,9 +92,7 @@ Partial Public Class Scroller
                 Call SetMouseVisible()
                 MsgBox("Error found in " & MenuTaal, MsgBoxStyle.Critical)
                 VerbergCursor = Mvisible
-                Dim MenuTalen As String = ""
-                MenuTalen = UCase(Globalization.CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
-                Select Case MenuTalen
+                Select Case UCase(Globalization.CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
                     Case "NLD"
                         MenuTaal = "Nederlands"
                     Case "DEU"
