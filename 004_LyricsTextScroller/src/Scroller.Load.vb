@@ -883,7 +883,7 @@ Partial Public Class Scroller
         ' A count of zero stops the load. Both forms are disposed and nothing after this runs, so
         ' FormLoaded stays False.
         If NumberOfChars = 0 Then
-            MsgBox("The computer is not restarted after LyricsTextScroller installation", 16)
+            MsgBox("The computer is not restarted after LyricsTextScroller installation", MsgBoxStyle.Critical)
 
             Browser.Dispose()
             Browser.Close()
@@ -983,8 +983,8 @@ Partial Public Class Scroller
         ' click lands on this form.
         SetCursorPos(Screen.PrimaryScreen.Bounds.Width / 2, TitlebarHeight / 2)
         ' now click the mouse in the screen then we can focus
-        mouse_event(2, 0, 0, 0, 0) ' left button down
-        mouse_event(4, 0, 0, 0, 0) ' left button up
+        mouse_event(MOUSEEVENTF_LEFTDOWN, 0, 0, 0, 0) ' left button down
+        mouse_event(MOUSEEVENTF_LEFTUP, 0, 0, 0, 0) ' left button up
 
         KeyIsDown = False
         RichTextBox1.Focus()
