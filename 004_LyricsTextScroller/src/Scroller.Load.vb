@@ -18,7 +18,7 @@ Partial Public Class Scroller
         LockWindowUpdate(Handle)
         ScrCycles = Browser.PrScrCycles
         ' The cursor is moved for the focus click at the end, and this start position is put back
-        ' at 911.
+        ' after it.
         MouseX = Cursor.Position.X
         MouseY = Cursor.Position.Y
         'hyper-treding
@@ -132,7 +132,7 @@ Partial Public Class Scroller
         ColorPG = 0
         ColorPB = 50
         ' The main colours are kept as strings and converted when passed to Color.FromArgb. They
-        ' are also joined as text in the comparison at 630.
+        ' are also joined as text in the end-marker comparison after the ini is read.
         ColorR = "0"
         ColorG = "0"
         ColorB = "50"
@@ -805,8 +805,8 @@ Partial Public Class Scroller
         Label1.Location = New Point(0, 0)
         Label1.Font = New Font("LyricsText 1", FontMaat * VerhH, FontStyle.Bold Or FontStyle.Italic)
         ' FontPixels is always measured with "LyricsText 1" bold italic, whatever font is saved.
-        ' It is the fixed reference for the ratio at 753, so it must be taken before Label1 gets
-        ' the user font at 747.
+        ' It is the fixed reference for the FM ratio below, so it must be taken before Label1
+        ' gets the user font.
         FontPixels = Label1.Font.GetHeight
 
         If Style = True Then
@@ -815,7 +815,7 @@ Partial Public Class Scroller
             Label1.Font = New Font(UsedFont, FontMaat * VerhH, FontStyle.Bold Or FontStyle.Italic)
         End If
 
-        ' FM scales FontMaat by how tall the reference font measured at 745 is compared with the
+        ' FM scales FontMaat by how tall the reference font measured above is compared with the
         ' chosen font, so every font gets about the same line height. If the chosen font is 10%
         ' taller than the reference, FM is about 0.91 × FontMaat × Fontverh.
         FM = System.Convert.ToSingle(FontPixels) / (Label1.Font.GetHeight) * FontMaat * Fontverh
