@@ -130,7 +130,7 @@ Partial Public Class Scroller
         Mp3FileExist = False
         CanPlay = False
         Dim AudioFilesReader As Object
-        Dim DrumRate As Boolean = False
+        Dim RateFound As Boolean = False
         ' AudioFiles.dat is read as alternating lines: a song path, then its audio path. The match
         ' is case-insensitive and a later match overrides an earlier one. An audio line starting
         ' with the 14-character "<DrumBeatFile>" marks a drum loop.
@@ -138,14 +138,14 @@ Partial Public Class Scroller
             AudioFilesReader = New StreamReader(UserMap & "\AudioFiles.dat", System.Text.Encoding.UTF8) 'Open read file
             Do While AudioFilesReader.peek > -1
                 If UCase(AudioFilesReader.ReadLine) = UCase(FileToOpen) And AudioFilesReader.peek > -1 Then
-                    Dim Readline As String = AudioFilesReader.ReadLine
-                    If InStr(Readline, "<DrumBeatFile>") = 1 Then
-                        Readline = Mid(Readline, 15, Readline.Length)
-                        If Readline <> WavFile Then DrumLoaded = False ' another lyric's loop is read anew
-                        Mp3File = Readline
+                    Dim AudioLine As String = AudioFilesReader.ReadLine
+                    If InStr(AudioLine, "<DrumBeatFile>") = 1 Then
+                        AudioLine = Mid(AudioLine, 15, AudioLine.Length)
+                        If AudioLine <> WavFile Then DrumLoaded = False ' another lyric's loop is read anew
+                        Mp3File = AudioLine
                         IsDrumBeat = True
                     Else
-                        Mp3File = Readline
+                        Mp3File = AudioLine
                         IsDrumBeat = False
                     End If
                     If File.Exists(Mp3File) Then Mp3FileExist = True
@@ -161,25 +161,25 @@ Partial Public Class Scroller
             ' The lyric's "Rate»:" is read for its audio, and for a drum loop when it is loaded anew.
             If Not (IsDrumBeat And DrumLoaded) Then
                 PlaySpeed = 1
-                Dim ReadWav As New StreamReader(FileToOpen)
-                Dim Wavcount As Byte = 0
-                Dim Wavline As String = ""
+                Dim LyricReader As New StreamReader(FileToOpen)
+                Dim LinesRead As Byte = 0
+                Dim TopLine As String = ""
                 ' Only the first 7 lines of the song file are searched for "Rate»:".
-                Do While Not ReadWav.Peek = -1 And Wavcount < 7
-                    Wavline = ReadWav.ReadLine
-                    If Not DrumRate And InStr(Wavline, "Rate»:") = 1 Then 'Rate is found, add the sequence number in the present line
+                Do While Not LyricReader.Peek = -1 And LinesRead < 7
+                    TopLine = LyricReader.ReadLine
+                    If Not RateFound And InStr(TopLine, "Rate»:") = 1 Then 'Rate is found, add the sequence number in the present line
                         ' Val reads only "." as the decimal point, so "Rate»:0,8" becomes 0.8.
                         ' Values outside 0.5 to 1.5 fall back to 1.
-                        Wavline = Wavline.Replace(",", ".")
-                        Dim DrumPlaySpeed As Decimal = Val(Mid(Wavline, 7, Len(Wavline)))
-                        If DrumPlaySpeed < 0.5 Or DrumPlaySpeed > 1.5 Then DrumPlaySpeed = "1"
-                        PlaySpeed = DrumPlaySpeed
+                        TopLine = TopLine.Replace(",", ".")
+                        Dim FileRate As Decimal = Val(Mid(TopLine, 7, Len(TopLine)))
+                        If FileRate < 0.5 Or FileRate > 1.5 Then FileRate = "1"
+                        PlaySpeed = FileRate
                         If Not IsDrumBeat Then Player.settings.rate = PlaySpeed
-                        DrumRate = True
+                        RateFound = True
                     End If
-                    Wavcount += 1
+                    LinesRead += 1
                 Loop
-                ReadWav.Close()
+                LyricReader.Close()
                 Try
                     ' Scales VolumeSetting to the player's 0 to 100 volume; 16 gives 100.
                     Player.settings.volume = VolumeSetting * 6.25
@@ -191,7 +191,7 @@ Partial Public Class Scroller
                     VerbergCursor = Mvisible
                 End Try
             ElseIf DrumLoaded Then
-                DrumRate = True
+                RateFound = True
             End If
             AudioToolStripMenuItem.Visible = False
             DrumBeatToolStripMenuItem.Visible = False
@@ -292,7 +292,7 @@ Partial Public Class Scroller
         TextCheck = False
         Addlines = 0
         NumberOfFirstSplittedLines = 0
-        DrumRate = False
+        RateFound = False
 
         Do Until Regel Is Nothing 'Loop for each line
             If LineNumber < 2 Then                    'This must come before checking if title is to long for screen
@@ -343,8 +343,8 @@ Partial Public Class Scroller
                 If Not Saving Then n -= 1 : GoTo Nextline
             End If
             ' The rate was already read above, so here the line is only skipped.
-            If Not DrumRate And Not Saving And LineNumber < 7 And InStr(Regel, "Rate»:") = 1 Then
-                DrumRate = True
+            If Not RateFound And Not Saving And LineNumber < 7 And InStr(Regel, "Rate»:") = 1 Then
+                RateFound = True
                 FoundInfo = True
                 If Not Saving Then n -= 1 : GoTo Nextline
             End If
