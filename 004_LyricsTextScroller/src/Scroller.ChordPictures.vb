@@ -417,21 +417,21 @@ Melding:
         Me.TopMost = False
         Timer2.Stop()
         KupPressed = False
-        Dim opnm As String = ""
-        Dim beh As Boolean = False
-        Do While beh = False
+        Dim HeightInput As String = ""
+        Dim HeightTaken As Boolean = False
+        Do While HeightTaken = False
             Try
-                opnm = ""
+                HeightInput = ""
                 ' Cancel returns an empty string. That is not numeric, so the sub ends without
                 ' saving.
-                opnm = InputBox(Mnu(85) & " (50 - 250)", , 150)
-                If Val(opnm) < 0 Or Not IsNumeric(opnm) Then Exit Sub
+                HeightInput = InputBox(Mnu(85) & " (50 - 250)", , 150)
+                If Val(HeightInput) < 0 Or Not IsNumeric(HeightInput) Then Exit Sub
                 ' Accepts 50 to 250, inclusive. Other numbers show the error and ask again.
-                If Val(opnm) > 49 And Val(opnm) < 251 Then
-                    Beeldhoogte = Val(opnm)
+                If Val(HeightInput) > 49 And Val(HeightInput) < 251 Then
+                    Beeldhoogte = Val(HeightInput)
                     ' The unscaled value is what gets saved. PicHeight is that value times VerhV.
                     PicHeight = Beeldhoogte * VerhV
-                    beh = True
+                    HeightTaken = True
                 Else
                     SetMouseVisible        'Mouse visible.
                     MsgBox(Mnu(85) & " " & Mnu(51) & vbNewLine & " 50 - 250", MsgBoxStyle.Critical, )
