@@ -432,7 +432,7 @@ fileexists:
         ListBox1.Select()
     End Sub
 
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub Browser_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Closing is refused while the list shows the wait cursor.
         If ListBox1.Cursor = Cursors.WaitCursor Then
             e.Cancel = True
