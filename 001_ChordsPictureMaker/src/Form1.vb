@@ -83,7 +83,7 @@ Public Class Form1
     Dim sel As Byte = 0
     Dim BK2 As Boolean = False 'Backspace eerste keer
 
-    Dim InputStr As Char
+    Dim InputChar As Char
     Dim TChar As Char = ""
     ''' <summary>
     ''' Set by Delete in TextBox2 so that KeyDKeyp keeps the caret at sel and inserts nothing. Every
@@ -1293,7 +1293,7 @@ filled:
 
     Private Sub textBox1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TextBox1.KeyPress
 
-        InputStr = e.KeyChar
+        InputChar = e.KeyChar
         ' Every character goes through KeyInput. BK2 is set when the box is empty so the first
         ' character is uppercased.
         If TextBox1.Text.Length = 0 Then BK2 = True
@@ -1307,10 +1307,10 @@ filled:
     ''' </summary>
     Private Sub KeyInput()
         sel = TextBox1.SelectionStart
-        If TextBox1.Text.Length = sel And Asc(InputStr) = 0 Then Exit Sub
+        If TextBox1.Text.Length = sel And Asc(InputChar) = 0 Then Exit Sub
         ' Esc, Enter and the other control characters (Ctrl+A, Ctrl+V, ...) never enter the name,
         ' even though the box is multiline. Backspace is applied below.
-        If Char.IsControl(InputStr) And InputStr <> Chr(8) Then Exit Sub
+        If Char.IsControl(InputChar) And InputChar <> Chr(8) Then Exit Sub
         Dim AddBack As Boolean = False
         temptext = TextBox1.Text
 
@@ -1318,12 +1318,12 @@ filled:
         ' to the 48 pt name font. Backspace and space are ignored, so a name never starts with a
         ' space.
         If TextBox1.Font.Size < 45 Then
-            If InputStr = Chr(8) Or InputStr = Chr(32) Then
-                InputStr = ""
+            If InputChar = Chr(8) Or InputChar = Chr(32) Then
+                InputChar = ""
                 Exit Sub
             End If
-            temptext = InputStr
-            InputStr = ""
+            temptext = InputChar
+            InputChar = ""
 
             TextBox1.Text = UCase(temptext)
             TextBox1.SelectionStart = 1
@@ -1336,11 +1336,11 @@ filled:
         End If
 
         ' Same rule for an empty box, and NUL is ignored too.
-        If TextBox1.Text.Length = 0 And (InputStr = Chr(0) Or InputStr = Chr(8) Or InputStr = Chr(32)) Then
+        If TextBox1.Text.Length = 0 And (InputChar = Chr(0) Or InputChar = Chr(8) Or InputChar = Chr(32)) Then
             Exit Sub
         End If
         Label3.Visible = False
-        If InputStr = Chr(8) And sel > 0 Then
+        If InputChar = Chr(8) And sel > 0 Then
             TextBox1.Text = TextBox1.Text.Remove(sel - 1, 1)
             TextBox1.SelectionStart = sel - 1
             AddBack = True
@@ -1350,29 +1350,29 @@ filled:
         ' Label4 measures the text before the new character is added.
         Label4.Text = TextBox1.Text
 
-        If InputStr = Chr(8) And sel = 1 Then BK2 = True
+        If InputChar = Chr(8) And sel = 1 Then BK2 = True
 
-        If Asc(InputStr) = 8 Then InputStr = ""
+        If Asc(InputChar) = 8 Then InputChar = ""
 
         ' At caret 0 a character is inserted only by the BK2 branch below, and then uppercased.
         ' Otherwise it is dropped.
         If Not (AddBack) And TextBox1.SelectionStart > 0 Then
-            TextBox1.Text = TextBox1.Text.Insert(sel, InputStr)
+            TextBox1.Text = TextBox1.Text.Insert(sel, InputChar)
             TextBox1.SelectionStart = sel + 1
         End If
 
         ' BK2 is set when the box was empty or when the first character was just removed with
         ' Backspace, so the new first character becomes a capital.
-        If TextBox1.SelectionStart = 0 And BK2 = True And Asc(InputStr) > 0 Then
-            InputStr = UCase(InputStr)
-            If TextBox1.Text.Length > 0 Then TextBox1.Text = InputStr & TextBox1.Text
+        If TextBox1.SelectionStart = 0 And BK2 = True And Asc(InputChar) > 0 Then
+            InputChar = UCase(InputChar)
+            If TextBox1.Text.Length > 0 Then TextBox1.Text = InputChar & TextBox1.Text
             TextBox1.SelectionStart = 1
             BK2 = False
         End If
 
         If AddBack = False And TextBox1.Text.Length = 0 Then
-            temptext = InputStr
-            InputStr = ""
+            temptext = InputChar
+            InputChar = ""
 
             TextBox1.Text = UCase(temptext)
             TextBox1.SelectionStart = sel + 1

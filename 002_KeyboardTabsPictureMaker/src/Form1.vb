@@ -517,8 +517,8 @@ Partial Public Class Form1
 
             ' The three-letter culture code chooses Dutch, German or French, and every other
             ' culture gets English.
-            Dim locName2 As String = UCase(CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
-            Select Case locName2
+            Dim CultureName As String = UCase(CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
+            Select Case CultureName
                 Case "NLD"
                     Menutaal = "Nederlands"
                 Case "DEU"
