@@ -1,4 +1,0 @@
-Partial Public Class Scroller
-	Inherits System.Windows.Forms.Form
-
-End Class
