@@ -48,7 +48,7 @@ Partial Public Class Form1
     ''' Character being handled by KeyInput. It is cleared to vbNullChar once used so it is not
     ''' inserted twice.
     ''' </summary>
-    Dim InputStr As Char
+    Dim InputChar As Char
 
     Private Sub N1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles N1.Paint
         ' A 2-pixel pen centred on a rectangle inset by 1 draws the key outline inside the label's
@@ -589,7 +589,7 @@ Partial Public Class Form1
     ''' character itself.
     ''' </summary>
     Private Sub textBox1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
-        InputStr = e.KeyChar
+        InputChar = e.KeyChar
         If TextBox1.Text.Length = 0 Then BK2 = True
         KeyInput()
         e.Handled = True
@@ -601,22 +601,22 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub KeyInput()
         sel = TextBox1.SelectionStart
-        If TextBox1.Text.Length = sel And Asc(InputStr) = 0 Then Exit Sub
+        If TextBox1.Text.Length = sel And Asc(InputChar) = 0 Then Exit Sub
         ' Escape, Enter and the other control characters (Ctrl+A, Ctrl+V, ...) are ignored, so the
         ' multiline TextBox never gets a line break. Backspace is applied below.
-        If Char.IsControl(InputStr) And InputStr <> vbBack Then Exit Sub
+        If Char.IsControl(InputChar) And InputChar <> vbBack Then Exit Sub
         OpslaanLabel.Visible = False
         Dim BackspaceDone As Boolean = False
         temptext = TextBox1.Text
         If Not TBbegin Then
             ' The first key replaces the placeholder. Backspace or space as the first key does
             ' nothing, and any other character starts the name upper-cased: "a" gives "A".
-            If InputStr = vbBack Or InputStr = " " Then
-                InputStr = vbNullChar
+            If InputChar = vbBack Or InputChar = " " Then
+                InputChar = vbNullChar
                 Exit Sub
             End If
-            temptext = InputStr
-            InputStr = vbNullChar
+            temptext = InputChar
+            InputChar = vbNullChar
             TextBox1.Text = UCase(temptext)
             TextBox1.SelectionStart = 1
             TextBox1.ForeColor = Color.Black
@@ -624,38 +624,38 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        If TextBox1.Text.Length = 0 And (InputStr = vbNullChar Or InputStr = vbBack Or InputStr = " ") Then Exit Sub
+        If TextBox1.Text.Length = 0 And (InputChar = vbNullChar Or InputChar = vbBack Or InputChar = " ") Then Exit Sub
         ' Backspace removes the character before the caret. BackspaceDone marks the edit as done, so
         ' no insertion follows.
-        If InputStr = vbBack And sel > 0 Then
+        If InputChar = vbBack And sel > 0 Then
             TextBox1.Text = TextBox1.Text.Remove(sel - 1, 1)
             TextBox1.SelectionStart = (sel - 1)
             BackspaceDone = True
         End If
         ' Deleting the first character leaves position 0 empty, so the next character typed there
         ' is capitalised.
-        If InputStr = vbBack And sel = 1 Then
+        If InputChar = vbBack And sel = 1 Then
             BK2 = True
         End If
-        If Asc(InputStr) = 8 Then InputStr = vbNullChar
+        If Asc(InputChar) = 8 Then InputChar = vbNullChar
         ' Insertion happens only when the caret is past position 0. At position 0 a character is
         ' added only by the BK2 step below.
         If BackspaceDone = False And TextBox1.SelectionStart > 0 Then
-            TextBox1.Text = TextBox1.Text.Insert(sel, InputStr)
+            TextBox1.Text = TextBox1.Text.Insert(sel, InputChar)
             TextBox1.SelectionStart = (sel + 1)
         End If
-        If TextBox1.SelectionStart = 0 And BK2 = True And Asc(InputStr) > 0 Then
-            InputStr = UCase(InputStr)
+        If TextBox1.SelectionStart = 0 And BK2 = True And Asc(InputChar) > 0 Then
+            InputChar = UCase(InputChar)
             If TextBox1.Text.Length > 0 Then
-                TextBox1.Text = InputStr & TextBox1.Text
+                TextBox1.Text = InputChar & TextBox1.Text
             End If
             TextBox1.SelectionStart = 1
             BK2 = False
         End If
         ' Empty text: the typed character becomes the whole text, upper-cased.
         If BackspaceDone = False And TextBox1.Text.Length = 0 Then
-            temptext = InputStr
-            InputStr = vbNullChar
+            temptext = InputChar
+            InputChar = vbNullChar
             TextBox1.Text = UCase(temptext)
             TextBox1.SelectionStart = sel + 1
             BK2 = False
